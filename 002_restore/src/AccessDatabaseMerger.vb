@@ -1,0 +1,235 @@
+Imports System.Data.OleDb
+''' <summary>
+''' Restores a backup Access file into a live one. The backup is read through exlaccesscon and the
+''' live file is written through exlaccesscon1; both stay open after use.
+''' </summary>
+Public Class AccessDatabaseMerger
+
+    Dim exlaccesscon As New OleDbConnection()
+    Dim exlaccesscon1 As New OleDbConnection()
+    Dim constr As String = ""
+    Dim extn As String = ""
+    Private ReadOnly Property cnstr(ByVal cstring As String) As String
+        Get
+            Return cstring
+        End Get
+    End Property
+    ''' <summary>
+    ''' Picks the ACE provider for .accdb or .xlsx files and Jet for any other extension.
+    ''' </summary>
+    Private Function excelaccesscon(ByVal filepath As String, ByVal mode As String, Optional ByVal pwd As String = "")
+        Dim providerstr As String = ""
+        Dim connstr As String
+        Try
+            extn = System.IO.Path.GetExtension(filepath)
+            If mode = "Access" Then
+                If extn = ".accdb" Then
+                    providerstr = "Provider=Microsoft.ACE.OLEDB.12.0;"
+                Else
+                    providerstr = "Provider=Microsoft.Jet.OLEDB.4.0;"
+                End If
+            ElseIf mode = "Excel" Then
+                If extn = ".xlsx" Then
+                    providerstr = "Provider=Microsoft.ACE.OLEDB.12.0;"
+                Else
+                    providerstr = "Provider=Microsoft.Jet.OLEDB.4.0;"
+                End If
+            End If
+
+            connstr = providerstr & "Data Source=" & filepath & ";"
+            If mode = "Excel" Then
+                connstr = connstr & "Extended Properties=" & IIf(extn = ".xlsx", "Excel 12.0;", "Excel 8.0;") & ""
+            ElseIf mode = "Access" Then
+                connstr = connstr & "Persist Security Info=True;Jet OLEDB:Database Password=" & pwd & ""
+            End If
+            ' cnstr returns its argument unchanged.
+            constr = cnstr(connstr)
+            Return constr
+        Catch ex As Exception
+
+        End Try
+    End Function
+
+    Public Function getdata(ByVal backupdbpath As String, ByVal destdbpath As String, ByVal pwd As String) As String
+        Dim str As String = ""
+        Dim str1() As String
+        Dim str2() As String
+        Dim msg As String
+        Dim bkupdt As New DataTable
+        Try
+            If FileIO.FileSystem.FileExists(backupdbpath) Then
+                If FileIO.FileSystem.FileExists(destdbpath) Then
+                    str1 = fillaccess(backupdbpath, pwd)
+                    str2 = getaccess(destdbpath, pwd)
+                    For i = 0 To UBound(str1, 1)
+
+                        For j = 0 To UBound(str2, 1)
+                            ' Table names must match exactly, including case.
+                            If str1(i) = str2(j) Then
+                                str = str1(i)
+                                Exit For
+                            End If
+                        Next
+                        ' These two tables are never overwritten.
+                        If str <> "CUSTOMMESSAGE" And str <> "CUSTOMTEMPLATE" Then
+                            bkupdt = fillaccessdata(str)
+                            updatedb(str, bkupdt)
+                        End If
+
+                    Next
+                    msg = "Success"
+                Else
+                    msg = "File not found !"
+                End If
+            Else
+                msg = "File not found !"
+            End If
+        Catch ex As Exception
+            msg = ex.Message
+        End Try
+        Return msg
+    End Function
+    Private Function fillaccess(ByVal filepath As String, Optional ByVal pwd As String = "") As Array
+        Dim t As Integer = 0
+        Dim dt As New DataTable()
+        Dim restraints(3) As String
+        Dim str() As String
+
+        Try
+
+            ' The array always holds one spare slot, which is trimmed at the end. For example, 3
+            ' tables grow it to 4 slots, then cut it to 3. With no tables the result is an empty
+            ' array.
+            ReDim str(0)
+            exlaccesscon = New OleDbConnection(excelaccesscon(filepath, "Access", pwd))
+            exlaccesscon.Open()
+            ' The fourth restriction is TABLE_TYPE, so only user tables are listed, not views or
+            ' system tables. Column 2 of each row is TABLE_NAME.
+            restraints(3) = "Table"
+            dt = exlaccesscon.GetSchema("Tables", restraints)
+            For i = 0 To dt.Rows.Count - 1
+                str(t) = dt.Rows(i)(2).ToString
+                ReDim Preserve str(UBound(str) + 1)
+                t = t + 1
+            Next
+            ReDim Preserve str(UBound(str) - 1)
+        Catch ex As Exception
+            ' On failure the first entry reads "Exception".
+            str(0) = "Exception"
+        Finally
+            dt.Dispose()
+
+        End Try
+        Return str
+
+
+    End Function
+    Private Function fillaccessdata(ByVal tbname As String)
+        Dim dt As New DataTable
+        Try
+            ' This reuses the backup connection opened by fillaccess.
+            dt = DSecond(exlaccesscon, "*", tbname, "")
+            Return dt
+        Catch ex As Exception
+        End Try
+
+    End Function
+    Private Function getaccess(ByVal filepath As String, Optional ByVal pwd As String = "") As Array
+        Dim t As Integer = 0
+        Dim dt As New DataTable()
+        Dim restraints(3) As String
+        Dim str() As String
+        Try
+            ReDim str(0)
+            exlaccesscon1 = New OleDbConnection(excelaccesscon(filepath, "Access", pwd))
+            exlaccesscon1.Open()
+            restraints(3) = "Table"
+            dt = exlaccesscon1.GetSchema("Tables", restraints)
+            For i = 0 To dt.Rows.Count - 1
+                str(t) = dt.Rows(i)(2).ToString
+                ReDim Preserve str(UBound(str) + 1)
+                t = t + 1
+            Next
+            ReDim Preserve str(UBound(str) - 1)
+        Catch ex As Exception
+            str(0) = "Exception"
+        Finally
+            dt.Dispose()
+        End Try
+        Return str
+    End Function
+    Private Function DSecond(ByRef con1 As OleDbConnection, ByVal Field As String, ByVal Table As String, Optional ByVal Condition As String = "") As DataTable
+        Dim dstemp As New DataTable
+        ' Brackets let table names contain spaces.
+        Dim SqlStr As String = "Select " & Field & " from [" & Table & "]"
+        SqlStr = SqlStr & IIf(Len(Condition) = 0, "", " where " & Condition)
+        Try
+            If (con1.State = ConnectionState.Closed) Then con1.Open()
+            Dim da As New OleDbDataAdapter(SqlStr, con1)
+            da.Fill(dstemp)
+            Return dstemp
+        Catch ex As Exception
+        End Try
+    End Function
+    Private Function clearlist(ByVal table As String, Optional ByVal condition As String = "") As Boolean
+        Dim cmd As New OleDbCommand()
+        Try
+            If (exlaccesscon1.State = ConnectionState.Closed) Then exlaccesscon1.Open()
+            Dim sqlout As String = "delete from [" & table & "]"
+            sqlout = sqlout & IIf(Len(condition) = 0, "", " where " & condition)
+            cmd.CommandText = sqlout
+            cmd.Connection = exlaccesscon1
+            cmd.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            Return False
+        Finally
+            cmd.Dispose()
+        End Try
+    End Function
+    Private Function updatedb(ByVal table As String, ByRef ds As DataTable)
+        Dim dt As New DataTable
+        Dim sql As String = "select * from [" & table & "]"
+        Dim arraycol() As String
+        Dim check As Boolean
+        Try
+            ReDim arraycol(ds.Columns.Count - 1)
+            For k As Integer = 0 To ds.Columns.Count - 1
+                arraycol(k) = ds.Columns(k).ColumnName
+            Next
+            ' The live table is emptied before it is read, so dt comes back with its schema and no
+            ' rows. Every row added below is therefore new and gets inserted.
+            clearlist(table, "")
+            Dim da As New OleDbDataAdapter(sql, exlaccesscon1)
+            da.Fill(dt)
+            ' The builder derives the insert command that da.Update needs from the select * query.
+            Dim cb As New System.Data.OleDb.OleDbCommandBuilder(da)
+
+            For i = 0 To UBound(arraycol, 1)
+                For j = 0 To dt.Columns.Count - 1
+                    If arraycol(i) = dt.Columns(j).ColumnName Then
+                        ' Rows are added only once, at the first shared column, with one blank row
+                        ' per backup row. For example, 5 backup rows give 5 live rows.
+                        If check = False Then
+                            For k = 0 To ds.Rows.Count - 1
+                                dt.Rows.Add()
+                            Next
+                            check = True
+                        End If
+
+                        For k = 0 To dt.Rows.Count - 1
+                            ' Values are read from the backup by column name and written to the
+                            ' live table by position j. Live columns with no backup counterpart
+                            ' stay DBNull.
+                            dt.Rows(k)(j) = ds.Rows(k)(arraycol(i))
+                        Next
+                    End If
+                Next
+            Next
+            da.Update(dt)
+            check = False
+        Catch ex As Exception
+
+        End Try
+    End Function
+End Class

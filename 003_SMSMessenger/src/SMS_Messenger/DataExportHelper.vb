@@ -1,0 +1,565 @@
+Imports System.Data.OleDb
+Imports System.Data.SqlClient
+
+
+Namespace SMS_Messenger
+Partial Public Class DataExportHelper
+
+    Dim msoutlk() As Object = New String() {"Full Name", "Address", "City", "State", "ZipCode", "Country", "Phone", "Mobile Number"}
+    Dim outlkexpr() As Object = New String() {"Name", "EMail Id", "Home Phone", "Mobile No", "HomeCity", "Office", "Company"}
+
+    Dim merge_array(,) As String
+
+    Public constr As String = get_cnstr("provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & GetAppPath() & "\\db\BLISS.mdb;Persist Security Info=True;Jet OLEDB:Database Password=YOUR_DATABASE_PASSWORD")
+    Public Connection As New OleDb.OleDbConnection(constr)
+    Public Function DFirst(ByVal Field As String, ByVal Table As String, Optional ByVal Condition As String = "") As Object
+        Dim ds As New DataSet
+        Dim myadp As OleDb.OleDbDataAdapter
+        Dim s As String
+        Dim myrs As Object
+        s = "Select " & Field & " from " & Table
+        s = s & IIf(Len(Condition) = 0, "", " where " & Condition)
+        Try
+            If Connection.State = ConnectionState.Closed Then
+                Connection.Open()
+            End If
+            myadp = New OleDb.OleDbDataAdapter((s), Connection)
+            myadp.Fill(ds, "rs")
+            If ds.Tables("rs").Rows.Count <> 0 Then
+                myrs = ds.Tables("rs").Rows(0).Item(0)
+            End If
+        Catch ex As Exception
+
+        End Try
+        Return myrs
+    End Function
+    Public Function DSecond(ByVal Field As String, ByVal Table As String, Optional ByVal Condition As String = "") As DataSet
+        Dim ds As New DataSet
+        Dim myadp As OleDb.OleDbDataAdapter
+        Dim s As String
+        Dim myrs As Object
+        s = "Select " & Field & " from " & Table
+        s = s & IIf(Len(Condition) = 0, "", " where " & Condition)
+        Try
+            If Connection.State = ConnectionState.Closed Then
+                Connection.Open()
+            End If
+            myadp = New OleDb.OleDbDataAdapter((s), Connection)
+            myadp.Fill(ds)
+            Return ds
+        Catch ex As Exception
+
+        End Try
+    End Function
+    Public Function DFourth(ByVal Field As String, ByVal Table As String, Optional ByVal Condition As String = "") As Boolean
+        Dim s As String
+        Dim cmd As New OleDb.OleDbCommand()
+        s = "Update " & Table & " set " & Field
+        s = s & IIf(Len(Condition) = 0, "", " where " & Condition)
+        Try
+            If Connection.State = ConnectionState.Closed Then
+                Connection.Open()
+            End If
+            cmd.CommandText = (s)
+            cmd.Connection = Connection
+            cmd.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            Return False
+        Finally
+            Connection.Close()
+        End Try
+    End Function
+    Public Function clearlist(ByVal table As String, ByVal condition As String) As Boolean
+        Dim cmd As New OleDbCommand
+        Try
+            If Connection.State = ConnectionState.Closed Then Connection.Open()
+            Dim SQL As String = "delete from " & table
+            SQL = SQL & IIf(Len(condition) = 0, "", " where " & condition)
+            cmd.CommandText = SQL
+            cmd.Connection = Connection
+            cmd.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            Return False
+        Finally
+            cmd.Dispose()
+            Connection.Close()
+        End Try
+    End Function
+    Public Function Insertrec(ByVal Field As String, ByVal Table As String, ByVal value As String, Optional ByVal Condition As String = "") As Boolean
+        Dim s As String
+        Dim cmd As New OleDb.OleDbCommand()
+        Try
+            If Connection.State = ConnectionState.Closed Then
+                Connection.Open()
+            End If
+            s = "insert into " & Table & " (" & Field & ") values(" & value & ")"
+            cmd.CommandText = s
+            cmd.Connection = Connection
+            cmd.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    Public Sub excelaccesscon(ByVal filepath As String, ByVal mode As String, Optional ByVal pwd As String = "")
+        Dim constr As String = ""
+
+
+
+        extn = GetFileExtension(filepath)
+        If mode = "Access" Then
+            If extn = ".accdb" Then
+                constr = "Provider=Microsoft.ACE.OLEDB.12.0" & ";"
+            Else
+                constr = "Provider=Microsoft.Jet.OLEDB.4.0" & ";"
+
+            End If
+
+        ElseIf mode = "Excel" Then
+            If extn = ".xlsx" Then
+                constr = "Provider=Microsoft.ACE.OLEDB.12.0" & ";"
+            Else
+                constr = "Provider=Microsoft.Jet.OLEDB.4.0" & ";"
+
+            End If
+
+        End If
+
+
+        Dim constring As String
+        constring = constr & "Data Source=" & filepath & ";"
+        If mode = "Excel" Then
+            constring = constring & "Extended Properties=" & IIf(extn = ".xlsx", "Excel 12.0;", "Excel 8.0;")
+
+            constring = constring & ""
+
+        ElseIf mode = "Access" Then
+            constring = constring & "Persist Security Info=False;Jet OLEDB:Database Password=" & pwd & ""
+
+        End If
+        constr = get_cnstr(constring)
+        exlaccesscon = New OleDb.OleDbConnection(constr)
+    End Sub
+
+    Public Function sqlservercon(ByVal server As String, ByVal uid As String, ByVal pwd As String, Optional ByVal dbname As String = "") As String
+        sqlconstring = "data source=" & server & ";"
+
+        If uid = "" And pwd = "" Then
+            sqlconstring = sqlconstring & " Integrated Security=true;"
+        Else
+            sqlconstring = sqlconstring & " user id=" & uid & ";pwd=" & pwd & ""
+
+        End If
+        If Not dbname = "" Then
+            sqlconstring = sqlconstring & "; Initial Catalog=" & dbname & ""
+
+        End If
+        Return sqlconstring
+
+    End Function
+    Public Function getsqldatabase(ByVal server As String, ByVal uid As String, ByVal pwd As String) As Array
+        Dim msdp As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
+        Dim dt As DataSet = New DataSet
+        Dim databasename() As String
+        Dim SQL As String
+        Dim i As Integer
+
+        SQL = "select * from Sys.Databases order by name asc"
+
+        Try
+
+            ReDim Preserve databasename(0)
+
+            sqlcon = New SqlClient.SqlConnection(sqlservercon(server, uid, pwd))
+            sqlcon.Open()
+
+            msdp.SelectCommand = New SqlClient.SqlCommand(SQL, sqlcon)
+            msdp.SelectCommand.ExecuteNonQuery()
+            msdp.Fill(dt)
+
+            If dt.Tables(0).Rows.Count > 0 Then
+                For i = 0 To dt.Tables(0).Rows.Count - 1
+                    databasename(i) = dt.Tables(0).Rows(i).Item(0)
+                    ReDim Preserve databasename(UBound(databasename) + 1)
+                Next
+                ReDim Preserve databasename(UBound(databasename) - 1)
+
+            End If
+            Return databasename
+
+
+        Catch ex As Exception
+            databasename(0) = "Login Failed"
+            Return databasename
+
+        Finally
+            sqlcon.Close()
+            dt.Dispose()
+            msdp.Dispose()
+
+        End Try
+    End Function
+    Public Function getsqltables(ByVal server As String, ByVal uid As String, ByVal pwd As String, ByVal dbname As String) As Array
+        Dim msdp As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
+        Dim dt As DataSet = New DataSet
+        Dim tablename() As String
+        Dim SQL As String
+        Dim i As Integer
+
+        SQL = "SELECT t1.name FROM sysobjects t1 INNER JOIN sysindexes t2 ON t1.id = t2.id WHERE(t2.indid <= 1) AND OBJECTPROPERTY(t1.id,'IsUserTable') = 1 order by t1.name asc"
+
+        Try
+
+            ReDim Preserve tablename(0)
+
+            sqlcon = New SqlClient.SqlConnection(sqlservercon(server, uid, pwd, dbname))
+            sqlcon.Open()
+
+            msdp.SelectCommand = New SqlClient.SqlCommand(SQL, sqlcon)
+            msdp.SelectCommand.ExecuteNonQuery()
+            msdp.Fill(dt)
+
+            If dt.Tables(0).Rows.Count > 0 Then
+                For i = 0 To dt.Tables(0).Rows.Count - 1
+                    tablename(i) = dt.Tables(0).Rows(i).Item(0)
+                    ReDim Preserve tablename(UBound(tablename) + 1)
+                Next
+                ReDim Preserve tablename(UBound(tablename) - 1)
+
+            End If
+            Return tablename
+
+
+        Catch ex As Exception
+            tablename(0) = "Exception"
+            Return tablename
+
+        Finally
+            sqlcon.Close()
+            dt.Dispose()
+            msdp.Dispose()
+
+        End Try
+
+
+
+    End Function
+    Public Function fillexcelcombo(ByVal filepath As String) As Array
+        Dim exceldt As New DataTable
+        Dim count As Integer = 0
+        Dim extractdt() As String
+        Try
+            excelaccesscon(filepath, "Excel")
+            exlaccesscon.Open()
+            exceldt = exlaccesscon.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
+            ReDim extractdt(exceldt.Rows.Count - 1)
+            For Each row As DataRow In exceldt.Rows
+                extractdt(count) = Replace(Replace(row("TABLE_NAME").ToString(), "$", ""), "'", "")
+                count = count + 1
+            Next
+
+            Return extractdt
+        Catch ex As Exception
+        Finally
+            exlaccesscon.Close()
+            exlaccesscon.Dispose()
+            exceldt.Dispose()
+
+        End Try
+
+    End Function
+    Public Function fillaccesscombo(ByVal filepath As String, Optional ByVal pwd As String = "") As Array
+        Dim dt As New DataTable
+        Dim count As Integer = 0
+        Dim j As Integer = 0
+        Dim cols(3) As String          '3 is for table here
+        Dim extradata() As String
+        Try
+            ReDim extradata(0)
+
+            excelaccesscon(filepath, "Access", pwd)
+            exlaccesscon.Open()
+            cols(3) = "Table"      '3 is for table here
+            dt = exlaccesscon.GetSchema("Tables", cols)
+            For count = 0 To dt.Rows.Count - 1 Step count + 1
+                extradata(count) = dt.Rows(count).Item(2).ToString
+                ReDim Preserve extradata(UBound(extradata) + 1)
+
+            Next
+            ReDim Preserve extradata(UBound(extradata) - 1)
+
+
+        Catch ex As Exception
+            extradata(0) = "Exception"
+
+        Finally
+            exlaccesscon.Close()
+            exlaccesscon.Dispose()
+            dt.Dispose()
+
+        End Try
+
+        Return extradata
+    End Function
+    Public Function fillaccesscombo1(ByVal filepath As String, Optional ByVal pwd As String = "") As DataSet
+        Dim dt As New DataTable
+        Dim count As Integer = 0
+        Dim countt As Integer = 0
+        Dim cols(3) As String          '3 is for table here
+
+        Dim extradata As New DataSet
+        Try
+
+            excelaccesscon(filepath, "Access", pwd)
+            exlaccesscon.Open()
+            dt = exlaccesscon.GetSchema("Tables")
+            If dt.Rows.Count > 0 Then
+                extradata.Tables.Add()
+                extradata.Tables(0).Columns.Add("Name")
+                extradata.Tables(0).Columns.Add("Type")
+
+                For count = 0 To dt.Rows.Count - 1 Step count + 1
+                    If dt.Rows(count)("TABLE_TYPE") = "TABLE" Or dt.Rows(count)("TABLE_TYPE") = "VIEW" Then
+                        extradata.Tables(0).Rows.Add()
+                        extradata.Tables(0).Rows(countt)("Name") = dt.Rows(count).Item(2).ToString
+                        extradata.Tables(0).Rows(countt)("Type") = dt.Rows(count).Item(3).ToString
+
+                        countt = countt + 1
+                    End If
+                Next
+
+                Return extradata
+            End If
+
+        Catch ex As Exception
+
+
+        Finally
+            exlaccesscon.Close()
+            exlaccesscon.Dispose()
+            dt.Dispose()
+        End Try
+
+    End Function
+    Public Function gettabledata(ByVal Field As String, ByVal Table As String, Optional ByVal Condition As String = "", Optional ByVal mode As String = "", Optional ByVal pwd As String = "") As DataSet
+
+        Dim ds As New DataSet
+        Dim myadp As OleDb.OleDbDataAdapter
+        Dim s As String
+        Dim myrs As Object
+        s = "Select " & Field & " from " & Table
+        s = s & IIf(Len(Condition) = 0, "", " where " & Condition)
+        Try
+            If Not exlaccesscon.State = ConnectionState.Open Then
+                excelaccesscon(path, IIf(mode = "Excel", "Excel", "Access"), pwd)
+                exlaccesscon.Open()
+            End If
+
+            myadp = New OleDb.OleDbDataAdapter((s), exlaccesscon)
+            myadp.Fill(ds)
+
+
+        Catch ex As Exception
+
+        Finally
+            exlaccesscon.Close()
+        End Try
+        Return ds
+
+    End Function
+    Public Function getquerydata(ByVal qname As String, Optional ByVal mode As String = "", Optional ByVal pwd As String = "") As DataSet
+        Dim cmd As New OleDb.OleDbCommand
+        Dim msdp As OleDb.OleDbDataAdapter
+        Dim ds As New DataSet
+
+        Try
+
+            If Not exlaccesscon.State = ConnectionState.Open Then
+                excelaccesscon(path, IIf(mode = "Excel", "Excel", "Access"), pwd)
+                exlaccesscon.Open()
+            End If
+            cmd.CommandType = CommandType.StoredProcedure
+            cmd.CommandText = qname
+            cmd.Connection = exlaccesscon
+
+
+            msdp = New OleDb.OleDbDataAdapter(cmd)
+
+            msdp.Fill(ds)
+
+
+            Return ds
+
+        Catch ex As Exception
+
+        Finally
+            exlaccesscon.Close()
+
+
+        End Try
+
+    End Function
+
+
+    Public Function getmsoutlookdata() As Array
+    End Function
+    Public Function getexcelcol(ByVal ds As DataSet) As Array
+        Dim i As Integer
+        Dim collist(ds.Tables(0).Columns.Count - 1, 1) As String
+        For i = 0 To ds.Tables(0).Columns.Count - 1
+            collist(i, 0) = ds.Tables(0).Columns.Item(i).ColumnName
+            If ds.Tables(0).Columns.Item(i).DataType.Name = "Double" Or ds.Tables(0).Columns.Item(i).DataType.Name = "Integer" Or ds.Tables(0).Columns.Item(i).DataType.Name = "long" Or ds.Tables(0).Columns.Item(i).DataType.Name = "Number" Or ds.Tables(0).Columns.Item(i).DataType.Name = "Int32" Then
+                collist(i, 1) = "Numeric"
+            ElseIf ds.Tables(0).Columns.Item(i).DataType.Name = "Decimal" Then
+                collist(i, 1) = "Currency"
+            ElseIf ds.Tables(0).Columns.Item(i).DataType.Name = "DateTime" Then
+                collist(i, 1) = "Date/Time"
+
+            ElseIf ds.Tables(0).Columns.Item(i).DataType.Name = "String" Then
+                collist(i, 1) = "Text"
+            End If
+
+        Next
+        Return collist
+    End Function
+
+    Public Function getfieldecelcol(ByVal ds As DataSet) As Array
+        Dim i As Integer
+        Dim collist(ds.Tables(0).Columns.Count - 1, 1) As String
+        For i = 0 To ds.Tables(0).Columns.Count - 1
+            collist(i, 0) = ds.Tables(0).Columns.Item(i).ColumnName
+            If collist(i, 0) = "DESIG_CD" Then
+                collist(i, 0) = "Designation"
+            ElseIf collist(i, 0) = "plan" Then
+                collist(i, 0) = "Plan"
+            ElseIf collist(i, 0) = "term" Then
+                collist(i, 0) = "Term"
+            ElseIf collist(i, 0) = "policy_no" Then
+                collist(i, 0) = "Policy no."
+            ElseIf collist(i, 0) = "name" Then
+                collist(i, 0) = "Client Name"
+            ElseIf collist(i, 0) = "NEXTPREM" Then
+                collist(i, 0) = "F.U.P. Date"
+            ElseIf collist(i, 0) = "premium" Then
+                collist(i, 0) = "Premium"
+            ElseIf collist(i, 0) = "payment" Then
+                collist(i, 0) = "Mode"
+            ElseIf collist(i, 0) = "sum" Then
+                collist(i, 0) = "Sum Assured"
+            ElseIf collist(i, 0) = "matdt" Then
+                collist(i, 0) = "Maturity Date"
+            ElseIf collist(i, 0) = "matamt" Then
+                collist(i, 0) = "Maturity Amount"
+            ElseIf collist(i, 0) = "MATAMT" Then
+                collist(i, 0) = "Maturity Amount"
+            ElseIf collist(i, 0) = "DOM" Then
+                collist(i, 0) = "Maturity Date"
+            ElseIf collist(i, 0) = "I_TYPE" Then
+                collist(i, 0) = "Investment Type"
+            ElseIf collist(i, 0) = "FDNO" Then
+                collist(i, 0) = "Number"
+            ElseIf collist(i, 0) = "COMPNAME" Then
+                collist(i, 0) = "Company Name"
+            ElseIf collist(i, 0) = "NAME" Then
+                collist(i, 0) = "Agent Name"
+            ElseIf collist(i, 0) = "AGENCY_CD" Then
+                collist(i, 0) = "Agency Code"
+            ElseIf collist(i, 0) = "REN_DT" Then
+                collist(i, 0) = "Renewal Date"
+            ElseIf collist(i, 0) = "duedate" Then
+                collist(i, 0) = "Due Date"
+            End If
+        Next
+        Return collist
+    End Function
+
+    Public Function getrevfieldecelcol(ByVal DD As String) As String
+        Dim mystr As String
+        If DD = "Plan" Then
+            mystr = "plan"
+        ElseIf DD = "Term" Then
+            mystr = "term"
+        ElseIf DD = "Policy no." Then
+            mystr = "policy_no"
+        ElseIf DD = "No. of policy" Then
+            mystr = "No of Policy"
+        ElseIf DD = "Client Name" Then
+            If CDbl(templateid_val) = 8 Then
+                mystr = "NAME"
+            Else
+
+                mystr = "name"
+            End If
+
+        ElseIf DD = "F.U.P. Date" Then
+            mystr = "NEXTPREM"
+        ElseIf DD = "Premium" Then
+            mystr = "premium"
+        ElseIf DD = "Total Premium" Then
+            mystr = "premiumm"
+        ElseIf DD = "GroupSum" Then
+            mystr = "summ"
+        ElseIf DD = "Mode" Then
+            mystr = "payment"
+        ElseIf DD = "Sum Assured" Then
+            mystr = "sum"
+        ElseIf DD = "Investment Type" Then
+            mystr = "I_TYPE"
+        ElseIf DD = "Number" Then
+            mystr = "FDNO"
+        ElseIf DD = "Company Name" Then
+            mystr = "COMPNAME"
+        ElseIf DD = "Maturity Amount" Then
+
+            If CDbl(templateid_val) = 8 Then
+                mystr = "MATAMT"
+            Else
+
+                mystr = "matamt"
+            End If
+        ElseIf DD = "Maturity Date" Then
+            If CDbl(templateid_val) = 8 Then
+                mystr = "DOM"
+            Else
+
+                mystr = "matdt"
+            End If
+
+
+        ElseIf DD = "Agent Name" Then
+            mystr = "NAME"
+        ElseIf DD = "Agency Code" Then
+            mystr = "AGENCY_CD"
+        ElseIf DD = "Renewal Date" Then
+            mystr = "REN_DT"
+        ElseIf DD = "Due Date" Then
+            mystr = "duedate"
+        ElseIf DD = "Date of Deposit" Then
+
+            If CDbl(templateid_val) = 34 Then
+                mystr = "DTOFPAY"
+
+            End If
+
+        ElseIf DD = "Late Fee" Then
+
+            If CDbl(templateid_val) = 2 Or CDbl(templateid_val) = 5 Or CDbl(templateid_val) = 36 Or CDbl(templateid_val) = 37 Then
+                mystr = "LateFee"
+            End If
+        ElseIf DD = "Valid Upto" Then
+
+            If CDbl(templateid_val) = 2 Or CDbl(templateid_val) = 5 Or CDbl(templateid_val) = 36 Or CDbl(templateid_val) = 37 Then
+                mystr = "ValidUpto"
+            End If
+
+
+        Else
+            mystr = DD
+        End If
+        Return mystr
+    End Function
+
+End Class
+End Namespace

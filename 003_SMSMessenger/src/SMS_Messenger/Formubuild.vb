@@ -1,0 +1,671 @@
+Namespace SMS_Messenger
+Public Class Formubuild
+    ''' <summary>
+    ''' i holds the computed date. p holds the day, month or year number for the other fields.
+    ''' </summary>
+    Dim i As DateTime
+    Dim p As Integer
+    ''' <summary>
+    ''' Writes to frm1 reach only this instance, created with the dialog. The query form shown
+    ''' inside frmmain.pnp2 is updated only by setvalue and setvalue1.
+    ''' </summary>
+    Private frm1 As New frmaddquery
+
+    Private Sub Formubuild_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            ' Index 2 is "None", so the dialog opens with no offset.
+            CmbOp.SelectedIndex = 2
+            ' With DateCode = 1 only "System Date" remains. Each RemoveAt(1) shifts the next item
+            ' up, so three calls drop Day, Month and Year. Otherwise, removing index 0 leaves Day,
+            ' Month and Year.
+            If DateCode = 1 Then
+                CmbField.Items.RemoveAt(1)
+                CmbField.Items.RemoveAt(1)
+                CmbField.Items.RemoveAt(1)
+            Else
+                CmbField.Items.RemoveAt(0)
+
+            End If
+
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Dispose closes the dialog without calling setvalue or setvalue1, so the query form keeps its
+    ''' earlier values.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Me.Dispose()
+    End Sub
+    ''' <summary>
+    ''' Computes the chosen value, writes the token and value into the query form through setvalue
+    ''' and setvalue1, then closes. Every field branch sets SharedValue, which setvalue1 reads.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
+        ' With nothing selected, SelectedItem is Nothing, which VB's string comparison treats as
+        ' equal to "", so this catches a missing choice.
+        If CmbField.SelectedItem = "" Then
+            MessageBox.Show("Please Select Valid Field", "SMS Messanger", MessageBoxButtons.OK)
+            Exit Sub
+
+        End If
+        If CmbField.SelectedItem = "System Date" Then
+            ' CmbOp also accepts typed text. Anything other than "+" or "-" falls through to the
+            ' Else branch and behaves like "None".
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    i = Date.Today
+                    ' CStr of a midnight Date shows only the date, while i.ToString on the next
+                    ' line also carries the time. ResultText and SharedValue therefore differ in
+                    ' form.
+                    ResultText.Text = i
+                    SharedValue = i.ToString
+
+                Else
+                    ' ValText.Text is converted to Double implicitly. The KeyPress filter keeps it
+                    ' to digits, and the sign comes from CmbOp. An offset that moves the date
+                    ' outside DateTime's range makes AddDays throw, and the exception leaves this
+                    ' handler before setvalue runs.
+                    i = Date.Today.AddDays(ValText.Text)
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
+                    frm1.TextBox1.Text = i
+                    SharedValue = i.ToString
+
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    i = Date.Today
+                    ResultText.Text = i
+                    SharedValue = i.ToString
+                Else
+                    ' Unary minus converts the text to a number first, so "5" gives AddDays(-5).
+                    i = Date.Today.AddDays(-ValText.Text)
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
+                    frm1.TextBox1.Text = i
+                    SharedValue = i.ToString
+                End If
+
+            Else
+                ' With "None" there is no offset and the value is today's date.
+                i = DateTime.Today()
+                ResultText.Text = i
+                frm1.Txtread.Text = "<<SysDate>>"
+                frm1.TextBox1.Text = i
+                SharedValue = i
+            End If
+        ElseIf CmbField.SelectedItem = "System Day" Then
+            If CmbOp.SelectedItem = "+" Then
+                ' An empty ValText means no offset, so the value is today's day.
+                If ValText.Text = "" Then
+                    i = Date.Today.Date
+                    ' Day.ToString is converted back to Integer on assignment to p.
+                    p = (i.Day.ToString)
+                    SharedValue = p
+                Else
+                    i = Date.Today.Date()
+                    ' Only the day of the month is kept: on the 30th of a 31-day month, +5 days
+                    ' gives 4.
+                    i = i.AddDays(ValText.Text)
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
+                    frm1.TextBox1.Text = p
+                    SharedValue = p
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    i = Date.Today.Date
+                    p = (i.Day.ToString)
+                    SharedValue = p
+                Else
+                    i = Date.Today.Date()
+                    i = i.AddDays(-ValText.Text)
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
+                    frm1.TextBox1.Text = p
+                    SharedValue = p
+                End If
+
+            Else
+                i = Date.Today.Date()
+                p = (i.Day.ToString)
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysDay>>"
+                frm1.TextBox1.Text = p
+                SharedValue = p
+            End If
+
+        ElseIf CmbField.SelectedItem = "System Month" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Month
+                    ResultText.Text = p
+                    SharedValue = p
+                Else
+                    i = Date.Today()
+                    ' AddMonths takes an Integer, so the text is converted. Only the month is
+                    ' kept, e.g. November +3 gives 2. The day is clamped to the target month's
+                    ' length, which does not change the month.
+                    i = i.AddMonths(ValText.Text)
+                    p = (i.Month.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
+                    frm1.TextBox1.Text = p
+                    SharedValue = p
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    p = Date.Today.Month
+                    ResultText.Text = p
+                    SharedValue = p
+                Else
+                    i = Date.Today()
+                    i = i.AddMonths(-ValText.Text)
+                    p = (i.Month.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
+                    frm1.TextBox1.Text = p
+                    SharedValue = p
+                End If
+
+            Else
+                p = Date.Today.Month
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysMonth>>"
+                frm1.TextBox1.Text = p
+                SharedValue = p
+            End If
+        ElseIf CmbField.SelectedItem = "System Year" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Year
+                    ResultText.Text = p
+                    SharedValue = p
+                Else
+                    i = Date.Today()
+                    ' From 29 February, AddYears lands on 28 February in a common year. The year
+                    ' read here is unaffected.
+                    i = i.AddYears(ValText.Text)
+                    p = (i.Year.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
+                    frm1.TextBox1.Text = p
+                    SharedValue = p
+                End If
+            ElseIf CmbOp.SelectedItem = "-" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Year
+                    ResultText.Text = p
+                    SharedValue = p
+                Else
+                    i = Date.Today()
+                    i = i.AddYears(-ValText.Text)
+                    p = (i.Year.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
+                    frm1.TextBox1.Text = p
+                    SharedValue = p
+                End If
+            Else
+                p = Date.Today.Year
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysYear>>"
+                frm1.TextBox1.Text = p
+                SharedValue = p
+            End If
+
+
+        End If
+        ' Both calls run before Close because setvalue reads this dialog's CmbField, CmbOp and
+        ' ValText to rebuild the token.
+        setvalue()
+        setvalue1()
+
+        Me.Close()
+
+    End Sub
+    ''' <summary>
+    ''' Finds every control named "frmaddquery" in frmmain.pnp2 and rewrites its Txtread from
+    ''' scratch with the placeholder token, e.g. "&lt;&lt;SysDate&gt;&gt;+5". This token is composed
+    ''' separately from the one set on frm1, so changing a token means changing it in both places.
+    ''' </summary>
+    Private Sub setvalue()
+        Try
+            For Each ctrl As Control In frmmain.pnp2.Controls
+                If ctrl.Name = "frmaddquery" Then
+                    For Each ctr As Control In ctrl.Controls
+                        If ctr.Name = "Txtread" Then
+                            ' The type test is exact, so a control derived from TextBox with this
+                            ' name is skipped.
+                            If ctr.GetType Is GetType(System.Windows.Forms.TextBox) Then
+                                Dim txt As TextBox = CType(ctr, System.Windows.Forms.TextBox)
+                                txt.Text = ""
+                                If CmbField.SelectedItem = "System Date" Then
+                                    If CmbOp.SelectedItem = "+" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysDate>>"
+                                        Else
+                                            txt.Text = "<<SysDate>>" & "+" & ValText.Text
+                                        End If
+                                    ElseIf CmbOp.SelectedItem = "-" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysDate>>"
+                                        Else
+                                            txt.Text = "<<SysDate>>" & "-" & ValText.Text
+                                        End If
+                                    Else
+                                        txt.Text = "<<SysDate>>"
+
+                                    End If
+                                ElseIf CmbField.SelectedItem = "System Day" Then
+
+                                    If CmbOp.SelectedItem = "-" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysDate>>"
+                                        Else
+                                            txt.Text = "<<SysDay>>" & "-" & ValText.Text
+                                        End If
+                                    ElseIf CmbOp.SelectedItem = "+" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysDate>>"
+                                        Else
+                                            txt.Text = "<<SysDay>>" & "+" & ValText.Text
+                                        End If
+                                    Else
+                                        txt.Text = "<<SysDate>>"
+
+                                    End If
+
+                                ElseIf CmbField.SelectedItem = "System Month" Then
+
+                                    If CmbOp.SelectedItem = "-" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysMonth>>"
+                                        Else
+                                            txt.Text = "<<SysMon>>" & "-" & ValText.Text
+                                        End If
+                                    ElseIf CmbOp.SelectedItem = "+" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysMonth>>"
+                                        Else
+                                            txt.Text = "<<SysMon>>" & "+" & ValText.Text
+                                        End If
+                                    Else
+                                        txt.Text = "<<SysMonth>>"
+
+                                    End If
+                                Else
+                                    If CmbOp.SelectedItem = "-" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysYear>>"
+                                        Else
+                                            txt.Text = "<<SysYear>>" & "-" & ValText.Text
+                                        End If
+                                    ElseIf CmbOp.SelectedItem = "+" Then
+                                        If ValText.Text = "" Then
+                                            txt.Text = "<<SysYear>>"
+                                        Else
+                                            txt.Text = "<<SysYear>>" & "+" & ValText.Text
+                                        End If
+                                    Else
+                                        txt.Text = "<<SysYear>>"
+                                    End If
+                                End If
+
+                                ' This leaves only the inner loop after the first Txtread. The
+                                ' outer loop still visits any further frmaddquery in the panel.
+                                Exit For
+                            End If
+                        End If
+                    Next
+                End If
+            Next
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ValText.KeyPress
+        ' Keys that IsNumeric rejects, other than Backspace, are replaced so they do not reach
+        ' ValText. The offset text is converted elsewhere in this class without a format check.
+        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = vbBack Then
+            e.KeyChar = ""
+            Exit Sub
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes the preview when ResultText is clicked. It leaves SharedValue untouched, and OK
+    ''' recomputes everything, so this has no effect on what is passed back.
+    ''' </summary>
+    Private Sub ResultText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResultText.Click
+
+        If CmbField.SelectedItem = "" Then
+            MessageBox.Show("Please Select Valid Field", "SMS Messanger", MessageBoxButtons.OK)
+            Exit Sub
+
+        End If
+        If CmbField.SelectedItem = "System Date" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    i = Date.Today
+                    ResultText.Text = i
+
+                Else
+                    i = Date.Today.AddDays(ValText.Text)
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
+
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    i = Date.Today
+                    ResultText.Text = i
+                Else
+                    i = Date.Today.AddDays(-ValText.Text)
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
+                End If
+
+            Else
+                i = DateTime.Today()
+                ResultText.Text = i
+                frm1.Txtread.Text = "<<SysDate>>"
+            End If
+        ElseIf CmbField.SelectedItem = "System Day" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    i = Date.Today.Date
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                Else
+                    i = Date.Today.Date()
+                    i = i.AddDays(ValText.Text)
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    i = Date.Today.Date
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                Else
+                    i = Date.Today.Date()
+                    i = i.AddDays(-ValText.Text)
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
+                End If
+
+            Else
+                i = Date.Today.Date()
+                p = (i.Day.ToString)
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysDay>>"
+            End If
+
+        ElseIf CmbField.SelectedItem = "System Month" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Month
+                    ResultText.Text = p
+                Else
+                    i = Date.Today()
+                    i = i.AddMonths(ValText.Text)
+                    p = (i.Month.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    p = Date.Today.Month
+                    ResultText.Text = p
+                Else
+                    i = Date.Today()
+                    i = i.AddMonths(-ValText.Text)
+                    p = (i.Month.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
+                End If
+
+            Else
+                p = Date.Today.Month
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysMonth>>"
+            End If
+        ElseIf CmbField.SelectedItem = "System Year" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Year
+                    ResultText.Text = p
+                Else
+                    i = Date.Today()
+                    i = i.AddYears(ValText.Text)
+                    p = (i.Year.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
+                End If
+            ElseIf CmbOp.SelectedItem = "-" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Year
+                    ResultText.Text = p
+                Else
+                    i = Date.Today()
+                    i = i.AddYears(-ValText.Text)
+                    p = (i.Year.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
+                End If
+            Else
+                p = Date.Today.Year
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysYear>>"
+            End If
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The same filter applies to ResultText, so separators such as "/" cannot be typed there. Its
+    ''' date text is written only by code.
+    ''' </summary>
+    Private Sub ResultText_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ResultText.KeyPress
+        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = vbBack Then
+            e.KeyChar = ""
+            Exit Sub
+        End If
+    End Sub
+
+    Private Sub ResultText_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResultText.LostFocus
+
+    End Sub
+
+    Private Sub ComboBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbField.LostFocus
+
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes the preview each time focus leaves ValText, e.g. on tabbing away or clicking OK.
+    ''' It uses the same branches as the OK handler but does not set SharedValue.
+    ''' </summary>
+    Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ValText.LostFocus
+        If CmbField.SelectedItem = "" Then
+            MessageBox.Show("Please Select Valid Field", "SMS Messanger", MessageBoxButtons.OK)
+            Exit Sub
+
+        End If
+        If CmbField.SelectedItem = "System Date" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    i = DateTime.Today()
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>"
+                Else
+                    i = Date.Today.AddDays(ValText.Text)
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    i = DateTime.Today()
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>"
+                Else
+                    i = Date.Today.AddDays(-ValText.Text)
+                    ResultText.Text = i
+                    frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
+                End If
+
+            Else
+                i = DateTime.Today()
+                ResultText.Text = i
+                frm1.Txtread.Text = "<<SysDate>>"
+            End If
+        ElseIf CmbField.SelectedItem = "System Day" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    i = Date.Today.Date()
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>"
+                Else
+                    i = Date.Today.Date()
+                    i = i.AddDays(ValText.Text)
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
+                End If
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+
+                If ValText.Text = "" Then
+                    i = Date.Today.Date()
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>"
+                Else
+                    i = Date.Today.Date()
+                    i = i.AddDays(-ValText.Text)
+                    p = (i.Day.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
+                End If
+
+            Else
+                i = Date.Today.Date()
+                p = (i.Day.ToString)
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysDay>>"
+            End If
+
+        ElseIf CmbField.SelectedItem = "System Month" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Month
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>"
+                Else
+                    i = Date.Today()
+                    i = i.AddMonths(ValText.Text)
+                    p = (i.Month.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
+                End If
+            ElseIf CmbOp.SelectedItem = "-" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Month
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>"
+                Else
+                    i = Date.Today()
+                    i = i.AddMonths(-ValText.Text)
+                    p = (i.Month.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
+                End If
+            Else
+                p = Date.Today.Month
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysMonth>>"
+            End If
+        ElseIf CmbField.SelectedItem = "System Year" Then
+            If CmbOp.SelectedItem = "+" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Year
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>"
+                Else
+                    i = Date.Today()
+                    i = i.AddYears(ValText.Text)
+                    p = (i.Year.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
+                End If
+
+
+            ElseIf CmbOp.SelectedItem = "-" Then
+                If ValText.Text = "" Then
+                    p = Date.Today.Year
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>"
+                Else
+                    i = Date.Today()
+                    i = i.AddYears(-ValText.Text)
+                    p = (i.Year.ToString)
+                    ResultText.Text = p
+                    frm1.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
+                End If
+            Else
+                p = Date.Today.Year
+                ResultText.Text = p
+                frm1.Txtread.Text = "<<SysYear>>"
+            End If
+
+        End If
+    End Sub
+    ''' <summary>
+    ''' Copies SharedValue, computed in the OK handler, into TextBox1 of every frmaddquery in
+    ''' frmmain.pnp2. It must run after the OK branches have set SharedValue.
+    ''' </summary>
+    Private Sub setvalue1()
+        Try
+            For Each ctrl As Control In frmmain.pnp2.Controls
+                If ctrl.Name = "frmaddquery" Then
+                    For Each ctr As Control In ctrl.Controls
+                        If ctr.Name = "TextBox1" Then
+                            If ctr.GetType Is GetType(System.Windows.Forms.TextBox) Then
+                                Dim txt As TextBox = CType(ctr, System.Windows.Forms.TextBox)
+                                txt.Text = SharedValue
+
+                            End If
+                        End If
+                    Next
+                End If
+            Next
+        Catch ex As Exception
+
+        End Try
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,648 @@
+using System;
+using System.IO;
+using System.Windows.Forms;
+using System.Data;
+using System.Data.Odbc;
+
+namespace zennora
+{
+    class MyDesign
+    {
+        public void dataGridfnContacts(DataGrid dg, String file)
+        {
+            try
+            {
+                if (File.Exists(file))
+                {
+                    DataTable prodTable = new DataTable("Contacts");
+
+                    ///// data grid
+                    prodTable.Columns.Add("Select", typeof(bool));
+                    prodTable.Columns.Add("Group", typeof(String));
+                    prodTable.Columns.Add("Name", typeof(String));
+                    prodTable.Columns.Add("Mobile No.", typeof(String));
+                    prodTable.Columns.Add("Work Phone", typeof(String));
+                    prodTable.Columns.Add("Email ID", typeof(String));
+
+                    DataRow newRow = prodTable.NewRow();
+                    newRow["Select"] = "False";
+                    newRow["Group"] = "Select All";
+                    prodTable.Rows.Add(newRow);
+
+
+                    Int32 read;
+                    String all = null;
+                    StreamReader reader = new StreamReader(file);
+                    read = 0;
+
+                    while (read != -1)
+                    {
+                        if (read == 13)
+                        {
+                            all=all;
+                        }
+                        else
+                        {
+                            all = all + Convert.ToChar(read);
+                        }
+                        read = reader.Read();
+                    }
+                   
+                    if (all != "\0")
+                    {
+                        all = all.Replace("\0", "");
+
+                        String[] I;
+                        I = all.Split('\n');
+
+                        Int32 length = 0;
+                        length = I.Length;
+
+                        String k;
+                        for (Int32 i = 0; i < length - 1; i++)
+                        {
+                            String[] J;
+                            J = I[i].Split('&');
+
+                            newRow = prodTable.NewRow();
+                            if (J[0].ToString() != "")
+                            {
+                                String z;
+                                z = J[0].ToString().Trim();
+                                z = z.Substring(1, z.Length - 1);
+
+                                newRow["Select"] = "False";
+                                newRow["Group"] = J[0].ToString().Trim();
+                                newRow["Name"] = J[1].ToString().Trim();
+                                newRow["Mobile No."] = J[2].ToString();
+                                newRow["Work Phone"] = J[3].ToString();
+                                newRow["Email ID"] = J[4].ToString();
+                                prodTable.Rows.Add(newRow);
+                            }
+
+                        }
+                        k = length.ToString();
+                    }
+                    dg.DataSource = prodTable;
+                    reader.Close();
+                }
+            }
+            catch (Exception err)
+            {
+                MessageBox.Show(err.Message +" ,Check your internet Connection", "SMSv3", MessageBoxButtons.OK, MessageBoxIcon.Error);
+            }
+        }
+
+
+        public void datagridstyle(DataGrid dg)
+        {
+            DataGridTableStyle myGridTableStyle = new DataGridTableStyle();
+            myGridTableStyle.MappingName = "Contacts";
+
+
+            DataGridBoolColumn dbCol = new DataGridBoolColumn();
+            dbCol.MappingName = "Select";
+            dbCol.HeaderText = "";
+            dbCol.ReadOnly = false;
+            dbCol.Width = 30;
+            dbCol.AllowNull = false;
+            myGridTableStyle.GridColumnStyles.Add(dbCol);
+         
+            DataGridTextBoxColumn pack = new DataGridTextBoxColumn();
+            pack.MappingName = "Group";
+            pack.HeaderText = "Group";
+            pack.Width = 75;
+            pack.ReadOnly = true;
+            pack.NullText = "";
+            myGridTableStyle.GridColumnStyles.Add(pack);
+            dg.TableStyles.Add(myGridTableStyle);
+
+
+            pack = new DataGridTextBoxColumn();
+            pack.MappingName = "Name";
+            pack.HeaderText = "Name";
+            pack.Width = 100;
+            pack.ReadOnly = true;
+            pack.NullText = "";
+            myGridTableStyle.GridColumnStyles.Add(pack);
+            dg.TableStyles.Add(myGridTableStyle);
+
+            pack = new DataGridTextBoxColumn();
+            pack.MappingName = "Mobile No.";
+            pack.HeaderText = "Mobile No.";
+            pack.Width = 80;
+            pack.ReadOnly = true;
+            pack.NullText = "";
+            myGridTableStyle.GridColumnStyles.Add(pack);
+            dg.TableStyles.Add(myGridTableStyle);
+       
+            pack = new DataGridTextBoxColumn();
+            pack.MappingName = "Work Phone";
+            pack.HeaderText = "Work Phone";
+            pack.Width = 80;
+            pack.NullText = "";
+            pack.ReadOnly = true;
+            myGridTableStyle.GridColumnStyles.Add(pack);
+            dg.TableStyles.Add(myGridTableStyle);
+       
+            pack = new DataGridTextBoxColumn();
+            pack.MappingName = "Email ID";
+            pack.HeaderText = "Email ID";
+            pack.Width = 200;
+            pack.NullText = "";
+            pack.ReadOnly = true;
+            myGridTableStyle.GridColumnStyles.Add(pack);
+            dg.TableStyles.Add(myGridTableStyle);
+            
+        }
+
+        public void datagridstyleHistory(DataGrid dg)
+        {
+           
+            DataGridTableStyle myGridTableStyle = new DataGridTableStyle();
+            myGridTableStyle.MappingName = "history";
+
+            DataGridBoolColumn dbCol = new DataGridBoolColumn();
+            dbCol.MappingName = "Select";
+            dbCol.HeaderText = "";
+            dbCol.ReadOnly = false;
+            dbCol.Width = 30;
+            dbCol.AllowNull = false;
+            myGridTableStyle.GridColumnStyles.Add(dbCol);
+
+            DataGridTextBoxColumn x = new DataGridTextBoxColumn();
+            x.MappingName = "Date";
+            x.HeaderText = "Date";
+            x.Width = 75;
+            x.ReadOnly = true;
+            x.NullText = "";
+            myGridTableStyle.GridColumnStyles.Add(x);
+            dg.TableStyles.Add(myGridTableStyle);
+
+            x = new DataGridTextBoxColumn();
+            x.MappingName = "Time";
+            x.HeaderText = "Time";
+            x.Width = 50;
+            x.ReadOnly = true;
+            x.NullText = "";
+            myGridTableStyle.GridColumnStyles.Add(x);
+            dg.TableStyles.Add(myGridTableStyle);
+
+            //SMS Log
+            x = new DataGridTextBoxColumn();
+            x.MappingName = "Recipient";
+            x.HeaderText = "Recipient";
+            x.Width = 80;
+            x.ReadOnly = true;
+            x.NullText = "";
+            myGridTableStyle.GridColumnStyles.Add(x);
+            dg.TableStyles.Add(myGridTableStyle);
+
+            x = new DataGridTextBoxColumn();
+            x.MappingName = "Sender ID";
+            x.HeaderText = "Sender ID";
+            x.Width = 80;
+            x.NullText = "";
+            x.ReadOnly = true;
+            myGridTableStyle.GridColumnStyles.Add(x);
+            dg.TableStyles.Add(myGridTableStyle);
+
+            x = new DataGridTextBoxColumn();
+            x.MappingName = "Message Content";
+            x.HeaderText = "Message Content";
+            x.Width = 250;
+            x.NullText = "";
+            x.ReadOnly = true;
+            myGridTableStyle.GridColumnStyles.Add(x);
+            dg.TableStyles.Add(myGridTableStyle);
+            
+        }
+
+        public void setstatus(DataGrid dataGrid1)
+        {
+          
+            String c = dataGrid1.VisibleRowCount.ToString();
+          
+            Int32  z = Convert.ToInt32(dataGrid1.CurrentRowIndex.ToString());
+            
+            String check = null;
+            Boolean ch1 = true;
+            Boolean ch2 = true;
+            Boolean ch3 = false;
+         
+            Int32 iCol = dataGrid1.CurrentCell.ColumnNumber;
+            Int32 col0 = 0;           
+            Object s=dataGrid1[dataGrid1.CurrentRowIndex, col0];
+            Int32 i1;
+
+            if (z == 0 && iCol == 0)
+            {
+                check = dataGrid1[0, 0].ToString();
+
+                if (check.ToString() == "True")
+                {
+                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    {
+                        dataGrid1.CurrentCell = new DataGridCell(i1, col0);
+                        dataGrid1[i1, 0] = ch2;
+                    }
+                }
+                else if (check.ToString() == "False")
+                {
+                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    {
+                        dataGrid1.CurrentRowIndex = i1;
+                        dataGrid1[i1, 0] = ch3;
+                    }
+                }
+                else
+                {
+                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    {
+                        dataGrid1.CurrentRowIndex = i1;
+                        dataGrid1[i1, 0] = ch3;
+                    }
+                }
+            }
+        }
+
+
+        public void dataGridHistory(DataGrid dg, String file)
+        {
+            try
+            {
+                if (File.Exists(file))
+                {
+                    DataTable prodTable = new DataTable("history");
+
+                    prodTable.Columns.Add("Select", typeof(bool));
+                    prodTable.Columns.Add("Date", typeof(String));
+                    prodTable.Columns.Add("Time", typeof(String));
+                    prodTable.Columns.Add("Recipient", typeof(String));
+                    prodTable.Columns.Add("Sender ID", typeof(String));
+                    prodTable.Columns.Add("Message Content", typeof(String));
+
+                    DataRow newRow = prodTable.NewRow();
+                    newRow["Select"] = "False";
+                    newRow["Date"] = "Select All";
+                    prodTable.Rows.Add(newRow);
+
+
+                    Int32 read;
+                    String all = null;
+                    StreamReader reader = new StreamReader(file);
+                    read = 0;
+
+                  
+                    while (read != -1)
+                    {
+                        if (read == 13)
+                        {
+                            all = all;
+                        }
+                        else
+                        {
+                            all = all + Convert.ToChar(read);
+                        }
+
+                        read = reader.Read();
+                    }
+
+                    if (all != "\0")
+                    {
+                        String[] I;
+                        I = all.Split('\n');
+
+                        Int32 length = 0;
+                        length = I.Length;
+
+
+                        Int32 count = 0;
+                       
+                        for (Int32 i = 0; i < length - 1; i++)
+                        {
+                           
+                            String[] J;
+                            J = I[i].Split('&');
+
+                            newRow = prodTable.NewRow();
+
+                            if (J[0].ToString() != "")
+                            {
+                                count++;
+                                newRow["Select"] = "False";
+
+
+                                String z;
+
+                                z = J[0].ToString();
+                                if (count == 1)
+                                {
+                                    z = z.Substring(1, z.Length - 1);
+
+                                }
+                             
+                                newRow["Date"] = z.ToString();
+                                newRow["Time"] = J[1].ToString();
+                                newRow["Recipient"] = J[2].ToString();
+                                newRow["Sender ID"] = J[3].ToString();
+                                newRow["Message Content"] = J[4].ToString();
+                                prodTable.Rows.Add(newRow);
+
+                            }
+
+
+                        }
+                
+                    
+                    }
+                    dg.DataSource = prodTable;
+                    reader.Close();
+
+
+                }
+
+            }
+            catch (Exception err)
+            {
+                MessageBox.Show(err.Message + " ,Check your internet Connection", "SMSv3", MessageBoxButtons.OK, MessageBoxIcon.Error);
+            }
+        }
+
+
+        public void fillcombo(ComboBox cmbo, String file)
+        {
+
+
+            int read;
+            String all;
+            StreamReader sReader;
+            try
+            {
+                if (File.Exists(file))
+                {
+                    read = 0;
+                    all = null;
+                    sReader = new StreamReader(file);
+
+
+                    while (read != -1)
+                    {
+                        if ((read == 13))
+                        {
+                            all = all;
+                        }
+                        else
+                        {
+                            all = all + Convert.ToChar(read);
+                        }
+                        read = sReader.Read();
+
+                    }
+
+                    if (all != "\0")
+                    {
+                        all = all.Replace("\0", "");
+
+                        String[] first;
+                        first = all.Split('\n');
+                        Int32 first_length = 0;
+                        first_length = first.Length;
+
+                        for (Int32 i = 0; i < first_length - 1; i++)
+                        {
+                            String[] second;
+                            second = first[i].Split('&');
+                            String third = null;
+                            if (second[0].ToString() != "")
+                            {
+                                Int32 checkdup = 0;
+                                third = second[0].ToString().Trim();
+                                if ((i == 0))
+                                {
+                                    cmbo.Items.Add(third.ToString());
+                                }
+                                for (Int32 ji = 0; ji < cmbo.Items.Count; ji++)
+                                {
+                                    if ((cmbo.Items[ji].ToString() == third.ToString()))
+                                    {
+                                        checkdup++;
+                                    }
+                                }
+                                if (checkdup == 0 && i != 0)
+                                {
+                                    cmbo.Items.Add(third.ToString());
+                                }
+                            }
+
+
+
+                        }
+
+                    }
+
+                    sReader.Close();
+
+
+                }
+
+            }
+            catch (Exception err)
+            {
+                MessageBox.Show(err.Message + " ,Check your internet Connection", "SMSv3", MessageBoxButtons.OK, MessageBoxIcon.Error);
+            }
+        }
+
+
+        public String resend(String file, String count, TextBox tx)
+        {
+            String date = count;
+
+            //for resend or edit
+
+            String[] S;
+            Int32 slength;
+            String contact, msg, GetRow, msg1;
+            DataTable prodTable;
+            Int32 read;
+            String all;
+            StreamReader reader;
+            String[] F, G;
+            Int32 flength, dd;
+
+            {
+                S = date.Split(',');
+                slength = 0;
+                slength = S.Length;
+                contact = null;
+                msg = null;
+                GetRow = null;
+                msg1 = null;
+            }
+
+            if (File.Exists(file))
+            {
+                prodTable = new DataTable("history");
+                prodTable.Columns.Add("Recipient", typeof(String));
+                prodTable.Columns.Add("Messege", typeof(String));
+
+                read = 0;
+                all = null;
+                reader = new StreamReader(file);
+
+                while (read != -1)
+                {
+                    if (read == 13)
+                    {
+                        all = all;
+                    }
+                    else
+                    {
+                        all = all + Convert.ToChar(read);
+                    }
+                    read = reader.Read();
+                }
+
+                if (all != "\0")
+                {
+                    
+                    {
+                        F = all.Split('\n');
+                        flength = 0;
+                        flength = F.Length;
+                        dd = 0;
+                        GetRow = null;
+                    }
+                    for (Int32 i = 0; i < slength; i++)
+                    {
+
+                        if (i != 0)
+                        {
+
+                            dd = Convert.ToInt32(S[i].ToString());
+                            G = F[dd].Split('&');
+
+                            if (G[0].ToString() != "")
+                            {
+
+                                contact = G[3].ToString() + ',' + contact;
+                                msg = G[1].ToString() + ',' + msg;
+                                GetRow = G[2].ToString();
+
+                            }
+
+                        }
+                    }
+                }
+                reader.Close();
+            }
+
+
+            {
+                contact = contact.Substring(0, contact.Length - 1);
+                msg = msg.Substring(0, msg.Length - 1);
+                GetRow = GetRow.Substring(0, GetRow.Length - 1);
+      
+                msg1 = GetRow + contact ;
+                tx.Text = msg;
+            }
+            return msg1.ToString();
+        }
+
+        public void edit(String file, String count)
+        {
+            String result = null;
+            String date = count;
+
+            String[] S;
+            Int32 slength;
+            String contact, msg, GetRow, msg1;
+            DataTable prodTable;
+            Int32 read;
+            String all;
+            StreamReader reader;
+            String[] F, G;
+            Int32 flength, dd;
+
+            {
+                S = date.Split(',');
+                slength = 0;
+                slength = S.Length;
+                contact = null;
+                msg = null;
+                GetRow = null;
+                msg1 = null;
+            }
+
+            try
+            {
+                if (File.Exists(file))
+                {
+                    prodTable = new DataTable("history");
+                    prodTable.Columns.Add("Recipient", typeof(String));
+                    prodTable.Columns.Add("Messege", typeof(String));
+
+                    read = 0;
+                    all = null;
+                    reader = new StreamReader(file);
+
+                    while (read != -1)
+                    {
+                        if (read == 13)
+                        {
+                            all = all;
+                        }
+                        else
+                        {
+                            all = all + Convert.ToChar(read);
+                        }
+                        read = reader.Read();
+                    }
+
+                    if (all != "\0")
+                    {
+                        
+                        {
+                            F = all.Split('\n');
+                            flength = 0;
+                            flength = F.Length;
+                            dd = 0;
+                            GetRow = null;
+                        }
+                        for (Int32 i = 0; i < slength; i++)
+                        {
+                            if (i != 0)
+                            {
+                                dd = Convert.ToInt32(S[i].ToString());
+                                G = F[dd].Split('&');
+
+                                if (G[0].ToString() != "")
+                                {
+                                    result = result + G[0].ToString() + "&" + G[1].ToString() + "&" + G[2].ToString() + "&" + G[3].ToString() + "&" + G[4].ToString() + "\n";
+                                }
+
+                            }
+                        }
+                    }
+
+                    reader.Close();
+                }
+
+
+                FileStream fileStream = new FileStream(file, FileMode.Append);
+                StreamWriter redirectOutput = new StreamWriter(fileStream);
+                redirectOutput.WriteLine(result.ToString());
+                redirectOutput.Close();
+
+
+            }
+            catch (Exception err)
+            {
+                MessageBox.Show(err.Message + " ,Check your internet Connection", "SMSv3", MessageBoxButtons.OK, MessageBoxIcon.Error);
+            }
+
+        }
+
+
+    }
+}

@@ -1,0 +1,219 @@
+using System;
+using System.Data.Odbc;
+using System.IO;
+using System.Net;
+
+namespace zennora
+{
+    public class designDetail
+    {
+        
+        public static String ss = null;
+        public OdbcDataReader dr;
+        public OdbcDataReader OdbcReader;
+        
+        property prop = new property();
+        public designDetail(Int32 Age)
+        {
+            
+        }
+        public designDetail() : this(10)
+        {
+            
+        }
+           public void comp1(String ss1)
+        {
+            ss=ss1;
+           
+        }
+        public String credit(String user, String pass)
+        {
+
+            #region
+
+            String post = "where=46038";
+            String reqString = "";
+
+            reqString = "http://" + ss + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            req.Method = "POST";
+            req.ContentLength = post.Length;
+            req.ContentType = "application/x-www-form-urlencoded";
+            System.IO.StreamWriter sw = new System.IO.StreamWriter(req.GetRequestStream());
+            sw.Write(post);
+            sw.Flush();
+            sw.Close();
+            HttpWebResponse res = (HttpWebResponse)req.GetResponse();
+            System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
+            String s1 = sr.ReadToEnd();
+
+          
+            string[] blnc;
+            string[] stat;
+            string[] msg;
+            string[] restp;
+            string[] cred = s1.Split('&');
+
+           
+            String fcon = null;
+            String fcon1 = null;
+            String fcon2 = null;
+            String fcon3 = null;
+            String fcon4 = null;
+
+            //spliting on the basis of & symbol
+
+            fcon = cred[0];
+
+            fcon1 = cred[1];
+
+            fcon2 = cred[2];
+
+            fcon3 = cred[4];
+
+            fcon4 = cred[3];
+
+           
+            //Spliting data based on = symbol
+
+
+            blnc = fcon.Split('=');
+            fcon = blnc[1];
+
+            stat = fcon1.Split('=');
+            fcon1 = stat[1];
+
+            msg = fcon2.Split('=');
+            fcon2 = msg[1];
+
+            restp = fcon3.Split('=');
+            fcon3 = restp[1];
+
+            restp = fcon4.Split('=');
+            fcon4 = restp[1];
+
+
+
+            sr.Close();
+            req.GetRequestStream().Flush();
+            req.Abort();
+            return fcon + "&" + fcon1 + "&" + fcon2 + "&" + fcon3 + "&" + fcon4; ;
+
+            #endregion
+
+           
+        }
+        public String loginURL(String user, String pass)
+        {
+            String post = "where=46038";
+            String reqString = "";
+
+            reqString = "http://" + ss + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            req.Method = "POST";
+            req.ContentLength = post.Length;
+            req.ContentType = "application/x-www-form-urlencoded";
+            System.IO.StreamWriter sw = new System.IO.StreamWriter(req.GetRequestStream());
+            sw.Write(post);
+            sw.Flush();
+            sw.Close();
+            HttpWebResponse res = (HttpWebResponse)req.GetResponse();
+            System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
+            String s1 = sr.ReadToEnd();
+         
+            string[] m;
+            string[] cred = s1.Split('&');
+
+            //spliting on the basis of & symbol
+
+            String fcon = null;
+            String rtrn = null;
+     
+
+            fcon = cred[0];
+            m = fcon.Split('=');
+            rtrn = m[1];
+         
+            sr.Close();
+            req.GetRequestStream().Flush();
+            req.Abort();
+            return rtrn;
+        }
+        public String change_fromdate(String date)
+        {
+            String datareplacer = date;
+            String[] ReplacedString;
+            ReplacedString = datareplacer.Split('/');
+            prop.FromDate = ReplacedString[2].ToString() + ReplacedString[1].ToString() + ReplacedString[0].ToString();
+            return prop.FromDate;
+        }
+
+        public String change_todate(String date)
+        {
+            String datareplacer = date;
+            String[] ReplacedString;
+            ReplacedString = datareplacer.Split('/');
+            prop.Todate = ReplacedString[2].ToString() + ReplacedString[1].ToString() + ReplacedString[0].ToString();
+            return prop.Todate;
+        }
+
+        public void send_sms(string userName, string pass, string clientid, string recever, string message, string msgtype1, string sender, string tmsTamp)
+        {
+            string reqString = null;
+            userName = Uri.EscapeDataString(userName);
+            pass = Uri.EscapeDataString(pass);
+            String post = "where=46038";
+            String reqString1 = "http://" + ss + ":8080/server/sendsms/?login=";
+            String reqString2 = "http://" + ss + ":8080/server/sendsmsxp/?login=";
+            if (msgtype1 == "TEXT" || msgtype1 == "CTEXT" || msgtype1 == "UCS" || msgtype1 == "CUCS" || msgtype1 == "FLASH")
+            {
+                if (tmsTamp != "N")
+                {
+                    reqString = reqString1.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "&tmstamp=" + tmsTamp.ToString() + "";
+                }
+                else
+                {
+                    reqString = reqString1.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "";
+                }
+               
+            }
+            else
+            {
+                if (tmsTamp != "N")
+                {
+                    reqString = reqString2.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "&tmstamp=" + tmsTamp.ToString() + "";
+                }
+                else
+                {
+                    reqString = reqString2.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "";
+                }
+            }
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            req.Method = "POST";
+            req.ContentLength = post.Length;
+            req.ContentType = "application/x-www-form-urlencoded";
+            System.IO.StreamWriter sw = new System.IO.StreamWriter(req.GetRequestStream());
+            sw.Write(post);
+            sw.Flush();
+            sw.Close();
+            HttpWebResponse res = (HttpWebResponse)req.GetResponse();
+            System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
+            String s1 = sr.ReadToEnd();
+            sr.Close();
+            req.GetRequestStream().Flush();
+            req.Abort();
+        }
+
+        public string datetime(string date)
+        {
+            date = date.Substring(6, 2) + "/" + date.Substring(4, 2) + "/" + date.Substring(0, 4);
+            return date;
+        }
+
+        public string time(string time)
+        {
+            time = time.Substring(8, 2) + ":" + time.Substring(10, 2);
+            return time;
+        }
+    }
+}
