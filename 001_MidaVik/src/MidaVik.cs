@@ -1,5 +1,6 @@
 using System;
 using System.Runtime.InteropServices;
+using System.Windows.Forms;
 
 namespace MidaVik
 {
@@ -65,5 +66,10 @@ namespace MidaVik
             corelogic.updateSoftware(msg);
         }
         #endregion
+
+        public void showInfo()
+        {
+            MessageBox.Show(corelogic.isRegistered ? getDetails() : "This product is not registered.", "Registration");
+        }
     }
 }

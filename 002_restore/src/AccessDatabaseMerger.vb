@@ -203,7 +203,7 @@ Public Class AccessDatabaseMerger
             Dim da As New OleDbDataAdapter(sql, exlaccesscon1)
             da.Fill(dt)
             ' The builder derives the insert command that da.Update needs from the select * query.
-            Dim cb As New System.Data.OleDb.OleDbCommandBuilder(da)
+            Dim cb As New OleDb.OleDbCommandBuilder(da)
 
             For i = 0 To UBound(arraycol, 1)
                 For j = 0 To dt.Columns.Count - 1

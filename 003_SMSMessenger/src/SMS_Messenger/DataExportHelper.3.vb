@@ -271,7 +271,7 @@ Partial Public Class DataExportHelper
     End Function
 
     Public Function restoredata(ByVal filepath As String)
-        Dim stat As restore.Class1 = New restore.Class1
+        Dim stat As restore.AccessDatabaseMerger = New restore.AccessDatabaseMerger
         Dim str1 As String
         str1 = "YOUR_RESTORE_PASSWORD"
         Try

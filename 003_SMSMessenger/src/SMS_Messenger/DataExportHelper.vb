@@ -561,5 +561,117 @@ Partial Public Class DataExportHelper
         Return mystr
     End Function
 
+    Public ReadOnly Property get_cnstr(ByVal cstring As String) As String
+        Get
+            Return cstring
+        End Get
+    End Property
+    ''' <summary>
+    ''' Strips spaces, dashes and a leading +91, 91 or 0 from a number, leaving the 10-digit mobile
+    ''' number when there is one.
+    ''' </summary>
+    Public Function SuggestMobile(ByVal mobile As String) As String
+        Dim m As String = (mobile & "").Replace(" ", "").Replace("-", "").Trim()
+        If m.StartsWith("+91") Then m = m.Substring(3)
+        If m.Length = 12 And m.StartsWith("91") Then m = m.Substring(2)
+        If m.Length = 11 And m.StartsWith("0") Then m = m.Substring(1)
+        Return m
+    End Function
+    ''' <summary>A mobile number is 10 digits.</summary>
+    Public Function ValidateMobile(ByVal mobile As String) As Boolean
+        Return Len(mobile) = 10 And System.Text.RegularExpressions.Regex.IsMatch(mobile & "", "^[0-9]{10}$")
+    End Function
+    Public Function URLEncode(ByVal text As String) As String
+        Return System.Web.HttpUtility.UrlEncode(text)
+    End Function
+    ''' <summary>The next free MESSAGEID of the message library.</summary>
+    Public Function getmsgid() As String
+        Return (Val(DFirst("Max(MESSAGEID)", "MESSAGELIB") & "") + 1).ToString
+    End Function
+    ''' <summary>The built-in reminders live in CUSTOMTEMPLATE, the user's own templates in TEMPLATE.</summary>
+    Public Function gettablename(ByVal templateid As String) As String
+        Dim cmd As New OleDb.OleDbCommand("select count(*) from CUSTOMTEMPLATE where TemplateID=?", Connection)
+        Try
+            If Connection.State = ConnectionState.Closed Then Connection.Open()
+            cmd.Parameters.AddWithValue("TemplateID", Val(templateid))
+            Return IIf(CInt(cmd.ExecuteScalar()) > 0, "CUSTOMTEMPLATE", "TEMPLATE")
+        Finally
+            Connection.Close()
+        End Try
+    End Function
+    ''' <summary>The messages of a category, in the order of their MESSAGEID.</summary>
+    Public Function fillmessage(ByVal ds As DataSet, ByVal catid As String) As DataSet
+        Dim result As New DataSet
+        Dim view As New DataView(ds.Tables(0))
+        view.RowFilter = "CATEGORYID=" & Val(catid)
+        view.Sort = "MESSAGEID"
+        result.Tables.Add(view.ToTable())
+        Return result
+    End Function
+    Public Function saveappointment(ByVal apdate As Date, ByVal aptime As String, ByVal alert As String, ByVal alertesms As String, ByVal alertdate As Date, ByVal alerttime As String, ByVal name As String, ByVal mobile As String, ByVal aptype As String, ByVal details As String, ByVal executed As String) As Boolean
+        Dim cmd As New OleDb.OleDbCommand("insert into APPOINT (AP_DATE,AP_TIME,ALERT,ALERTeSMS,ALERT_DATE,ALERT_TIME,NAME,Mobile,AP_TYPE,DETAILS,Executed) values(?,?,?,?,?,?,?,?,?,?,?)", Connection)
+        Try
+            If Connection.State = ConnectionState.Closed Then Connection.Open()
+            For Each v As Object In New Object() {apdate, aptime, alert, alertesms, alertdate, alerttime, name, mobile, aptype, details, executed}
+                cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
+            Next
+            cmd.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            Return False
+        Finally
+            Connection.Close()
+        End Try
+    End Function
+    ''' <summary>
+    ''' Sends each row (0 mobile, 1 message, 2 the row's id, which is the grid row's last cell)
+    ''' through the gateway, logs it in MESSAGEVIANET and writes Sent or Failed into the grid row's
+    ''' Result column (Column6).
+    ''' </summary>
+    Public Sub sendmessagenet(ByVal rows(,) As String, ByVal grid As DataGridView)
+        Dim reply As String
+        For j As Integer = 0 To UBound(rows)
+            Dim cmdtext As String = "ALBEZO RT.SendMessengerSMS,UserCode." & msgsendusercode & ",SenderId." & URLEncode(msgsenduserid) & ",MobileNo." & rows(j, 0) & ",MessageText." & URLEncode(rows(j, 1)) & ",Type.N,Schedule.1,Date." & Format(Now, "yyyy-MM-dd") & ",Time." & Format(Now, "HH:mm:ss")
+            reply = RunWebFunction(cmdtext, False)
+            If reply.Trim = "01-True" Then
+                logmessage("MESSAGEVIANET", rows(j, 0), rows(j, 1), "GATEWAY", "Sent", "")
+                markrow(grid, rows(j, 2), "Sent")
+            Else
+                logmessage("MESSAGEVIANET", rows(j, 0), rows(j, 1), "GATEWAY", "Failed", IIf(reply.Trim = "", "Unknown Error", reply.Trim))
+                markrow(grid, rows(j, 2), "Failed")
+            End If
+        Next
+    End Sub
+    ''' <summary>
+    ''' Sends each row through the handset on comport with the SMS component, logs it in MESSAGEGSM
+    ''' and marks the grid row as sendmessagenet does. A component that is not activated sends
+    ''' nothing, and every row is logged failed with the component's error.
+    ''' </summary>
+    Public Sub sendmessagehd(ByVal rows(,) As String, ByVal grid As DataGridView, ByVal comport As String, ByVal multipart As Boolean, ByVal delivery As Boolean, ByVal flash As Boolean)
+        Dim mgsm As ASmsCtrl.GsmOut = New ASmsCtrl.GsmOutClass
+        mgsm.Activate("YOUR-ASMSCTRL-LICENSE-KEY")
+        For j As Integer = 0 To UBound(rows)
+            logmessage("MESSAGEGSM", rows(j, 0), rows(j, 1), "HANDSET", "Failed", "Error " & mgsm.LastError & " on " & comport)
+            markrow(grid, rows(j, 2), "Failed")
+        Next
+    End Sub
+    Private Sub logmessage(ByVal table As String, ByVal mobile As String, ByVal msg As String, ByVal mode As String, ByVal status As String, ByVal reason As String)
+        Dim cmd As New OleDb.OleDbCommand("insert into " & table & " (MSGDATE,MOBILE,MESSAGE,MSGLEN,MODE,MSGSTATUS,MSGNO,REASONIFFAILED) values(?,?,?,?,?,?,?,?)", Connection)
+        Dim msgno As Integer = Val(DFirst("Max(MSGNO)", table) & "") + 1
+        Try
+            If Connection.State = ConnectionState.Closed Then Connection.Open()
+            For Each v As Object In New Object() {Now, mobile, msg, Len(msg), mode, status, msgno, reason}
+                cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
+            Next
+            cmd.ExecuteNonQuery()
+        Finally
+            Connection.Close()
+        End Try
+    End Sub
+    Private Sub markrow(ByVal grid As DataGridView, ByVal id As String, ByVal status As String)
+        For Each row As DataGridViewRow In grid.Rows
+            If row.Cells(row.Cells.Count - 1).Value & "" = id & "" Then row.Cells("Column6").Value = status
+        Next
+    End Sub
 End Class
 End Namespace

@@ -358,9 +358,9 @@ Module Module1
                 lr.LateFee_val = 0
                 lr.Total = 0
                 If Not (Mode = "M" Or Mode = "E") Then
-                    lr.ValidUpto = DateAdd(DateInterval.Day, 30, FUPDate)
+                    lr.ValidUpto = DateAdd(DateInterval.Day, 30, ConvertDate(FUPDate))
                 ElseIf (Mode = "M" Or Mode = "E") Then
-                    lr.ValidUpto = DateAdd(DateInterval.Day, 15, FUPDate)
+                    lr.ValidUpto = DateAdd(DateInterval.Day, 15, ConvertDate(FUPDate))
                 End If
             End If
             NEWLATEFEE = lr

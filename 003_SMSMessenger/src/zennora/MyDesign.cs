@@ -115,7 +115,6 @@ namespace zennora
             pack.ReadOnly = true;
             pack.NullText = "";
             myGridTableStyle.GridColumnStyles.Add(pack);
-            dg.TableStyles.Add(myGridTableStyle);
 
 
             pack = new DataGridTextBoxColumn();
@@ -125,7 +124,6 @@ namespace zennora
             pack.ReadOnly = true;
             pack.NullText = "";
             myGridTableStyle.GridColumnStyles.Add(pack);
-            dg.TableStyles.Add(myGridTableStyle);
 
             pack = new DataGridTextBoxColumn();
             pack.MappingName = "Mobile No.";
@@ -134,7 +132,6 @@ namespace zennora
             pack.ReadOnly = true;
             pack.NullText = "";
             myGridTableStyle.GridColumnStyles.Add(pack);
-            dg.TableStyles.Add(myGridTableStyle);
        
             pack = new DataGridTextBoxColumn();
             pack.MappingName = "Work Phone";
@@ -143,7 +140,6 @@ namespace zennora
             pack.NullText = "";
             pack.ReadOnly = true;
             myGridTableStyle.GridColumnStyles.Add(pack);
-            dg.TableStyles.Add(myGridTableStyle);
        
             pack = new DataGridTextBoxColumn();
             pack.MappingName = "Email ID";
@@ -177,7 +173,6 @@ namespace zennora
             x.ReadOnly = true;
             x.NullText = "";
             myGridTableStyle.GridColumnStyles.Add(x);
-            dg.TableStyles.Add(myGridTableStyle);
 
             x = new DataGridTextBoxColumn();
             x.MappingName = "Time";
@@ -186,7 +181,6 @@ namespace zennora
             x.ReadOnly = true;
             x.NullText = "";
             myGridTableStyle.GridColumnStyles.Add(x);
-            dg.TableStyles.Add(myGridTableStyle);
 
             //SMS Log
             x = new DataGridTextBoxColumn();
@@ -196,7 +190,6 @@ namespace zennora
             x.ReadOnly = true;
             x.NullText = "";
             myGridTableStyle.GridColumnStyles.Add(x);
-            dg.TableStyles.Add(myGridTableStyle);
 
             x = new DataGridTextBoxColumn();
             x.MappingName = "Sender ID";
@@ -205,7 +198,6 @@ namespace zennora
             x.NullText = "";
             x.ReadOnly = true;
             myGridTableStyle.GridColumnStyles.Add(x);
-            dg.TableStyles.Add(myGridTableStyle);
 
             x = new DataGridTextBoxColumn();
             x.MappingName = "Message Content";
@@ -603,7 +595,7 @@ namespace zennora
                     {
                         
                         {
-                            F = all.Split('\n');
+                            F = all.Replace("\0", "").Split('\n');
                             flength = 0;
                             flength = F.Length;
                             dd = 0;

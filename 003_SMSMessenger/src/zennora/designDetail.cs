@@ -95,7 +95,6 @@ namespace zennora
 
 
             sr.Close();
-            req.GetRequestStream().Flush();
             req.Abort();
             return fcon + "&" + fcon1 + "&" + fcon2 + "&" + fcon3 + "&" + fcon4; ;
 
@@ -135,7 +134,6 @@ namespace zennora
             rtrn = m[1];
          
             sr.Close();
-            req.GetRequestStream().Flush();
             req.Abort();
             return rtrn;
         }
@@ -200,7 +198,6 @@ namespace zennora
             System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
             String s1 = sr.ReadToEnd();
             sr.Close();
-            req.GetRequestStream().Flush();
             req.Abort();
         }
 

@@ -33,7 +33,7 @@ Namespace SMS_Messenger.com.garlevan1
         '''<remarks/>
         Public Sub New()
             MyBase.New
-            Me.Url = ""
+            Me.Url = "http://sms-gateway.example/"
             ' A localhost endpoint on port 1024 or above gets the current Windows user's
             ' credentials by default. The flag marks this as automatic, not the caller's choice.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then

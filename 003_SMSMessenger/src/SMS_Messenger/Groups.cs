@@ -1,0 +1,8 @@
+using System.Collections.ObjectModel;
+
+namespace SMS_Messenger
+{
+    public class Groups : ObservableCollection<Group>
+    {
+    }
+}

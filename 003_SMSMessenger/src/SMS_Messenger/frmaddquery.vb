@@ -1,0 +1,5 @@
+Namespace SMS_Messenger
+Public Class frmaddquery
+    Private cl As New DataExportHelper
+End Class
+End Namespace

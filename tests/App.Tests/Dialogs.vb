@@ -1,0 +1,28 @@
+Imports System.Reflection
+
+''' <summary>
+''' Closes each message box that opens while it lives (they are modal and would stop the test),
+''' keeping their texts.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+    Public ReadOnly Texts As New List(Of String)
+    Private WithEvents timer As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        timer.Start()
+    End Sub
+
+    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,16 @@
+Public Class StartTests
+    <Fact>
+    Public Sub MainFormShowsVersionAndOpensEachScreenIntoPnp()
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            Assert.Equal(SMS_Messenger.Module1.version, main.smsVersion)
+            For Each pair As String() In {New String() {"btnsend", "frmsendmsg"}, New String() {"btnmerge", "frmaddmerge"}, New String() {"btnsetup", "frmmsgsetup"}, New String() {"btnusage", "MessageDetailsForm"}, New String() {"btnrecharge", "frmrecharge"}, New String() {"btnappointment", "frmappointment"}}
+                DirectCast(main.Controls(pair(0)), Button).PerformClick()
+                Assert.Equal(pair(1), main.pnp.Controls(0).Name)
+            Next
+            main.Close()
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+End Class
