@@ -124,7 +124,7 @@ Public Class frmaddmerge
 
         Dim afrmaddmergenext As New frmaddmergenext
         ' Once prev1 is 1, Next skips validation and column loading and reshows the existing later
-        ' step: ValueB when prev2 is 1, otherwise ValueC. prev1 is set before validation runs.
+        ' step: ValueB when prev2 is 1, otherwise ValueC. prev1 is set once that step is shown.
         If prev1 = 1 Then
             If prev2 = 1 Then
                 cl.shownextform(Me, ValueB)
@@ -132,7 +132,6 @@ Public Class frmaddmerge
                 cl.shownextform(Me, ValueC)
             End If
         Else
-            prev1 = 1
             If Me.txttempname.Text = "" Then
                 MsgBox("Enter Name !", MsgBoxStyle.Critical, "Validation Error")
                 Me.txttempname.Focus()
@@ -199,6 +198,7 @@ Public Class frmaddmerge
                 Me.Cursor = Cursors.Default
                 ' ValueA keeps this form so later steps can return to it.
                 ValueA = Me
+                prev1 = 1
                 cl.shownextform(Me, afrmaddmergenext)
             End If
         End If

@@ -22,8 +22,40 @@ Public Class frmmain
         showscreen(frmsendmsg)
     End Sub
 
+    ''' <summary>
+    ''' Offers "New Template" and, for editing, each of the user's own templates (TemplateID above
+    ''' the built-in 1-50). The choice opens the merge wizard in pnp3, through editmode when editing.
+    ''' </summary>
+    Friend mergemenu As New ContextMenuStrip
+
     Private Sub btnmerge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnmerge.Click
-        showscreen(frmaddmerge)
+        mergemenu.Items.Clear()
+        mergemenu.Items.Add("New Template", Nothing, AddressOf mergetemplate)
+        For Each row As DataRow In cl.DSecond("TemplateID,TemplateName", "TEMPLATE", "TemplateID>50 order by TemplateName").Tables(0).Rows
+            mergemenu.Items.Add("Edit " & row("TemplateName"), Nothing, AddressOf mergetemplate).Tag = row("TemplateID")
+        Next
+        mergemenu.Show(btnmerge, btnmerge.Width, 0)
+    End Sub
+
+    Private Sub mergetemplate(ByVal sender As Object, ByVal e As EventArgs)
+        cl.closeform()
+        frmaddquery.Dispose()
+        prev1 = 0
+        flagquery = ""
+        TextOne = ""
+        edittemplate = sender.Tag IsNot Nothing
+        If edittemplate Then
+            Dim ds As DataSet = cl.DSecond("*", "TEMPLATE", "TemplateID=" & sender.Tag)
+            templateid_val = sender.Tag
+            ' The stored condition keeps ' as <, as filltemplate writes it.
+            TextOne = ds.Tables(0).Rows(0)("Condition").Replace("<", "'")
+            cl.editmode(Me, ds)
+        Else
+            frmaddmerge.TopLevel = False
+            pnp3.Controls.Add(frmaddmerge)
+            pnp3.Visible = True
+            frmaddmerge.Show()
+        End If
     End Sub
 
     Private Sub btnsetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsetup.Click

@@ -1,0 +1,119 @@
+Imports SMS_Messenger.Module1
+
+Public Class MergeTests
+    Private ReadOnly cl As New DataExportHelper
+
+    ''' <summary>An agent database (an SQLite file, as the Jet stand-in opens it) with one table.</summary>
+    Private Function AgentDb(ByVal name As String) As String
+        Dim file As String = GetAppPath() & "/" & name
+        IO.File.WriteAllBytes(file, New Byte() {})
+        cl.excelaccesscon(file, "Access")
+        exlaccesscon.Open()
+        For Each sql As String In {"create table people (name TEXT, mobile TEXT, duedate DATETIME, amount DOUBLE)", "insert into people values ('Asha','9876543210',#{1}#,1500)", "insert into people values ('O''Neil','9876500000',#{2}#,900)", "insert into people values ('O''Neil','9876511111',#{30}#,700)"}
+            Dim cmd As New OleDb.OleDbCommand(System.Text.RegularExpressions.Regex.Replace(sql, "\{(\d+)\}", Function(m) Date.Today.AddDays(m.Groups(1).Value).ToString("MM\/dd\/yyyy")), exlaccesscon)
+            cmd.ExecuteNonQuery()
+        Next
+        exlaccesscon.Close()
+        Return file
+    End Function
+
+    ''' <summary>Message Merge, then the menu entry: "New Template" or the template with this id.</summary>
+    Private Function OpenWizard(ByVal main As frmmain, ByVal id As Object) As frmaddmerge
+        main.btnmerge.PerformClick()
+        main.mergemenu.Items.Cast(Of ToolStripItem).First(Function(i) Equals(i.Tag, id)).PerformClick()
+        Return main.pnp3.Controls(0)
+    End Function
+
+    ''' <summary>Next from the source step, then ticks the mobile field.</summary>
+    Private Function Fields(ByVal main As frmmain, ByVal src As frmaddmerge, ByVal mobile As Integer) As frmaddmergenext
+        src.btnnext.PerformClick()
+        Dim nxt As frmaddmergenext = main.pnp3.Controls(1)
+        nxt.grdtempfields.Rows(mobile).Cells(2).Value = True
+        Return nxt
+    End Function
+
+    Private Function Saved(ByVal id As String) As DataRow
+        Return cl.DSecond("*", "TEMPLATE", "TemplateID=" & id).Tables(0).Rows(0)
+    End Function
+
+    <Fact>
+    Public Sub NewAccessTemplateIsSavedWithItsDateCondition()
+        Dim file As String = AgentDb("agent8.mdb")
+        cl.clearlist("TEMPLATE", "TemplateName='Dues8'")
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            Dim src As frmaddmerge = OpenWizard(main, Nothing)
+            src.txttempname.Text = "Dues8"
+            src.cmbsource.SelectedIndex = 1
+            src.txtaccessfile.Text = file
+            src.btnpassword.PerformClick()
+            src.cmbaccesstable.Text = "people"
+            Dim nxt As frmaddmergenext = Fields(main, src, 1)
+            nxt.txtmsg.Text = "Dear <name>, Rs.<amount> is due on <duedate>."
+            Assert.Equal({"name", "Text", "mobile", "Text", "duedate", "Date/Time", "amount", "Numeric"}, nxt.grdtempfields.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) {r.Cells(0).Value, r.Cells(1).Value}).ToArray())
+            nxt.chkduplicate.Checked = True
+            nxt.btncondition.PerformClick()
+            Dim q As frmaddquery = main.pnp2.Controls("frmaddquery")
+            Assert.False(main.pnp3.Visible)
+            q.cmbfield.Text = "duedate"
+            q.btndate.PerformClick()
+            Dim fb As Formubuild = My.MyProject.Forms.Formubuild
+            Assert.Equal({"System Date"}, fb.CmbField.Items.Cast(Of String).ToArray())
+            fb.CmbField.SelectedItem = "System Date"
+            fb.CmbOp.SelectedItem = "+"
+            fb.ValText.Text = "5"
+            fb.OkButton.PerformClick()
+            Assert.Equal("<<SysDate>>+5", q.Txtread.Text)
+            Assert.Equal(Date.Today.AddDays(5), CDate(q.TextBox1.Text))
+            q.cmboperator.Text = "<="
+            q.btnadd.PerformClick()
+            q.cmbfield.Text = "name"
+            q.cmboperator.Text = "="
+            q.TextBox1.Text = "O'Neil"
+            q.btnadd.PerformClick()
+            q.btnok.PerformClick()
+            Assert.True(main.pnp3.Visible)
+            nxt.btnfinish.PerformClick()
+            Assert.Equal({"Template Saved Succesfully !"}, dlg.Texts)
+            Assert.Equal(0, main.pnp3.Controls.Count)
+            Dim row As DataRow = cl.DSecond("*", "TEMPLATE", "TemplateName='Dues8'").Tables(0).Rows(0)
+            Assert.True(row("TemplateID") > 1000)
+            Assert.Equal({"Ms Access", file, "people", "mobile", "Text", "Dear <name>, Rs.<amount> is due on <duedate>."}, {row("TemplateDS"), row("TemplatePath"), row("AdditionalInfo"), row("MobileField"), row("MobileFieldType"), row("TempMessage")})
+            Assert.True(row("REMOVEDUPLICATE"))
+            Assert.Equal("#" & Date.Today.AddDays(5).ToString("MM\/dd\/yyyy") & "# >= [duedate] and [name] = <O<<Neil<", row("Condition"))
+            ' The saved condition selects from the source as the merge does.
+            TextOne = row("Condition").Replace("<", "'")
+            Assert.Equal(1, cl.gettabledata("*", "people", TextOne, "Access").Tables(0).Rows.Count)
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditRewritesTheTemplateAndOnlyId1000ItsPath()
+        Dim file As String = AgentDb("agent8e.mdb")
+        Dim moved As String = AgentDb("agent8m.mdb")
+        cl.clearlist("TEMPLATE", "TemplateID in (1000,8800)")
+        For Each id As String In {"1000", "8800"}
+            cl.Insertrec("TemplateID,TemplateName,TemplateDS,TemplatePath,AdditionalInfo,MobileField,MobileFieldType,TempMessage,Condition", "TEMPLATE", id & ",'Edit" & id & "','Ms Access','" & file & "','people','mobile','Text','Hi <name>','[amount] > 5'")
+        Next
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            For Each id As Integer In {1000, 8800}
+                Dim src As frmaddmerge = OpenWizard(main, id)
+                Assert.False(src.txttempname.Enabled)
+                Assert.Equal("people", src.cmbaccesstable.Text)
+                src.txtaccessfile.Text = moved
+                Dim nxt As frmaddmergenext = Fields(main, src, 0)
+                Assert.Equal("Hi <name>", nxt.txtmsg.Text)
+                nxt.txtmsg.Text = "Bye <mobile> " & id
+                nxt.btnfinish.PerformClick()
+            Next
+            main.Close()
+            Assert.Equal({"Template Saved Succesfully !", "Template Saved Succesfully !"}, dlg.Texts)
+        End Using
+        Assert.Equal({"name", "Bye <mobile> 1000", "[amount] > 5", moved}, {Saved(1000)("MobileField"), Saved(1000)("TempMessage"), Saved(1000)("Condition"), Saved(1000)("TemplatePath")})
+        Assert.Equal({"name", "Bye <mobile> 8800", file}, {Saved(8800)("MobileField"), Saved(8800)("TempMessage"), Saved(8800)("TemplatePath")})
+    End Sub
+End Class
