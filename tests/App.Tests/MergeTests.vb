@@ -24,14 +24,6 @@ Public Class MergeTests
         Return main.pnp3.Controls(0)
     End Function
 
-    ''' <summary>Next from the source step, then ticks the mobile field.</summary>
-    Private Function Fields(ByVal main As frmmain, ByVal src As frmaddmerge, ByVal mobile As Integer) As frmaddmergenext
-        src.btnnext.PerformClick()
-        Dim nxt As frmaddmergenext = main.pnp3.Controls(1)
-        nxt.grdtempfields.Rows(mobile).Cells(2).Value = True
-        Return nxt
-    End Function
-
     Private Function Saved(ByVal id As String) As DataRow
         Return cl.DSecond("*", "TEMPLATE", "TemplateID=" & id).Tables(0).Rows(0)
     End Function
@@ -49,7 +41,9 @@ Public Class MergeTests
             src.txtaccessfile.Text = file
             src.btnpassword.PerformClick()
             src.cmbaccesstable.Text = "people"
-            Dim nxt As frmaddmergenext = Fields(main, src, 1)
+            src.btnnext.PerformClick()
+            Dim nxt As frmaddmergenext = main.pnp3.Controls(1)
+            nxt.grdtempfields.Rows(1).Cells(2).Value = True
             nxt.txtmsg.Text = "Dear <name>, Rs.<amount> is due on <duedate>."
             Assert.Equal({"name", "Text", "mobile", "Text", "duedate", "Date/Time", "amount", "Numeric"}, nxt.grdtempfields.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) {r.Cells(0).Value, r.Cells(1).Value}).ToArray())
             nxt.chkduplicate.Checked = True
@@ -105,7 +99,10 @@ Public Class MergeTests
                 Assert.False(src.txttempname.Enabled)
                 Assert.Equal("people", src.cmbaccesstable.Text)
                 src.txtaccessfile.Text = moved
-                Dim nxt As frmaddmergenext = Fields(main, src, 0)
+                src.btnnext.PerformClick()
+                Dim nxt As frmaddmergenext = main.pnp3.Controls(1)
+                Assert.Equal(Of Object)(True, nxt.grdtempfields.Rows(1).Cells(2).Value)
+                nxt.grdtempfields.Rows(0).Cells(2).Value = True
                 Assert.Equal("Hi <name>", nxt.txtmsg.Text)
                 nxt.txtmsg.Text = "Bye <mobile> " & id
                 nxt.btnfinish.PerformClick()

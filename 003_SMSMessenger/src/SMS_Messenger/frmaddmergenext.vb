@@ -16,7 +16,8 @@ Public Class frmaddmergenext
 
     ''' <summary>
     ''' A ticked row becomes the mobile column (colname, its type in templatedatatype) and the other
-    ''' rows are unticked. It also runs for the "True" frmaddmerge sets on the stored field when editing.
+    ''' rows are unticked. It also runs for the text "True" frmaddmerge sets on the stored field when
+    ''' editing, which becomes True so that Mono's check box shows it ticked.
     ''' </summary>
     Private Sub grdtempfields_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdtempfields.CellValueChanged
         If e.ColumnIndex = 2 AndAlso CStr(grdtempfields.Rows(e.RowIndex).Cells(2).Value) = "True" Then
@@ -25,6 +26,7 @@ Public Class frmaddmergenext
             For Each row As DataGridViewRow In grdtempfields.Rows
                 If row.Index <> e.RowIndex Then row.Cells(2).Value = False
             Next
+            If TypeOf grdtempfields.Rows(e.RowIndex).Cells(2).Value Is String Then grdtempfields.Rows(e.RowIndex).Cells(2).Value = True
         End If
     End Sub
 
