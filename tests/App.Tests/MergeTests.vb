@@ -62,6 +62,16 @@ Public Class MergeTests
             Assert.Equal(Date.Today.AddDays(5), CDate(q.TextBox1.Text))
             q.cmboperator.Text = "<="
             q.btnadd.PerformClick()
+            ' A field of another type gets the system day, month or year.
+            q.cmbfield.Text = "amount"
+            q.btndate.PerformClick()
+            fb = My.MyProject.Forms.Formubuild
+            Assert.Equal({"System Day", "System Month", "System Year"}, fb.CmbField.Items.Cast(Of String).ToArray())
+            fb.CmbField.SelectedItem = "System Year"
+            fb.OkButton.PerformClick()
+            Assert.Equal({"<<SysYear>>", CStr(Date.Today.Year)}, {q.Txtread.Text, q.TextBox1.Text})
+            q.cmboperator.Text = "<"
+            q.btnadd.PerformClick()
             q.cmbfield.Text = "name"
             q.cmboperator.Text = "="
             q.TextBox1.Text = "O'Neil"
@@ -75,7 +85,7 @@ Public Class MergeTests
             Assert.True(row("TemplateID") > 1000)
             Assert.Equal({"Ms Access", file, "people", "mobile", "Text", "Dear <name>, Rs.<amount> is due on <duedate>."}, {row("TemplateDS"), row("TemplatePath"), row("AdditionalInfo"), row("MobileField"), row("MobileFieldType"), row("TempMessage")})
             Assert.True(row("REMOVEDUPLICATE"))
-            Assert.Equal("#" & Date.Today.AddDays(5).ToString("MM\/dd\/yyyy") & "# >= [duedate] and [name] = <O<<Neil<", row("Condition"))
+            Assert.Equal("#" & Date.Today.AddDays(5).ToString("MM\/dd\/yyyy") & "# >= [duedate] and " & Date.Today.Year & " > [amount] and [name] = <O<<Neil<", row("Condition"))
             ' The saved condition selects from the source as the merge does.
             TextOne = row("Condition").Replace("<", "'")
             Assert.Equal(1, cl.gettabledata("*", "people", TextOne, "Access").Tables(0).Rows.Count)
