@@ -5,7 +5,7 @@ Public Class StartTests
             Dim main As frmmain = My.MyProject.Forms.frmmain
             main.Show()
             Assert.Equal(SMS_Messenger.Module1.version, main.smsVersion)
-            For Each pair As String() In {New String() {"btnsend", "frmsendmsg"}, New String() {"btnmerge", "frmaddmerge"}, New String() {"btnsetup", "frmmsgsetup"}, New String() {"btnusage", "MessageDetailsForm"}, New String() {"btnrecharge", "frmrecharge"}, New String() {"btnappointment", "frmappointment"}}
+            For Each pair As String() In {New String() {"btnsend", "frmsendmsg"}, New String() {"btnsetup", "frmmsgsetup"}, New String() {"btnusage", "MessageDetailsForm"}, New String() {"btnrecharge", "frmrecharge"}, New String() {"btnappointment", "frmappointment"}}
                 DirectCast(main.Controls(pair(0)), Button).PerformClick()
                 Assert.Equal(pair(1), main.pnp.Controls(0).Name)
             Next

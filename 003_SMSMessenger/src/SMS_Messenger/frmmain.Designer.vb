@@ -65,6 +65,8 @@ Partial Class frmmain
         '
         'pnp2
         '
+        Me.pnp2.AutoSize = True
+        Me.pnp2.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.pnp2.Location = New System.Drawing.Point(192, 150)
         Me.pnp2.Name = "pnp2"
         Me.pnp2.Size = New System.Drawing.Size(657, 467)
