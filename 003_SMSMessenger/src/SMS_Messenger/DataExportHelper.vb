@@ -625,8 +625,8 @@ Partial Public Class DataExportHelper
     End Function
     ''' <summary>
     ''' Sends each row (0 mobile, 1 message, 2 the row's id, which is the grid row's last cell)
-    ''' through the gateway, logs it in MESSAGEVIANET and writes Sent or Failed into the grid row's
-    ''' Result column (Column6).
+    ''' through the gateway, logs it in MESSAGEVIANET and writes Sent or Failed into the Result column
+    ''' (Column6) of the grid's GATEWAY row.
     ''' </summary>
     Public Sub sendmessagenet(ByVal rows(,) As String, ByVal grid As DataGridView)
         Dim reply As String
@@ -635,10 +635,10 @@ Partial Public Class DataExportHelper
             reply = RunWebFunction(cmdtext, False)
             If reply.Trim = "01-True" Then
                 logmessage("MESSAGEVIANET", rows(j, 0), rows(j, 1), "GATEWAY", "Sent", "")
-                markrow(grid, rows(j, 2), "Sent")
+                markrow(grid, rows(j, 2), "GATEWAY", "Sent")
             Else
                 logmessage("MESSAGEVIANET", rows(j, 0), rows(j, 1), "GATEWAY", "Failed", IIf(reply.Trim = "", "Unknown Error", reply.Trim))
-                markrow(grid, rows(j, 2), "Failed")
+                markrow(grid, rows(j, 2), "GATEWAY", "Failed")
             End If
         Next
     End Sub
@@ -652,7 +652,7 @@ Partial Public Class DataExportHelper
         mgsm.Activate("YOUR-ASMSCTRL-LICENSE-KEY")
         For j As Integer = 0 To UBound(rows)
             logmessage("MESSAGEGSM", rows(j, 0), rows(j, 1), "HANDSET", "Failed", "Error " & mgsm.LastError & " on " & comport)
-            markrow(grid, rows(j, 2), "Failed")
+            markrow(grid, rows(j, 2), "HANDSET", "Failed")
         Next
     End Sub
     Private Sub logmessage(ByVal table As String, ByVal mobile As String, ByVal msg As String, ByVal mode As String, ByVal status As String, ByVal reason As String)
@@ -668,9 +668,10 @@ Partial Public Class DataExportHelper
             Connection.Close()
         End Try
     End Sub
-    Private Sub markrow(ByVal grid As DataGridView, ByVal id As String, ByVal status As String)
+    ''' <summary>Both logs number their rows from 1, so a row is known by its mode and number.</summary>
+    Private Sub markrow(ByVal grid As DataGridView, ByVal id As String, ByVal mode As String, ByVal status As String)
         For Each row As DataGridViewRow In grid.Rows
-            If row.Cells(row.Cells.Count - 1).Value & "" = id & "" Then row.Cells("Column6").Value = status
+            If row.Cells(row.Cells.Count - 1).Value & "" = id & "" And row.Cells("Column5").Value & "" = mode Then row.Cells("Column6").Value = status
         Next
     End Sub
 End Class

@@ -207,6 +207,7 @@ Public Class frmappointment
                     If Len(msg) > 480 Then
                         msg = msg.Substring(0, 480 - Len(demosig)) & demosig
                     End If
+                    sendtxt = msg
                     ' CDate reads the picker text in the current culture. The request always
                     ' carries fixed yyyy-MM-dd and HH:mm:ss formats.
                     schDate = Format(CDate(dtalertdate.Text), "yyyy-MM-dd")

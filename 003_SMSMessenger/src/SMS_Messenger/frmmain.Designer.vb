@@ -69,6 +69,7 @@ Partial Class frmmain
         Me.pnp2.Name = "pnp2"
         Me.pnp2.Size = New System.Drawing.Size(657, 467)
         Me.pnp2.TabIndex = 12
+        Me.pnp2.Visible = False
         '
         'pnp3
         '

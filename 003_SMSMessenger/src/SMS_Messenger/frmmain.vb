@@ -42,6 +42,11 @@ Public Class frmmain
         showscreen(frmappointment)
     End Sub
 
+    ''' <summary>pnp2 lies over pnp, so it shows only while it holds a screen.</summary>
+    Private Sub pnp2_ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs) Handles pnp2.ControlAdded, pnp2.ControlRemoved
+        pnp2.Visible = pnp2.Controls.Count > 0
+    End Sub
+
     Private Sub btnabout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnabout.Click
         AboutBox1.ShowDialog(Me)
     End Sub
