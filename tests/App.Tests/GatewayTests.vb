@@ -102,6 +102,7 @@ Public Class GatewayTests
         Using dlg As New Dialogs
             Dim f As frmappointment = Open("btnappointment")
             f.btnnew.PerformClick()
+            Assert.Equal("Official", f.cmbapptype.Text)
             f.dtappdate.Value = Date.Today.AddDays(2)
             f.txtname.Text = "Gateway Six" : f.txtmobile.Text = "9876543210" : f.chkmobile.Checked = True
             f.txtappdetails.Text = "Policy review, bring papers & ID"

@@ -15,8 +15,8 @@ Public Class frmappointment
             gbappdetails.Enabled = False
             gbappointment.Enabled = False
             btnnew.Focus()
-            apptime.Text = Date.Now.ToShortTimeString
-            alerttime.Text = Date.Now.ToShortTimeString
+            apptime.Text = Date.Now.ToLongTimeString
+            alerttime.Text = Date.Now.ToLongTimeString
             cmbapptype.SelectedIndex = 0
             ' Every load deletes appointments dated before today. The date in the condition is
             ' written as dd/MM/yyyy.
