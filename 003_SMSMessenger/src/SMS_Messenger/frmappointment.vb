@@ -15,8 +15,8 @@ Public Class frmappointment
             gbappdetails.Enabled = False
             gbappointment.Enabled = False
             btnnew.Focus()
-            apptime.Text = Date.Now.ToShortTimeString
-            alerttime.Text = Date.Now.ToShortTimeString
+            apptime.Text = Date.Now.ToLongTimeString
+            alerttime.Text = Date.Now.ToLongTimeString
             cmbapptype.SelectedIndex = 0
             ' Every load deletes appointments dated before today. The date in the condition is
             ' written as dd/MM/yyyy.
@@ -207,6 +207,7 @@ Public Class frmappointment
                     If Len(msg) > 480 Then
                         msg = msg.Substring(0, 480 - Len(demosig)) & demosig
                     End If
+                    sendtxt = msg
                     ' CDate reads the picker text in the current culture. The request always
                     ' carries fixed yyyy-MM-dd and HH:mm:ss formats.
                     schDate = Format(CDate(dtalertdate.Text), "yyyy-MM-dd")
