@@ -81,7 +81,7 @@ def state(q):
 
 
 def answer(host, path, raw):
-    q = {k: v[0] for k, v in parse_qs(raw).items()}
+    q = {k: v[0] for k, v in parse_qs(raw, keep_blank_values=True).items()}
     if host == 'www.license-server.example':
         return 200, 'False'
     if host == 'www.update-server.example' and path == '/mis/LatestVersion.aspx':

@@ -38,6 +38,16 @@ Partial Class frmsendmsg
         Me.btnimport = New System.Windows.Forms.Button
         Me.btnadd = New System.Windows.Forms.Button
         Me.Button1 = New System.Windows.Forms.Button
+        Me.lbltemplate = New System.Windows.Forms.Label
+        Me.cmbtemplate = New System.Windows.Forms.ComboBox
+        Me.lblfrom = New System.Windows.Forms.Label
+        Me.dtfrom = New System.Windows.Forms.DateTimePicker
+        Me.lblto = New System.Windows.Forms.Label
+        Me.dtto = New System.Windows.Forms.DateTimePicker
+        Me.btnshow = New System.Windows.Forms.Button
+        Me.chksignature = New System.Windows.Forms.CheckBox
+        Me.btnpreview = New System.Windows.Forms.Button
+        Me.btnsend = New System.Windows.Forms.Button
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         CType(Me.grdmobilelist, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -45,6 +55,13 @@ Partial Class frmsendmsg
         '
         'GroupBox1
         '
+        Me.GroupBox1.Controls.Add(Me.lbltemplate)
+        Me.GroupBox1.Controls.Add(Me.cmbtemplate)
+        Me.GroupBox1.Controls.Add(Me.lblfrom)
+        Me.GroupBox1.Controls.Add(Me.dtfrom)
+        Me.GroupBox1.Controls.Add(Me.lblto)
+        Me.GroupBox1.Controls.Add(Me.dtto)
+        Me.GroupBox1.Controls.Add(Me.btnshow)
         Me.GroupBox1.Location = New System.Drawing.Point(10, 5)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(637, 70)
@@ -53,10 +70,71 @@ Partial Class frmsendmsg
         'GroupBox2
         '
         Me.GroupBox2.Controls.Add(Me.rdcustom)
+        Me.GroupBox2.Controls.Add(Me.chksignature)
         Me.GroupBox2.Location = New System.Drawing.Point(10, 80)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(637, 45)
         Me.GroupBox2.Text = "Message"
+        '
+        'lbltemplate
+        '
+        Me.lbltemplate.Location = New System.Drawing.Point(10, 20)
+        Me.lbltemplate.Name = "lbltemplate"
+        Me.lbltemplate.Size = New System.Drawing.Size(60, 15)
+        Me.lbltemplate.Text = "Template"
+        '
+        'cmbtemplate
+        '
+        Me.cmbtemplate.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbtemplate.Location = New System.Drawing.Point(75, 17)
+        Me.cmbtemplate.Name = "cmbtemplate"
+        Me.cmbtemplate.Size = New System.Drawing.Size(300, 21)
+        '
+        'lblfrom
+        '
+        Me.lblfrom.Location = New System.Drawing.Point(10, 45)
+        Me.lblfrom.Name = "lblfrom"
+        Me.lblfrom.Size = New System.Drawing.Size(60, 15)
+        Me.lblfrom.Text = "Due From"
+        '
+        'dtfrom
+        '
+        Me.dtfrom.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtfrom.CustomFormat = "dd/MM/yyyy"
+        Me.dtfrom.Location = New System.Drawing.Point(75, 42)
+        Me.dtfrom.Name = "dtfrom"
+        Me.dtfrom.Size = New System.Drawing.Size(110, 20)
+        '
+        'lblto
+        '
+        Me.lblto.Location = New System.Drawing.Point(200, 45)
+        Me.lblto.Name = "lblto"
+        Me.lblto.Size = New System.Drawing.Size(25, 15)
+        Me.lblto.Text = "To"
+        '
+        'dtto
+        '
+        Me.dtto.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtto.CustomFormat = "dd/MM/yyyy"
+        Me.dtto.Location = New System.Drawing.Point(230, 42)
+        Me.dtto.Name = "dtto"
+        Me.dtto.Size = New System.Drawing.Size(110, 20)
+        '
+        'btnshow
+        '
+        Me.btnshow.Location = New System.Drawing.Point(390, 15)
+        Me.btnshow.Name = "btnshow"
+        Me.btnshow.Size = New System.Drawing.Size(100, 25)
+        Me.btnshow.Text = "Show Records"
+        Me.btnshow.UseVisualStyleBackColor = True
+        '
+        'chksignature
+        '
+        Me.chksignature.Checked = True
+        Me.chksignature.Location = New System.Drawing.Point(200, 18)
+        Me.chksignature.Name = "chksignature"
+        Me.chksignature.Size = New System.Drawing.Size(150, 20)
+        Me.chksignature.Text = "Add Signature"
         '
         'rdcustom
         '
@@ -91,7 +169,7 @@ Partial Class frmsendmsg
         '
         'Column3
         '
-        Me.Column3.HeaderText = "Merged"
+        Me.Column3.HeaderText = "Name"
         Me.Column3.Name = "Column3"
         '
         'Column4
@@ -115,7 +193,7 @@ Partial Class frmsendmsg
         '
         Me.txtmessage.Location = New System.Drawing.Point(10, 345)
         Me.txtmessage.Name = "txtmessage"
-        Me.txtmessage.Size = New System.Drawing.Size(500, 80)
+        Me.txtmessage.Size = New System.Drawing.Size(500, 115)
         Me.txtmessage.Multiline = True
         '
         'btnimport
@@ -128,7 +206,7 @@ Partial Class frmsendmsg
         '
         'btnadd
         '
-        Me.btnadd.Location = New System.Drawing.Point(520, 375)
+        Me.btnadd.Location = New System.Drawing.Point(520, 405)
         Me.btnadd.Name = "btnadd"
         Me.btnadd.Size = New System.Drawing.Size(127, 25)
         Me.btnadd.Text = "Add Numbers"
@@ -136,11 +214,27 @@ Partial Class frmsendmsg
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(520, 405)
+        Me.Button1.Location = New System.Drawing.Point(520, 375)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(127, 25)
-        Me.Button1.Text = "Preview"
+        Me.Button1.Text = "Hindi Library"
         Me.Button1.UseVisualStyleBackColor = True
+        '
+        'btnpreview
+        '
+        Me.btnpreview.Location = New System.Drawing.Point(520, 435)
+        Me.btnpreview.Name = "btnpreview"
+        Me.btnpreview.Size = New System.Drawing.Size(60, 25)
+        Me.btnpreview.Text = "Preview"
+        Me.btnpreview.UseVisualStyleBackColor = True
+        '
+        'btnsend
+        '
+        Me.btnsend.Location = New System.Drawing.Point(587, 435)
+        Me.btnsend.Name = "btnsend"
+        Me.btnsend.Size = New System.Drawing.Size(60, 25)
+        Me.btnsend.Text = "Send"
+        Me.btnsend.UseVisualStyleBackColor = True
         '
         'frmsendmsg
         '
@@ -156,6 +250,8 @@ Partial Class frmsendmsg
         Me.Controls.Add(Me.btnimport)
         Me.Controls.Add(Me.btnadd)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnpreview)
+        Me.Controls.Add(Me.btnsend)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "frmsendmsg"
         Me.Text = "Send SMS"
@@ -175,11 +271,21 @@ Partial Class frmsendmsg
     Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column4 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents grdmobilelist As System.Windows.Forms.DataGridView
+    Public WithEvents grdmobilelist As System.Windows.Forms.DataGridView
     Friend WithEvents lblrecords As System.Windows.Forms.Label
     Friend WithEvents txtmessage As System.Windows.Forms.TextBox
     Friend WithEvents btnimport As System.Windows.Forms.Button
     Friend WithEvents btnadd As System.Windows.Forms.Button
     Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents lbltemplate As System.Windows.Forms.Label
+    Friend WithEvents cmbtemplate As System.Windows.Forms.ComboBox
+    Friend WithEvents lblfrom As System.Windows.Forms.Label
+    Friend WithEvents dtfrom As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblto As System.Windows.Forms.Label
+    Friend WithEvents dtto As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btnshow As System.Windows.Forms.Button
+    Friend WithEvents chksignature As System.Windows.Forms.CheckBox
+    Friend WithEvents btnpreview As System.Windows.Forms.Button
+    Friend WithEvents btnsend As System.Windows.Forms.Button
 End Class
 End Namespace

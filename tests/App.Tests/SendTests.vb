@@ -1,0 +1,150 @@
+''' <summary>
+''' The send screen from frmmain's Send SMS: template rows from an agent database built here,
+''' message library, preview and sending through the gateway stand-in.
+''' </summary>
+Public Class SendTests
+    Private ReadOnly dir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
+    Private ReadOnly agentdb As String = dir & "data7/LIC.mdb"
+
+    Private Shared Sub Sql(ByVal file As String, ByVal text As String, ParamArray ByVal args() As Object)
+        Using con As New OleDbConnection("Data Source=" & file)
+            con.Open()
+            Dim cmd As New OleDbCommand(text, con)
+            For Each a As Object In args
+                cmd.Parameters.AddWithValue("p", a)
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An agent's LIC.mdb: Ramesh has premiums due 10/01 and 20/01/2026, Suresh (mobile 12345)
+    ''' on 12/01, Mahesh on 15/02; the templates read it, the signature is "Agent Raj".
+    ''' </summary>
+    Public Sub New()
+        IO.Directory.CreateDirectory(dir & "data7")
+        IO.File.WriteAllBytes(agentdb, New Byte() {})
+        Sql(agentdb, "create table client (perscode TEXT, familycode TEXT, DESIG_CD TEXT, name TEXT, mobileno TEXT, cflag TEXT)")
+        Sql(agentdb, "create table policies (perscode TEXT, familycode TEXT, plan TEXT, term INT, sum DOUBLE, policy_no TEXT, NEXTPREM DATETIME, tpremium DOUBLE, payment TEXT, AGCODE TEXT, pflag TEXT, STAT_CD TEXT, premenddt DATETIME)")
+        Sql(agentdb, "insert into client values ('1','1','Mr','Ramesh ','9876543210','A'), ('2','1','Mr','Suresh','12345','A'), ('3','2','Mr','Mahesh','98765 43211','A')")
+        Sql(agentdb, "insert into policies values ('1','1','14',20,100000,'P1','10/01/2026',5000,'Y','AG1','A','F','10/01/2040'), ('2','1','14',20,50000,'P2','12/01/2026',2500,'Y','AG1','A','F','12/01/2040'), " &
+            "('1','1','14',20,80000,'P4','20/01/2026',4000,'H','AG1','A','F','20/01/2040'), ('3','2','14',20,90000,'P3','15/02/2026',4500,'Y','AG1','A','F','15/02/2040')")
+        Dim bliss As String = dir & "db/BLISS.mdb"
+        Sql(bliss, "update CUSTOMTEMPLATE set TemplatePath=? where TemplateID in (1,9)", agentdb)
+        Sql(bliss, "update TEMPLATE set TemplatePath=? where TemplateID in (1,9)", agentdb)
+        Sql(bliss, "delete from MESSAGESETUP")
+        Sql(bliss, "insert into MESSAGESETUP (MOBILESELECT,GSM,CDMA,COMPORT,MULTIPART,DELIVERYREPORT,FLASHMESSAGE,GATEWAYSETTING,SENDERNAME,REQUESTSEND,REQUESTEDNAME,SENDERSIGN) values (False,False,False,'',False,False,False,True,'T7SND',False,'','Agent Raj')")
+    End Sub
+
+    ''' <summary>Opens the send screen from frmmain and shows the rows of template id due in January 2026.</summary>
+    Private Function ShowTemplate(ByVal id As Integer) As frmsendmsg
+        Dim main As frmmain = My.MyProject.Forms.frmmain
+        main.Show()
+        DirectCast(main.Controls("btnsend"), Button).PerformClick()
+        Dim f As frmsendmsg = main.pnp.Controls("frmsendmsg")
+        f.cmbtemplate.SelectedValue = id
+        f.dtfrom.Value = New Date(2026, 1, 1)
+        f.dtto.Value = New Date(2026, 1, 31)
+        f.btnshow.PerformClick()
+        Return f
+    End Function
+
+    Private Shared Function Column(ByVal f As frmsendmsg, ByVal i As Integer) As String()
+        Return f.grdmobilelist.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(i).Value)).ToArray()
+    End Function
+
+    ''' <summary>Runs act on the modal form called name once it shows.</summary>
+    Private Shared Sub WhenShown(ByVal name As String, ByVal act As Action(Of Form))
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Name = name AndAlso o.Visible)
+                               If f Is Nothing Then Exit Sub
+                               t.Dispose()
+                               act(f)
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Sub TickAll(ByVal f As frmsendmsg)
+        For Each r As DataGridViewRow In f.grdmobilelist.Rows
+            r.Cells(0).Value = True
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PremiumDueTemplateFillsGridWithValidNumbersAndMergedTexts()
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(1)
+            Assert.Equal({"9876543210", "9876543210"}, Column(f, 1))
+            Assert.Equal({"Dear Ramesh, premium of Rs.5000 for policy no. P1 is due on 10/Jan/2026.",
+                          "Dear Ramesh, premium of Rs.4000 for policy no. P4 is due on 20/Jan/2026."}, Column(f, 4))
+            Assert.Equal({"1", "3"}, Column(f, 5))
+            Assert.Equal("2 Records", f.lblrecords.Text)
+            Assert.False(f.btnimport.Enabled)
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LibraryMessageNeedsExactlyOneTickAndFillsTheCustomRows()
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(9)
+            Assert.Equal({"98765 43211", "9876543210"}, Column(f, 1))
+            Assert.True(f.rdcustom.Checked)
+            WhenShown("frmimportmsg", Sub(w)
+                                          Dim m As frmimportmsg = w
+                                          m.cmbcategory.SelectedIndex = 2
+                                          m.btnimport.PerformClick()
+                                          m.lstmsg.Rows(0).Cells(0).Value = True
+                                          m.lstmsg.Rows(1).Cells(0).Value = True
+                                          m.btnimport.PerformClick()
+                                          m.lstmsg.Rows(0).Cells(0).Value = False
+                                          m.btnimport.PerformClick()
+                                      End Sub)
+            f.btnimport.PerformClick()
+            Assert.Equal({"Select Message To Import !", "Can Select 1 Message At A Time !"}, dlg.Texts)
+            Assert.Equal("Happy New Year! Wishing you health and happiness.", f.txtmessage.Text)
+            Assert.Equal({"Happy New Year! Wishing you health and happiness.", "Happy New Year! Wishing you health and happiness."}, Column(f, 4))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreviewShowsEachTickedRecipientsTextWithSignature()
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(1)
+            f.btnpreview.PerformClick()
+            Assert.Equal({"Select Mobile Number !"}, dlg.Texts)
+            TickAll(f)
+            Dim shown As New List(Of String)
+            WhenShown("frmpreview", Sub(w)
+                                        For Each r As DataGridViewRow In DirectCast(w, frmpreview).DGVPRE.Rows
+                                            shown.Add(r.Cells(0).Value & "|" & r.Cells(1).Value)
+                                        Next
+                                        w.Close()
+                                    End Sub)
+            f.btnpreview.PerformClick()
+            Assert.Equal({"9876543210|Dear Ramesh, premium of Rs.5000 for policy no. P1 is due on 10/Jan/2026. -Agent Raj",
+                          "9876543210|Dear Ramesh, premium of Rs.4000 for policy no. P4 is due on 20/Jan/2026. -Agent Raj"}, shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SendingMarksAndLogsEachTickedRow()
+        Dim web As New Net.WebClient
+        ' The program sends the user code registration gives it; unregistered that is empty.
+        web.DownloadString("http://stub.example/seed?usercode=&credits=1&senders=T7SND")
+        Sql(dir & "db/BLISS.mdb", "delete from MESSAGEVIANET")
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(1)
+            TickAll(f)
+            f.btnsend.PerformClick()
+            Assert.Equal({"Sent", "Failed"}, Column(f, 2))
+            Dim ds As DataSet = New DataExportHelper().DSecond("MOBILE,MESSAGE,MSGSTATUS,REASONIFFAILED", "MESSAGEVIANET order by MSGNO", "")
+            Assert.Equal("9876543210|Dear Ramesh, premium of Rs.5000 for policy no. P1 is due on 10/Jan/2026. -Agent Raj|Sent|",
+                         String.Join("|", ds.Tables(0).Rows(0).ItemArray))
+            Assert.Equal("Failed|00-False No credits", ds.Tables(0).Rows(1)(2) & "|" & ds.Tables(0).Rows(1)(3))
+            Assert.Contains("""MobileNo"": ""9876543210""", web.DownloadString("http://stub.example/state?usercode="))
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+End Class
