@@ -25,26 +25,31 @@ Public Class SendTests
         IO.Directory.CreateDirectory(dir & "data7")
         IO.File.WriteAllBytes(agentdb, New Byte() {})
         Sql(agentdb, "create table client (perscode TEXT, familycode TEXT, DESIG_CD TEXT, name TEXT, mobileno TEXT, cflag TEXT)")
-        Sql(agentdb, "create table policies (perscode TEXT, familycode TEXT, plan TEXT, term INT, sum DOUBLE, policy_no TEXT, NEXTPREM DATETIME, tpremium DOUBLE, payment TEXT, AGCODE TEXT, pflag TEXT, STAT_CD TEXT, premenddt DATETIME)")
+        Sql(agentdb, "create table policies (perscode TEXT, familycode TEXT, plan TEXT, term INT, sum DOUBLE, policy_no TEXT, NEXTPREM DATETIME, tpremium DOUBLE, premium DOUBLE, payment TEXT, AGCODE TEXT, pflag TEXT, STAT_CD TEXT, premenddt DATETIME, issue_dt DATETIME, branchno TEXT, EPDB TEXT, ADVPREM DATETIME)")
         Sql(agentdb, "insert into client values ('1','1','Mr','Ramesh ','9876543210','A'), ('2','1','Mr','Suresh','12345','A'), ('3','2','Mr','Mahesh','98765 43211','A')")
-        Sql(agentdb, "insert into policies values ('1','1','14',20,100000,'P1','10/01/2026',5000,'Y','AG1','A','F','10/01/2040'), ('2','1','14',20,50000,'P2','12/01/2026',2500,'Y','AG1','A','F','12/01/2040'), " &
-            "('1','1','14',20,80000,'P4','20/01/2026',4000,'H','AG1','A','F','20/01/2040'), ('3','2','14',20,90000,'P3','15/02/2026',4500,'Y','AG1','A','F','15/02/2040')")
+        Sql(agentdb, "insert into policies (perscode,familycode,plan,term,sum,policy_no,NEXTPREM,tpremium,premium,payment,AGCODE,pflag,STAT_CD,premenddt) values ('1','1','14',20,100000,'P1','10/01/2026',5000,5000,'Y','AG1','A','F','10/01/2040'), ('2','1','14',20,50000,'P2','12/01/2026',2500,2500,'Y','AG1','A','F','12/01/2040'), " &
+            "('1','1','14',20,80000,'P4','20/01/2026',4000,4000,'H','AG1','A','F','20/01/2040'), ('3','2','14',20,90000,'P3','15/02/2026',4500,4500,'Y','AG1','A','F','15/02/2040')")
+        Sql(agentdb, "create table FAMILY (familycode TEXT, MOBILENO TEXT)")
+        Sql(agentdb, "insert into FAMILY values ('1','9876543210')")
+        Sql(agentdb, "create table AGMAST (AGENCY_CD TEXT)")
+        Sql(agentdb, "insert into AGMAST values ('AG1')")
+        Sql(agentdb, "create table multipledue (policy_no TEXT, duedate DATETIME)")
         Dim bliss As String = dir & "db/BLISS.mdb"
-        Sql(bliss, "update CUSTOMTEMPLATE set TemplatePath=? where TemplateID in (1,9)", agentdb)
-        Sql(bliss, "update TEMPLATE set TemplatePath=? where TemplateID in (1,9)", agentdb)
+        Sql(bliss, "update CUSTOMTEMPLATE set TemplatePath=? where TemplateID in (1,2,9,31)", agentdb)
+        Sql(bliss, "update TEMPLATE set TemplatePath=? where TemplateID in (1,2,9,31)", agentdb)
         Sql(bliss, "delete from MESSAGESETUP")
         Sql(bliss, "insert into MESSAGESETUP (MOBILESELECT,GSM,CDMA,COMPORT,MULTIPART,DELIVERYREPORT,FLASHMESSAGE,GATEWAYSETTING,SENDERNAME,REQUESTSEND,REQUESTEDNAME,SENDERSIGN) values (False,False,False,'',False,False,False,True,'T7SND',False,'','Agent Raj')")
     End Sub
 
-    ''' <summary>Opens the send screen from frmmain and shows the rows of template id due in January 2026.</summary>
-    Private Function ShowTemplate(ByVal id As Integer) As frmsendmsg
+    ''' <summary>Opens the send screen from frmmain and shows the rows of template id due from 01/01/2026 to dueto (31/01/2026).</summary>
+    Private Function ShowTemplate(ByVal id As Integer, Optional ByVal dueto As Date = #1/31/2026#) As frmsendmsg
         Dim main As frmmain = My.MyProject.Forms.frmmain
         main.Show()
         DirectCast(main.Controls("btnsend"), Button).PerformClick()
         Dim f As frmsendmsg = main.pnp.Controls("frmsendmsg")
         f.cmbtemplate.SelectedValue = id
         f.dtfrom.Value = New Date(2026, 1, 1)
-        f.dtto.Value = New Date(2026, 1, 31)
+        f.dtto.Value = dueto
         f.btnshow.PerformClick()
         Return f
     End Function
@@ -82,6 +87,25 @@ Public Class SendTests
             Assert.Equal("2 Records", f.lblrecords.Text)
             Assert.False(f.btnimport.Enabled)
             Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LateFeeTemplateAddsInterestOnThePremiumUnpaidFor50Days()
+        Sql(agentdb, "update policies set NEXTPREM=? where policy_no='P1'", Date.Today.AddDays(-50))
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(2, Date.Today)
+            ' 9.5% a year for two months: 5000 + 79.
+            Assert.StartsWith("Dear Ramesh, premium of policy no. P1 due on " & Format(Date.Today.AddDays(-50), "dd/MMM/yyyy") & " is unpaid. Pay Rs.5079 with late fee by ", Column(f, 4).Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DueDetailsTemplateListsEveryDueOfTheRange()
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(31, #7/31/2026#)
+            Assert.Equal(4, f.grdmobilelist.Rows.Count)
+            Assert.Contains("Dear Ramesh , premium of Rs.4000 for policy no. P4 is due on 20/07/2026.", Column(f, 4))
         End Using
     End Sub
 
