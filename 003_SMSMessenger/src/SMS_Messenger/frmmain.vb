@@ -15,6 +15,7 @@ Public Class frmmain
         Me.Cursor = Cursors.WaitCursor
         cl.closeform()
         cl.addforms(frm)
+        pnp.BringToFront()
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -155,6 +155,7 @@ Partial Class frmsendmsg
         'Column1
         '
         Me.Column1.HeaderText = ""
+        Me.Column1.Width = 30
         Me.Column1.Name = "Column1"
         '
         'Column2
@@ -174,12 +175,14 @@ Partial Class frmsendmsg
         '
         'Column4
         '
+        Me.Column4.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.Column4.HeaderText = "Message"
         Me.Column4.Name = "Column4"
         '
         'Column5
         '
         Me.Column5.HeaderText = "Record"
+        Me.Column5.Width = 50
         Me.Column5.Name = "Column5"
         '
         'lblrecords
