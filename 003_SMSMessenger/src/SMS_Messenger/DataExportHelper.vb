@@ -404,6 +404,20 @@ Partial Public Class DataExportHelper
 
 
     Public Function getmsoutlookdata() As Array
+        ' The "Mobile Number" and "Full Name" of each Outlook contact: column 0 the number, 1 the name.
+        Dim contacts(-1, 1) As String
+        Dim i As Integer = 0
+        Try
+            Dim items As Object = CreateObject("Outlook.Application").GetNamespace("MAPI").GetDefaultFolder(10).Items
+            ReDim contacts(items.Count - 1, 1)
+            For Each item As Object In items
+                contacts(i, 0) = item.MobileTelephoneNumber
+                contacts(i, 1) = item.FullName
+                i = i + 1
+            Next
+        Catch ex As Exception
+        End Try
+        Return contacts
     End Function
     Public Function getexcelcol(ByVal ds As DataSet) As Array
         Dim i As Integer

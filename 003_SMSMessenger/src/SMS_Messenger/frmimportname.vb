@@ -113,7 +113,7 @@ Public Class frmimportname
             dt.Columns.Add("Mobile Number")
             dt.Columns.Add("Name")
             ' Stopping one short of UBound keeps OutLkConData(i + 1) within the array.
-            For i = 0 To UBound(OutLkConData) - 1
+            For i = 0 To UBound(OutLkConData) - 1 Step 2
                 dt.Rows.Add()
                 dt.Rows(j).Item(0) = OutLkConData(i)
                 dt.Rows(j).Item(1) = OutLkConData(i + 1)
@@ -139,10 +139,10 @@ Public Class frmimportname
                     End If
                 Next
                 objimportnum.grdnumbers.DataSource = dt
+                objimportnum.grdnumbers.Columns(0).Width = 50
+                objimportnum.grdnumbers.Columns(1).Width = 120
+                objimportnum.grdnumbers.Columns(2).Width = 150
             End If
-            objimportnum.grdnumbers.Columns(0).Width = 50
-            objimportnum.grdnumbers.Columns(1).Width = 120
-            objimportnum.grdnumbers.Columns(2).Width = 150
 
         End If
         Me.Cursor = Cursors.Default
