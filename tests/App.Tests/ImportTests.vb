@@ -48,9 +48,10 @@ Public Class ImportTests
         Return My.MyProject.Forms.frmsendmsg.grdmobilelist.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value & " " & r.Cells(3).Value)).ToArray()
     End Function
 
+    ' A mouse click on the tick-all header, as the grid gets it.
     Private Sub TickAll(ByVal nums As frmimportnum)
-        Dim hdr = nums.grdnumbers.Columns(0).HeaderCell
-        hdr.GetType().GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(hdr, {New DataGridViewCellMouseEventArgs(0, -1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
+        Dim r = nums.grdnumbers.GetCellDisplayRectangle(0, -1, False)
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nums.grdnumbers, {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
     End Sub
 
     <Fact>
@@ -111,6 +112,7 @@ Public Class ImportTests
         Environment.SetEnvironmentVariable("READCONTACTS_FILE", file)
         Using dlg As New Dialogs
             Dim nums = Steps(Source(7, ""), "")
+            Assert.Equal(2, nums.grdnumbers.Rows.Count)
             TickAll(nums)
             nums.btnnext.PerformClick()
             Assert.Equal({"9811111111 Uma", "9822222222 Veer"}, SendGrid())

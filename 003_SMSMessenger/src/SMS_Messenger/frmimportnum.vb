@@ -6,6 +6,7 @@ Public Class frmimportnum
     '###############################################
 
     Private cl As New DataExportHelper
+    Private ticked As Boolean
 
     Private Sub btnback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnback.Click
         'Move to Previous Form; frmimportname makes a new one on Next
@@ -19,6 +20,23 @@ Public Class frmimportnum
 
     Private Sub grdnumbers_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdnumbers.CurrentCellDirtyStateChanged
         grdnumbers.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    Private Sub grdnumbers_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdnumbers.ColumnHeaderMouseClick
+        If e.ColumnIndex = 0 Then
+            Dim hdr As datagrid = grdnumbers.Columns(0).HeaderCell
+            ' .NET passes the click to the tick-all header cell, which ticks the rows itself; Mono
+            ' raises only this event, so the rows are ticked here when the header did not toggle.
+            If hdr.Checked = ticked Then
+                hdr.Checked = Not hdr.Checked
+                grdnumbers.EndEdit()
+                For Each row As DataGridViewRow In grdnumbers.Rows
+                    row.Cells(0).Value = hdr.Checked
+                Next
+                grdnumbers.InvalidateColumn(0)
+            End If
+            ticked = hdr.Checked
+        End If
     End Sub
 
     Private Sub btnnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnnext.Click
