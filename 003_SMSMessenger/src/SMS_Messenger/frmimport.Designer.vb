@@ -159,7 +159,7 @@ Partial Class frmimport
         'gbsql
         '
         Me.gbsql.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label6, Me.txtserver, Me.Label7, Me.txtuid, Me.Label8, Me.txtsqlpwd, Me.btnconnect, Me.Label9, Me.cmbdatabase, Me.Label10, Me.cmbsqltable})
-        Me.gbsql.Location = New System.Drawing.Point(12, 195)
+        Me.gbsql.Location = New System.Drawing.Point(12, 55)
         Me.gbsql.Name = "gbsql"
         Me.gbsql.Size = New System.Drawing.Size(560, 120)
         Me.gbsql.Text = "SQL Server"
