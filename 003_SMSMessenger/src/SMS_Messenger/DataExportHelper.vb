@@ -404,6 +404,20 @@ Partial Public Class DataExportHelper
 
 
     Public Function getmsoutlookdata() As Array
+        ' The "Mobile Number" and "Full Name" of each Outlook contact: column 0 the number, 1 the name.
+        Dim contacts(-1, 1) As String
+        Dim i As Integer = 0
+        Try
+            Dim items As Object = CreateObject("Outlook.Application").GetNamespace("MAPI").GetDefaultFolder(10).Items
+            ReDim contacts(items.Count - 1, 1)
+            For Each item As Object In items
+                contacts(i, 0) = item.MobileTelephoneNumber
+                contacts(i, 1) = item.FullName
+                i = i + 1
+            Next
+        Catch ex As Exception
+        End Try
+        Return contacts
     End Function
     Public Function getexcelcol(ByVal ds As DataSet) As Array
         Dim i As Integer
@@ -668,10 +682,15 @@ Partial Public Class DataExportHelper
             Connection.Close()
         End Try
     End Sub
-    ''' <summary>Both logs number their rows from 1, so a row is known by its mode and number.</summary>
+    ''' <summary>
+    ''' Writes status into the Result column (Column6) of the grid row whose last cell holds id. The
+    ''' usage log numbers its gateway and handset rows apart, so where a row shows its mode
+    ''' (Column5) that mode must match too.
+    ''' </summary>
     Private Sub markrow(ByVal grid As DataGridView, ByVal id As String, ByVal mode As String, ByVal status As String)
         For Each row As DataGridViewRow In grid.Rows
-            If row.Cells(row.Cells.Count - 1).Value & "" = id & "" And row.Cells("Column5").Value & "" = mode Then row.Cells("Column6").Value = status
+            Dim rowmode As String = row.Cells("Column5").Value & ""
+            If row.Cells(row.Cells.Count - 1).Value & "" = id & "" And (rowmode = mode Or (rowmode <> "GATEWAY" And rowmode <> "HANDSET")) Then row.Cells("Column6").Value = status
         Next
     End Sub
 End Class

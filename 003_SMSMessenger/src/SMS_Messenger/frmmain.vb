@@ -11,11 +11,19 @@ Public Class frmmain
         checksettingfile()
     End Sub
 
+    ''' <summary>
+    ''' Opens a screen in pnp. The screen it replaces is closed, so that it starts afresh (and loads
+    ''' once) when it is opened again.
+    ''' </summary>
     Private Sub showscreen(ByVal frm As Form)
         Me.Cursor = Cursors.WaitCursor
         cl.closeform()
-        cl.addforms(frm)
-        pnp.BringToFront()
+        If Not pnp.Controls.Contains(frm) Then
+            For Each old As Control In pnp.Controls.Cast(Of Control).ToList()
+                old.Dispose()
+            Next
+            cl.addforms(frm)
+        End If
         Me.Cursor = Cursors.Default
     End Sub
 
