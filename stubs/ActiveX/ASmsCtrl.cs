@@ -1,4 +1,4 @@
-// Stand-in for the ActiveXperts SMS component (ASmsCtrl), a licensed COM library for GSM
+// Stand-in for the SMS component ASmsCtrl, a licensed COM library for GSM
 // handsets. Its licence activation always refuses here, so no device is ever listed or used.
 namespace ASmsCtrl
 {
