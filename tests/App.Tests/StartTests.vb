@@ -13,4 +13,16 @@ Public Class StartTests
             Assert.Empty(dlg.Texts)
         End Using
     End Sub
+    <Fact>
+    Public Sub ScreenOpenedAgainStartsAfreshAndLoadsOnce()
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            main.btnusage.PerformClick()
+            main.btnrecharge.PerformClick()
+            main.btnusage.PerformClick()
+            Assert.Equal(8, DirectCast(main.pnp.Controls(0), MessageDetailsForm).grdmsgdt.Columns.Count)
+            main.Close()
+        End Using
+    End Sub
 End Class

@@ -12,18 +12,16 @@ Public Class frmmain
     End Sub
 
     ''' <summary>
-    ''' Opens a screen in pnp. The screen it replaces is closed, so that it starts afresh (and loads
-    ''' once) when it is opened again.
+    ''' Opens a screen in pnp. The screens it replaces (and any step left in pnp2) are closed, so
+    ''' that they start afresh (and load once) when they are opened again.
     ''' </summary>
     Private Sub showscreen(ByVal frm As Form)
         Me.Cursor = Cursors.WaitCursor
         cl.closeform()
-        If Not pnp.Controls.Contains(frm) Then
-            For Each old As Control In pnp.Controls.Cast(Of Control).ToList()
-                old.Dispose()
-            Next
-            cl.addforms(frm)
-        End If
+        For Each old As Control In pnp.Controls.Cast(Of Control).Concat(pnp2.Controls.Cast(Of Control)).Where(Function(c) c IsNot frm).ToList()
+            old.Dispose()
+        Next
+        If Not pnp.Controls.Contains(frm) Then cl.addforms(frm)
         Me.Cursor = Cursors.Default
     End Sub
 
