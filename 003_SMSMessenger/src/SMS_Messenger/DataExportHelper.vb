@@ -604,11 +604,8 @@ Partial Public Class DataExportHelper
     End Function
     ''' <summary>The built-in reminders live in CUSTOMTEMPLATE, the user's own templates in TEMPLATE.</summary>
     Public Function gettablename(ByVal templateid As String) As String
-        Dim cmd As New OleDb.OleDbCommand("select count(*) from CUSTOMTEMPLATE where TemplateID=?", Connection)
         Try
-            If Connection.State = ConnectionState.Closed Then Connection.Open()
-            cmd.Parameters.AddWithValue("TemplateID", Val(templateid))
-            Return IIf(CInt(cmd.ExecuteScalar()) > 0, "CUSTOMTEMPLATE", "TEMPLATE")
+            Return IIf(CInt(paramcommand("select count(*) from CUSTOMTEMPLATE where TemplateID=?", Val(templateid)).ExecuteScalar()) > 0, "CUSTOMTEMPLATE", "TEMPLATE")
         Finally
             Connection.Close()
         End Try
@@ -623,13 +620,8 @@ Partial Public Class DataExportHelper
         Return result
     End Function
     Public Function saveappointment(ByVal apdate As Date, ByVal aptime As String, ByVal alert As String, ByVal alertesms As String, ByVal alertdate As Date, ByVal alerttime As String, ByVal name As String, ByVal mobile As String, ByVal aptype As String, ByVal details As String, ByVal executed As String) As Boolean
-        Dim cmd As New OleDb.OleDbCommand("insert into APPOINT (AP_DATE,AP_TIME,ALERT,ALERTeSMS,ALERT_DATE,ALERT_TIME,NAME,Mobile,AP_TYPE,DETAILS,Executed) values(?,?,?,?,?,?,?,?,?,?,?)", Connection)
         Try
-            If Connection.State = ConnectionState.Closed Then Connection.Open()
-            For Each v As Object In New Object() {apdate, aptime, alert, alertesms, alertdate, alerttime, name, mobile, aptype, details, executed}
-                cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
-            Next
-            cmd.ExecuteNonQuery()
+            paramcommand("insert into APPOINT (AP_DATE,AP_TIME,ALERT,ALERTeSMS,ALERT_DATE,ALERT_TIME,NAME,Mobile,AP_TYPE,DETAILS,Executed) values(?,?,?,?,?,?,?,?,?,?,?)", apdate, aptime, alert, alertesms, alertdate, alerttime, name, mobile, aptype, details, executed).ExecuteNonQuery()
             Return True
         Catch ex As Exception
             Return False
@@ -646,14 +638,10 @@ Partial Public Class DataExportHelper
         Dim reply As String
         For j As Integer = 0 To UBound(rows)
             Dim cmdtext As String = "ALBEZO RT.SendMessengerSMS,UserCode." & msgsendusercode & ",SenderId." & URLEncode(msgsenduserid) & ",MobileNo." & rows(j, 0) & ",MessageText." & URLEncode(rows(j, 1)) & ",Type.N,Schedule.1,Date." & Format(Now, "yyyy-MM-dd") & ",Time." & Format(Now, "HH:mm:ss")
-            reply = RunWebFunction(cmdtext, False)
-            If reply.Trim = "01-True" Then
-                logmessage("MESSAGEVIANET", rows(j, 0), rows(j, 1), "GATEWAY", "Sent", "")
-                markrow(grid, rows(j, 2), "GATEWAY", "Sent")
-            Else
-                logmessage("MESSAGEVIANET", rows(j, 0), rows(j, 1), "GATEWAY", "Failed", IIf(reply.Trim = "", "Unknown Error", reply.Trim))
-                markrow(grid, rows(j, 2), "GATEWAY", "Failed")
-            End If
+            reply = RunWebFunction(cmdtext, False).Trim
+            Dim status As String = IIf(reply = "01-True", "Sent", "Failed")
+            logmessage("MESSAGEVIANET", rows(j, 0), rows(j, 1), "GATEWAY", status, IIf(status = "Sent", "", IIf(reply = "", "Unknown Error", reply)))
+            markrow(grid, rows(j, 2), "GATEWAY", status)
         Next
     End Sub
     ''' <summary>
@@ -670,18 +658,22 @@ Partial Public Class DataExportHelper
         Next
     End Sub
     Private Sub logmessage(ByVal table As String, ByVal mobile As String, ByVal msg As String, ByVal mode As String, ByVal status As String, ByVal reason As String)
-        Dim cmd As New OleDb.OleDbCommand("insert into " & table & " (MSGDATE,MOBILE,MESSAGE,MSGLEN,MODE,MSGSTATUS,MSGNO,REASONIFFAILED) values(?,?,?,?,?,?,?,?)", Connection)
         Dim msgno As Integer = Val(DFirst("Max(MSGNO)", table) & "") + 1
         Try
-            If Connection.State = ConnectionState.Closed Then Connection.Open()
-            For Each v As Object In New Object() {Now, mobile, msg, Len(msg), mode, status, msgno, reason}
-                cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
-            Next
-            cmd.ExecuteNonQuery()
+            paramcommand("insert into " & table & " (MSGDATE,MOBILE,MESSAGE,MSGLEN,MODE,MSGSTATUS,MSGNO,REASONIFFAILED) values(?,?,?,?,?,?,?,?)", Now, mobile, msg, Len(msg), mode, status, msgno, reason).ExecuteNonQuery()
         Finally
             Connection.Close()
         End Try
     End Sub
+    ''' <summary>A command on Connection, opened, with its ? parameters bound to values in order.</summary>
+    Private Function paramcommand(ByVal sql As String, ByVal ParamArray values() As Object) As OleDb.OleDbCommand
+        Dim cmd As New OleDb.OleDbCommand(sql, Connection)
+        For Each v As Object In values
+            cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
+        Next
+        If Connection.State = ConnectionState.Closed Then Connection.Open()
+        Return cmd
+    End Function
     ''' <summary>
     ''' Writes status into the Result column (Column6) of the grid row whose last cell holds id. The
     ''' usage log numbers its gateway and handset rows apart, so where a row shows its mode

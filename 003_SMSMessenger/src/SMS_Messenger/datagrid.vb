@@ -15,6 +15,12 @@ Namespace ACCESSINFO
         End Sub
 
         Protected Overrides Sub OnMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
+            toggle()
+            MyBase.OnMouseClick(e)
+        End Sub
+
+        ''' <summary>Flips the header's tick and gives every row of the column the new tick.</summary>
+        Public Sub toggle()
             Checked = Not Checked
             If DataGridView IsNot Nothing Then
                 DataGridView.EndEdit()
@@ -23,7 +29,6 @@ Namespace ACCESSINFO
                 Next
                 DataGridView.InvalidateColumn(ColumnIndex)
             End If
-            MyBase.OnMouseClick(e)
         End Sub
     End Class
 End Namespace

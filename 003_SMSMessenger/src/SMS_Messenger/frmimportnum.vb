@@ -27,14 +27,7 @@ Public Class frmimportnum
             Dim hdr As datagrid = grdnumbers.Columns(0).HeaderCell
             ' .NET passes the click to the tick-all header cell, which ticks the rows itself; Mono
             ' raises only this event, so the rows are ticked here when the header did not toggle.
-            If hdr.Checked = ticked Then
-                hdr.Checked = Not hdr.Checked
-                grdnumbers.EndEdit()
-                For Each row As DataGridViewRow In grdnumbers.Rows
-                    row.Cells(0).Value = hdr.Checked
-                Next
-                grdnumbers.InvalidateColumn(0)
-            End If
+            If hdr.Checked = ticked Then hdr.toggle()
             ticked = hdr.Checked
         End If
     End Sub
