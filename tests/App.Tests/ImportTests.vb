@@ -11,6 +11,8 @@ Public Class ImportTests
 
     ' Opens the wizard and fills the source step; returns it.
     Private Function Source(ByVal index As Integer, ByVal file As String, Optional ByVal table As String = "") As frmimport
+        ' A main window an earlier test on this thread left open would keep its send screen.
+        My.MyProject.Forms.frmmain.Close()
         main = My.MyProject.Forms.frmmain
         main.Show()
         main.btnsend.PerformClick()

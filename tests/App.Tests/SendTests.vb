@@ -43,6 +43,8 @@ Public Class SendTests
 
     ''' <summary>Opens the send screen from frmmain and shows the rows of template id due from 01/01/2026 to dueto (31/01/2026).</summary>
     Private Function ShowTemplate(ByVal id As Integer, Optional ByVal dueto As Date = #1/31/2026#) As frmsendmsg
+        ' A main window an earlier test on this thread left open would keep its send screen.
+        My.MyProject.Forms.frmmain.Close()
         Dim main As frmmain = My.MyProject.Forms.frmmain
         main.Show()
         DirectCast(main.Controls("btnsend"), Button).PerformClick()
