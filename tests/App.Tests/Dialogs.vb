@@ -26,3 +26,14 @@ Public Class Dialogs
         timer.Dispose()
     End Sub
 End Class
+
+Public Module Trial
+    ''' <summary>Starts the trial as a new install does: its registry key and file deleted.</summary>
+    Public Sub FreshInstall()
+        Try
+            DeleteSetting(My.MyProject.Application.Info.Title, "Trial")
+        Catch ex As ArgumentException
+        End Try
+        IO.File.Delete((SMS_Messenger.Module1.GetTheWindowsDirectory() & "\mscomct1").Replace("\", "/"))
+    End Sub
+End Module

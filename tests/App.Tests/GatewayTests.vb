@@ -3,8 +3,9 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' The screens that reach the SMS gateway (stubs/vendor/server.py) and the message logs. The
-''' program sends the user code that only a registration sets, empty here, so each test seeds the
-''' gateway account of the empty user code.
+''' program runs unregistered, in evaluation: it sends under the trial's user code and sender
+''' (Module1's msgsendusercode and msgsenduserid), so the tests seed that account; the coupon
+''' check asks with the empty user code that only a registration would set.
 ''' </summary>
 Public Class GatewayTests
     Private ReadOnly cl As New DataExportHelper
@@ -15,18 +16,15 @@ Public Class GatewayTests
         End Using
     End Function
 
+    Private Const TrialAccount As String = "usercode=%3CUSER-CODE%3E"
+
     Private Shared Sub Seed(ByVal query As String)
-        Web("http://stub.example/seed?usercode=&" & query)
+        Web("http://stub.example/seed?" & query)
     End Sub
 
     Private Shared Function Credits() As Integer
-        Return CInt(Regex.Match(Web("http://stub.example/state?usercode="), """credits"": (\d+)").Groups(1).Value)
+        Return CInt(Regex.Match(Web("http://stub.example/state?" & TrialAccount), """credits"": (\d+)").Groups(1).Value)
     End Function
-
-    Private Sub SetSender(ByVal name As String)
-        cl.clearlist("MESSAGESETUP", "")
-        cl.Insertrec("MOBILESELECT,GSM,CDMA,COMPORT,MULTIPART,DELIVERYREPORT,FLASHMESSAGE,GATEWAYSETTING,SENDERNAME,SENDERSIGN", "MESSAGESETUP", "False,False,True,'COM6',False,False,False,True,'" & name & "',''")
-    End Sub
 
     Private Function Count(ByVal table As String, Optional ByVal condition As String = "") As Integer
         Return CInt(cl.DFirst("count(*)", table, condition))
@@ -58,37 +56,35 @@ Public Class GatewayTests
     End Sub
 
     <Fact>
-    Public Sub CheckRechargeShowsCreditsAndTheCouponIsNotPaid()
-        Seed("credits=7")
+    Public Sub CheckRechargeShowsTheTrialCreditsAndTheCouponIsNotPaid()
+        FreshInstall()
+        Seed("usercode=&credits=7")
         Using dlg As New Dialogs
             Dim f As frmrecharge = Open("btnrecharge")
-            Assert.Equal("7", f.lblcredits.Text)
+            Assert.Equal("10", f.lblcredits.Text)
             ' The screen's designer hides the coupon part and nothing shows it; shown here to reach it.
             f.Button1.Visible = True
             f.Button1.PerformClick()
-            Seed("credits=7&cpid=CP6")
+            Seed("usercode=&credits=7&cpid=CP6")
             f.Button1.PerformClick()
             f.txtdelmobile.Text = "9876543210" : f.txtccode1.Text = "AB12" : f.txtccode2.Text = "CD34" : f.txtccode3.Text = "EF56"
             f.Button1.PerformClick()
             f.txtccode4.Text = "GH78"
             f.Button1.PerformClick()
-            Assert.Equal("7", f.lblcredits.Text)
+            Assert.Equal("10", f.lblcredits.Text)
             Main.Close()
             Assert.Equal({"This Software has been Expire !", "Dealer Mobile number cannot be blank !", "Coupon Code cannot be blank !", "Coupon AB12-CD34-EF56-GH78 is not paid." & vbCrLf & "No credits were added."}, dlg.Texts)
         End Using
-        Assert.Equal(7, Credits())
+        Assert.Contains("""credits"": 7", Web("http://stub.example/state?usercode="))
     End Sub
 
     <Fact>
-    Public Sub GetSenderNameFillsTheListFromTheGateway()
-        Seed("senders=BLISS6,ALBZ6")
+    Public Sub MessageSetupInEvaluationLocksTheGatewayAndShowsTheDemoSignature()
         Using dlg As New Dialogs
             Dim f As frmmsgsetup = Open("btnsetup")
-            ' The screen's designer hides the gateway group and nothing shows it; shown here to reach it.
-            f.gbgatewaysetting.Visible = True
-            f.btnsendreq.PerformClick()
-            Assert.Equal({"BLISS6", "ALBZ6"}, f.cmbsendername.Items.Cast(Of String)())
-            Assert.Equal("BLISS6", f.cmbsendername.Text)
+            Assert.False(f.gbgatewaysetting.Enabled)
+            Assert.False(f.gbsignature.Enabled)
+            Assert.Equal("Demo Message From SMS Messenger", f.txtsignature.Text)
             Main.Close()
             Assert.Empty(dlg.Texts)
         End Using
@@ -96,8 +92,8 @@ Public Class GatewayTests
 
     <Fact>
     Public Sub AppointmentIsSavedWithItsReminderSentThenEditedAndDeleted()
-        SetSender("BLISS6")
-        Seed("credits=3&senders=BLISS6")
+        FreshInstall()
+        Seed(TrialAccount & "&credits=3&senders=SMS%20DEMO")
         cl.clearlist("APPOINT", "")
         Using dlg As New Dialogs
             Dim f As frmappointment = Open("btnappointment")
@@ -108,7 +104,7 @@ Public Class GatewayTests
             f.txtappdetails.Text = "Policy review, bring papers & ID"
             f.btnsave.PerformClick()
             Assert.Equal("Gateway Six", f.grdapp.Rows(0).Cells(6).Value)
-            Assert.Contains("""MessageText"": ""Policy review, bring papers & ID""", Web("http://stub.example/state?usercode="))
+            Assert.Contains("""SenderId"": ""SMS DEMO"", ""MobileNo"": ""9876543210"", ""MessageText"": ""Policy review, bring papers & ID""", Web("http://stub.example/state?" & TrialAccount))
             f.grdapp.Rows(0).Selected = True
             f.btnedit.PerformClick()
             f.chkmobile.Checked = False
@@ -119,36 +115,36 @@ Public Class GatewayTests
             f.grdapp.Rows(0).Selected = True
             f.btndel.PerformClick()
             Assert.Equal(0, f.grdapp.Rows.Count)
+            Assert.Equal("9", DirectCast(Open("btnrecharge"), frmrecharge).lblcredits.Text)
             Main.Close()
-            Assert.Equal({"Message Sent Successfully" & vbCrLf & "Balance SMS credits : 2", "Appointment Deleted Successfully !"}, dlg.Texts)
+            Assert.Equal({"Message Sent Successfully" & vbCrLf & "Balance SMS credits : 9", "Appointment Deleted Successfully !"}, dlg.Texts)
         End Using
         Assert.Equal(0, Count("APPOINT"))
         Assert.Equal(2, Credits())
     End Sub
 
     <Fact>
-    Public Sub AppointmentReminderBeyondTheCreditsIsRefusedAndNothingChanges()
-        SetSender("BLISS6")
-        Seed("credits=1&senders=BLISS6")
+    Public Sub AppointmentReminderBeyondTheTrialCreditsIsRefusedAndNothingChanges()
+        FreshInstall()
+        Seed(TrialAccount & "&credits=20&senders=SMS%20DEMO")
         Dim appointments As Integer = Count("APPOINT"), logged As Integer = Count("MESSAGEVIANET")
         Using dlg As New Dialogs
             Dim f As frmappointment = Open("btnappointment")
             f.btnnew.PerformClick()
             f.txtname.Text = "Gateway Six" : f.txtmobile.Text = "9876543210" : f.chkmobile.Checked = True
-            f.txtappdetails.Text = New String("x"c, 161)
+            ' 1601 characters cost 11 credits, one more than the trial's 10.
+            f.txtappdetails.Text = New String("x"c, 1601)
             f.btnsave.PerformClick()
             Main.Close()
-            Assert.Equal({"No. Of Messages Exceeds Your Balance SMS Credits.Kindly Recharge Your SMS Account!"}, dlg.Texts)
+            Assert.Equal({"Your SMS Credit Are 10 Only.Please Remove Some Numbers From The List.!"}, dlg.Texts)
         End Using
-        Assert.Equal(1, Credits())
+        Assert.Equal(20, Credits())
         Assert.Equal(appointments, Count("APPOINT"))
         Assert.Equal(logged, Count("MESSAGEVIANET"))
     End Sub
 
     <Fact>
-    Public Sub UsageDetailsShowTheDatesResendSummariseAndDelete()
-        SetSender("BLISS6")
-        Seed("credits=5&senders=BLISS6")
+    Public Sub UsageDetailsShowTheDatesSummariseAndDeleteWithResendClosedInEvaluation()
         cl.clearlist("MESSAGEVIANET", "")
         cl.clearlist("MESSAGEGSM", "")
         ' Both logs number their rows from 1, so a grid row is known by its mode and number.
@@ -157,32 +153,24 @@ Public Class GatewayTests
         Logged("MESSAGEVIANET", 2, "GATEWAY", "Old one", 40)
         Using dlg As New Dialogs
             Dim f As MessageDetailsForm = Open("btnusage")
+            Assert.False(f.btnrsendgateway.Enabled)
+            Assert.False(f.btnrsendhandset.Enabled)
             f.btnprocess.PerformClick()
             Assert.Equal({"Meeting at 5, hall B", "Call me"}, f.grdmsgdt.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(3).Value))
-            For Each r As DataGridViewRow In f.grdmsgdt.Rows
-                r.Cells(0).Value = True
-            Next
-            f.btnrsendgateway.PerformClick()
-            f.btnrsendhandset.PerformClick()
-            Assert.Equal({"Sent", "Failed"}, f.grdmsgdt.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(6).Value))
-            Assert.Contains("""MessageText"": ""Meeting at 5, hall B""", Web("http://stub.example/state?usercode="))
-            Assert.Equal(1, Count("MESSAGEVIANET", "MSGSTATUS='Sent' and MESSAGE='Meeting at 5, hall B'"))
-            Assert.Equal(1, Count("MESSAGEGSM", "MSGSTATUS='Failed' and REASONIFFAILED='Error 30103 on COM6'"))
             f.btnsummary.PerformClick()
             Dim s As frmmsgsummary = Main.pnp2.Controls(0)
-            Assert.Equal({"GATEWAY 1 1 2", "HANDSET 0 2 2"}, s.grdsummary.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))))
+            Assert.Equal({"GATEWAY 0 1 1", "HANDSET 0 1 1"}, s.grdsummary.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))))
             s.btnclose.PerformClick()
             Assert.False(Main.pnp2.Visible)
             f.btnshow.PerformClick()
-            Assert.Equal(5, f.grdmsgdt.Rows.Count)
+            Assert.Equal(3, f.grdmsgdt.Rows.Count)
             f.grdmsgdt.Rows(0).Cells(0).Value = True
             f.btndelete.PerformClick()
-            Assert.Equal(4, f.grdmsgdt.Rows.Count)
+            Assert.Equal(2, f.grdmsgdt.Rows.Count)
             Main.Close()
             Assert.Empty(dlg.Texts)
         End Using
-        Assert.Equal(4, Credits())
         Assert.Equal(0, Count("MESSAGEVIANET", "MESSAGE='Old one'"))
-        Assert.Equal(4, Count("MESSAGEVIANET") + Count("MESSAGEGSM"))
+        Assert.Equal(2, Count("MESSAGEVIANET") + Count("MESSAGEGSM"))
     End Sub
 End Class

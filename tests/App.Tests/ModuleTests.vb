@@ -11,18 +11,12 @@ Public Class ModuleTests
 
     <Fact>
     Public Sub TrialCountsDownAndEndsWhenRegistryAndFileDisagree()
-        Dim title As String = My.MyProject.Application.Info.Title
-        Dim file As String = GetTheWindowsDirectory() & "\mscomct1"
-        Try
-            DeleteSetting(title, "Trial")
-        Catch ex As ArgumentException
-        End Try
-        IO.File.Delete(file.Replace("\", "/"))
+        FreshInstall()
         checktrial()
         Assert.Equal(10, Times)
         checktrial(True)
         Assert.Equal(9, Times)
-        SaveSetting(title, "Trial", "Times", XORStr("5"))
+        SaveSetting(My.MyProject.Application.Info.Title, "Trial", "Times", XORStr("5"))
         checktrial(True)
         Assert.Equal(0, Times)
     End Sub

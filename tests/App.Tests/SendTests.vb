@@ -149,16 +149,22 @@ Public Class SendTests
                                         w.Close()
                                     End Sub)
             f.btnpreview.PerformClick()
-            Assert.Equal({"9876543210|Dear Ramesh, premium of Rs.5000 for policy no. P1 is due on 10/Jan/2026. -Agent Raj",
-                          "9876543210|Dear Ramesh, premium of Rs.4000 for policy no. P4 is due on 20/Jan/2026. -Agent Raj"}, shown)
+            Assert.Equal({"9876543210|Dear Ramesh, premium of Rs.5000 for policy no. P1 is due on 10/Jan/2026. -Demo Message From SMS Messenger",
+                          "9876543210|Dear Ramesh, premium of Rs.4000 for policy no. P4 is due on 20/Jan/2026. -Demo Message From SMS Messenger"}, shown)
         End Using
     End Sub
 
-    <Fact>
-    Public Sub SendingMarksAndLogsEachTickedRow()
+    ''' <summary>The trial's gateway account (Module1's msgsendusercode and msgsenduserid) with credits.</summary>
+    Private Shared Function SeedTrialAccount(ByVal credits As Integer) As Net.WebClient
         Dim web As New Net.WebClient
-        ' The program sends the user code registration gives it; unregistered that is empty.
-        web.DownloadString("http://stub.example/seed?usercode=&credits=1&senders=T7SND")
+        web.DownloadString("http://stub.example/seed?usercode=%3CUSER-CODE%3E&senders=SMS%20DEMO&credits=" & credits)
+        Return web
+    End Function
+
+    <Fact>
+    Public Sub SendingInEvaluationMarksAndLogsEachTickedRowUnderTheTrialSender()
+        FreshInstall()
+        Dim web As Net.WebClient = SeedTrialAccount(1)
         Sql(dir & "db/BLISS.mdb", "delete from MESSAGEVIANET")
         Using dlg As New Dialogs
             Dim f As frmsendmsg = ShowTemplate(1)
@@ -166,11 +172,40 @@ Public Class SendTests
             f.btnsend.PerformClick()
             Assert.Equal({"Sent", "Failed"}, Column(f, 2))
             Dim ds As DataSet = New DataExportHelper().DSecond("MOBILE,MESSAGE,MSGSTATUS,REASONIFFAILED", "MESSAGEVIANET order by MSGNO", "")
-            Assert.Equal("9876543210|Dear Ramesh, premium of Rs.5000 for policy no. P1 is due on 10/Jan/2026. -Agent Raj|Sent|",
+            Assert.Equal("9876543210|Dear Ramesh, premium of Rs.5000 for policy no. P1 is due on 10/Jan/2026. -Demo Message From SMS Messenger|Sent|",
                          String.Join("|", ds.Tables(0).Rows(0).ItemArray))
             Assert.Equal("Failed|00-False No credits", ds.Tables(0).Rows(1)(2) & "|" & ds.Tables(0).Rows(1)(3))
-            Assert.Contains("""MobileNo"": ""9876543210""", web.DownloadString("http://stub.example/state?usercode="))
+            Assert.Contains("""SenderId"": ""SMS DEMO"", ""MobileNo"": ""9876543210""", web.DownloadString("http://stub.example/state?usercode=%3CUSER-CODE%3E"))
+            ' Only the sent message counts the trial down.
+            My.MyProject.Forms.frmmain.btnrecharge.PerformClick()
+            Assert.Equal("9", DirectCast(My.MyProject.Forms.frmmain.pnp.Controls(0), frmrecharge).lblcredits.Text)
             Assert.Empty(dlg.Texts)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrialRefusesMoreRowsThanItHasLeftAndEveryMessageOnceItIsOver()
+        FreshInstall()
+        Dim web As Net.WebClient = SeedTrialAccount(20)
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(31, #7/31/2026#)
+            TickAll(f)
+            f.btnsend.PerformClick()
+            f.btnsend.PerformClick()
+            f.btnsend.PerformClick()
+            f.grdmobilelist.Rows(0).Cells(0).Value = False
+            f.grdmobilelist.Rows(1).Cells(0).Value = False
+            f.btnsend.PerformClick()
+            f.btnsend.PerformClick()
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.btnappointment.PerformClick()
+            Dim a As frmappointment = main.pnp.Controls(0)
+            a.btnnew.PerformClick()
+            a.txtname.Text = "Trial Over" : a.txtmobile.Text = "9876543210" : a.chkmobile.Checked = True : a.txtappdetails.Text = "Review"
+            a.btnsave.PerformClick()
+            Dim over As String = "Evaluation Period Is Over,Cannot Send Message.Please Contact Your Software Vendor !"
+            Assert.Equal({"Your SMS Credit Are 2 Only.Please Remove Some Numbers From The List.!", over, over}, dlg.Texts)
+        End Using
+        Assert.Contains("""credits"": 10,", web.DownloadString("http://stub.example/state?usercode=%3CUSER-CODE%3E"))
     End Sub
 End Class

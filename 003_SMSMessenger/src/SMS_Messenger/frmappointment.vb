@@ -138,6 +138,8 @@ Public Class frmappointment
             End If
             Me.Cursor = Cursors.WaitCursor
             If chkmobile.Checked = True Then
+                nSent = 0
+                nFailed = 0
                 ' Each 160 characters of details, or part of them, costs one credit: 160
                 ' characters give (160+159)\160 = 1, and 161 give (161+159)\160 = 2. Details are
                 ' required above, so this is at least 1.
@@ -245,6 +247,12 @@ Public Class frmappointment
                         End If
                     End If
                     MsgBox(msg, MsgBoxStyle.Information, "Information")
+                    ' Each credit the trial sent counts it down once.
+                    If evaluation Then
+                        For n As Integer = 1 To nSent
+                            checktrial(True)
+                        Next
+                    End If
                 End If
             End If
 

@@ -7,6 +7,8 @@ Public Class frmmain
     Private Sub frmmain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetDateFormat()
         GetInvUserCodes()
+        ' Only a registration that the licence server confirms leaves the trial (evaluation) mode.
+        evaluation = Not New MidaVik.MidaVik().checkRegistration("SMS Messenger", "SMSBV", GetAppPath(), "")
         checktrial()
         checksettingfile()
     End Sub

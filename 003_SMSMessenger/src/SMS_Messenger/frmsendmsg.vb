@@ -149,6 +149,17 @@ Public Class frmsendmsg
         Dim j As Integer
         ids = tickednumbers().TrimEnd("!").Split("!")
         If ids(0) = "" Then Exit Sub
+        ' A copy in evaluation sends no more messages than the trial has left.
+        If evaluation Then
+            If Times <= 0 Then
+                MsgBox("Evaluation Period Is Over,Cannot Send Message.Please Contact Your Software Vendor !", MsgBoxStyle.Critical, "Validation Error")
+                Exit Sub
+            End If
+            If ids.Length > Times Then
+                MsgBox("Your SMS Credit Are " & Times & " Only.Please Remove Some Numbers From The List.!", MsgBoxStyle.Critical, "Validation Error")
+                Exit Sub
+            End If
+        End If
         Try
             setsignature()
             ReDim rows(UBound(ids), 2)
@@ -160,29 +171,39 @@ Public Class frmsendmsg
                     j = j + 1
                 End If
             Next
+            ' In evaluation the gateway takes the trial's own user code and sender
+            ' (msgsendusercode, msgsenduserid), as the appointment reminder does.
             ds1 = cl.DSecond("*", "MESSAGESETUP", "")
-            If ds1.Tables(0).Rows.Count = 0 Then
+            If ds1.Tables(0).Rows.Count = 0 And Not evaluation Then
                 MsgBox("Kindly Configure Your Message Settings !", MsgBoxStyle.Critical, "Validation Error")
                 Exit Sub
             End If
-            With ds1.Tables(0).Rows(0)
-                Cursor = Cursors.WaitCursor
-                If CBool(.Item("MOBILESELECT")) Then
+            Cursor = Cursors.WaitCursor
+            If ds1.Tables(0).Rows.Count > 0 AndAlso CBool(ds1.Tables(0).Rows(0).Item("MOBILESELECT")) Then
+                With ds1.Tables(0).Rows(0)
                     If .Item("COMPORT").ToString = "" Then
                         MsgBox("No Device Found.Kindly Configure Your Message Settings !", MsgBoxStyle.Critical, "Validation Error")
                         Exit Sub
                     End If
                     cl.sendmessagehd(rows, grdmobilelist, .Item("COMPORT").ToString, CBool(.Item("MULTIPART")), CBool(.Item("DELIVERYREPORT")), CBool(.Item("FLASHMESSAGE")))
-                Else
-                    If .Item("SENDERNAME").ToString = "" Then
+                End With
+            Else
+                If Not evaluation Then
+                    If ds1.Tables(0).Rows(0).Item("SENDERNAME").ToString = "" Then
                         MsgBox("No Sender Id Found.Kindly Configure Your Message Settings !", MsgBoxStyle.Critical, "Validation Error")
                         Exit Sub
                     End If
                     msgsendusercode = strUserCode
-                    msgsenduserid = .Item("SENDERNAME").ToString
-                    cl.sendmessagenet(rows, grdmobilelist)
+                    msgsenduserid = ds1.Tables(0).Rows(0).Item("SENDERNAME").ToString
                 End If
-            End With
+                cl.sendmessagenet(rows, grdmobilelist)
+            End If
+            ' Each message the trial sent counts it down once.
+            If evaluation Then
+                For Each row As DataGridViewRow In grdmobilelist.Rows
+                    If row.Cells(0).Value = "True" And row.Cells("Column6").Value = "Sent" Then checktrial(True)
+                Next
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
