@@ -145,11 +145,26 @@ namespace zennora.Tests
             h.Rows[1]["Select"] = true;
             h.Rows[3]["Select"] = true;
             m.btnResend.PerformClick();
-            Assert.Equal("a3,a0", m.txtMessage.Text);
-            Assert.Equal("bc3,c0", m.txtReceiver.Text);
+            Assert.Equal("d3,d0", m.txtMessage.Text);
+            Assert.Equal("b3,b0", m.txtReceiver.Text);
             m.btnEdit.PerformClick();
             Assert.Equal(before + l0 + "\n" + l3 + "\n" + Environment.NewLine, File.ReadAllText(history));
             Assert.Equal(6, ((DataTable)m.dataGridHistory.DataSource).Rows.Count);
+        }
+
+        [Fact]
+        public void A_two_line_message_is_logged_as_one_history_row_with_the_whole_message()
+        {
+            string history = Temp("");
+            using main m = Screen(Temp(""), history);
+            m.txtReceiver.Text = "111";
+            m.txtMessage.Text = "Line one\r\nLine two";
+            Assert.Equal(0, Dismissing(m.btnSend.PerformClick));
+            DataGrid reloaded = new DataGrid();
+            Assert.Equal(0, Dismissing(() => new MyDesign().dataGridHistory(reloaded, history)));
+            DataTable h = (DataTable)reloaded.DataSource;
+            Assert.Equal(2, h.Rows.Count);
+            Assert.Equal("Line one Line two", h.Rows[1]["Message Content"]);
         }
     }
 }

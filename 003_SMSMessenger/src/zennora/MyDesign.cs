@@ -517,8 +517,8 @@ namespace zennora
                             if (G[0].ToString() != "")
                             {
 
-                                contact = G[3].ToString() + ',' + contact;
-                                msg = G[1].ToString() + ',' + msg;
+                                contact = G[2].ToString() + ',' + contact;
+                                msg = G[4].ToString() + ',' + msg;
                                 GetRow = G[2].ToString();
 
                             }
@@ -535,7 +535,7 @@ namespace zennora
                 msg = msg.Substring(0, msg.Length - 1);
                 GetRow = GetRow.Substring(0, GetRow.Length - 1);
       
-                msg1 = GetRow + contact ;
+                msg1 = contact ;
                 tx.Text = msg;
             }
             return msg1.ToString();
