@@ -36,4 +36,11 @@ Public Module Trial
         End Try
         IO.File.Delete((SMS_Messenger.Module1.GetTheWindowsDirectory() & "\mscomct1").Replace("\", "/"))
     End Sub
+
+    ''' <summary>Seeds the gateway stand-in's account that evaluation sends under (Module1's msgsendusercode, msgsenduserid).</summary>
+    Public Function SeedTrialAccount(ByVal credits As Integer) As Net.WebClient
+        Dim web As New Net.WebClient
+        web.DownloadString("http://stub.example/seed?usercode=%3CUSER-CODE%3E&senders=SMS%20DEMO&credits=" & credits)
+        Return web
+    End Function
 End Module

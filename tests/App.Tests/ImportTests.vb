@@ -93,15 +93,27 @@ Public Class ImportTests
     End Sub
 
     <Fact>
-    Public Sub CsvFileWithoutNameField()
+    Public Sub CsvFileWithoutNameFieldThenTheTypedMessageIsSentToEachNumber()
         Dim file = Path.Combine(dir, "import_numbers.csv")
         IO.File.WriteAllText(file, "id,phone,who" & vbCrLf & "1,+919812345678,Om" & vbCrLf & "2,,Nil" & vbCrLf & "3,9000000001,Sam" & vbCrLf)
+        FreshInstall()
+        Dim web As Net.WebClient = SeedTrialAccount(5)
         Using dlg As New Dialogs
             Dim nums = Steps(Source(3, file), "phone")
             Assert.Equal(2, nums.grdnumbers.Rows.Count)
             TickAll(nums)
             nums.btnnext.PerformClick()
             Assert.Equal({"+919812345678 ", "9000000001 "}, SendGrid())
+            Dim f As frmsendmsg = My.MyProject.Forms.frmsendmsg
+            f.txtmessage.Text = "Hello all"
+            For Each r As DataGridViewRow In f.grdmobilelist.Rows
+                r.Cells(0).Value = True
+            Next
+            f.btnsend.PerformClick()
+            Dim state As String = web.DownloadString("http://stub.example/state?usercode=%3CUSER-CODE%3E")
+            For Each number As String In {"9812345678", "9000000001"}
+                Assert.Contains("""MobileNo"": """ & number & """, ""MessageText"": ""Hello all -Demo Message From SMS Messenger""", state)
+            Next
             main.Close()
             Assert.Empty(dlg.Texts)
         End Using

@@ -93,6 +93,17 @@ Public Class SendTests
     End Sub
 
     <Fact>
+    Public Sub ShowRecordsStoppedByAMissingPathLeavesNoRowsOfTheTemplateBefore()
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(1)
+            f.cmbtemplate.SelectedValue = 10
+            f.btnshow.PerformClick()
+            Assert.Equal({"Set The Database Path In Message Setup !"}, dlg.Texts)
+            Assert.Equal(0, f.grdmobilelist.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LateFeeTemplateAddsInterestOnThePremiumUnpaidFor50Days()
         Sql(agentdb, "update policies set NEXTPREM=? where policy_no='P1'", Date.Today.AddDays(-50))
         Using dlg As New Dialogs
@@ -153,13 +164,6 @@ Public Class SendTests
                           "9876543210|Dear Ramesh, premium of Rs.4000 for policy no. P4 is due on 20/Jan/2026. -Demo Message From SMS Messenger"}, shown)
         End Using
     End Sub
-
-    ''' <summary>The trial's gateway account (Module1's msgsendusercode and msgsenduserid) with credits.</summary>
-    Private Shared Function SeedTrialAccount(ByVal credits As Integer) As Net.WebClient
-        Dim web As New Net.WebClient
-        web.DownloadString("http://stub.example/seed?usercode=%3CUSER-CODE%3E&senders=SMS%20DEMO&credits=" & credits)
-        Return web
-    End Function
 
     <Fact>
     Public Sub SendingInEvaluationMarksAndLogsEachTickedRowUnderTheTrialSender()

@@ -7,6 +7,7 @@ Namespace ACCESSINFO
         Inherits DataGridViewColumnHeaderCell
 
         Public Property Checked As Boolean
+        Private clicked As Boolean
 
         Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle, ByVal rowIndex As Integer, ByVal dataGridViewElementState As DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As DataGridViewCellStyle, ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
             MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, dataGridViewElementState, value, formattedValue, errorText, cellStyle, advancedBorderStyle, paintParts)
@@ -17,6 +18,16 @@ Namespace ACCESSINFO
         Protected Overrides Sub OnMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
             toggle()
             MyBase.OnMouseClick(e)
+        End Sub
+
+        ''' <summary>
+        ''' For the grid's ColumnHeaderMouseClick: .NET passes the click to this cell, which ticks the
+        ''' rows itself; Mono raises only the grid's event, so the rows are ticked here when the cell
+        ''' did not toggle.
+        ''' </summary>
+        Public Sub headerclick()
+            If Checked = clicked Then toggle()
+            clicked = Checked
         End Sub
 
         ''' <summary>Flips the header's tick and gives every row of the column the new tick.</summary>

@@ -6,7 +6,6 @@ Public Class frmimportnum
     '###############################################
 
     Private cl As New DataExportHelper
-    Private ticked As Boolean
 
     Private Sub btnback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnback.Click
         'Move to Previous Form; frmimportname makes a new one on Next
@@ -23,13 +22,7 @@ Public Class frmimportnum
     End Sub
 
     Private Sub grdnumbers_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdnumbers.ColumnHeaderMouseClick
-        If e.ColumnIndex = 0 Then
-            Dim hdr As datagrid = grdnumbers.Columns(0).HeaderCell
-            ' .NET passes the click to the tick-all header cell, which ticks the rows itself; Mono
-            ' raises only this event, so the rows are ticked here when the header did not toggle.
-            If hdr.Checked = ticked Then hdr.toggle()
-            ticked = hdr.Checked
-        End If
+        If e.ColumnIndex = 0 Then DirectCast(grdnumbers.Columns(0).HeaderCell, datagrid).headerclick()
     End Sub
 
     Private Sub btnnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnnext.Click
@@ -37,19 +30,24 @@ Public Class frmimportnum
         Dim arr(grdnumbers.Rows.Count - 1, 3) As String
         Dim lstr As String = ""
         Dim i As Integer
+        ' getnewmergemsg gives these rows the typed message: they are no template's rows.
+        usertemplate = False
+        PendingUrlData = ""
         For i = 0 To grdnumbers.Rows.Count - 1
             arr(i, 0) = grdnumbers.Rows(i).Cells(1).Value & ""
             arr(i, 1) = ""
             arr(i, 2) = i + 1
             arr(i, 3) = grdnumbers.Rows(i).Cells(2).Value & ""
             ' setgrid leaves out the rows listed here: the unticked ones.
-            If Not grdnumbers.Rows(i).Cells(0).Value = True Then lstr = lstr & i & ","
+            If Not grdnumbers.Rows(i).Cells(0).Value = True Then lstr = lstr & i & "," Else PendingUrlData = PendingUrlData & arr(i, 0) & "~" & arr(i, 2) & "!"
         Next
         If lstr.Split(",").Length > grdnumbers.Rows.Count Then
             MsgBox("Select Mobile Number !", vbCritical, "Validation Error")
             Exit Sub
         End If
         setgrid(arr, frmsendmsg.txtmessage.Text, lstr)
+        ' A message typed before the import goes to the new rows too.
+        If frmsendmsg.txtmessage.Text <> "" Then getnewmergemsg(frmsendmsg, frmsendmsg.txtmessage.Text)
         cl.closeform()
     End Sub
 End Class

@@ -9,18 +9,28 @@ Public Class frmsendmsg
     Private dt_grid As New datagrid
 
     Private Sub frmsendmsg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ds As DataSet
         Try
             grdmobilelist.Columns(0).HeaderCell = dt_grid
             dtfrom.Value = Date.Today
             dtto.Value = Date.Today
             chksign = IIf(chksignature.Checked, "y", "n")
-            ds = cl.DSecond("TemplateID,TemplateName", "TEMPLATE order by TemplateID", "")
-            cmbtemplate.DataSource = ds.Tables(0)
-            cmbtemplate.DisplayMember = "TemplateName"
-            cmbtemplate.ValueMember = "TemplateID"
+            filltemplates()
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>The templates, read again each time the list opens, so that one saved meanwhile in Message Merge is offered.</summary>
+    Private Sub filltemplates() Handles cmbtemplate.DropDown
+        Dim ds As DataSet = cl.DSecond("TemplateID,TemplateName", "TEMPLATE order by TemplateID", "")
+        Dim selected As Object = cmbtemplate.SelectedValue
+        cmbtemplate.DataSource = ds.Tables(0)
+        cmbtemplate.DisplayMember = "TemplateName"
+        cmbtemplate.ValueMember = "TemplateID"
+        If selected IsNot Nothing Then cmbtemplate.SelectedValue = selected
+    End Sub
+
+    Private Sub grdmobilelist_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles grdmobilelist.ColumnHeaderMouseClick
+        If e.ColumnIndex = 0 Then dt_grid.headerclick()
     End Sub
 
     ''' <summary>
@@ -37,6 +47,9 @@ Public Class frmsendmsg
         End If
         Try
             Cursor = Cursors.WaitCursor
+            ' The rows of the template shown before go, whether or not this one shows any.
+            grdmobilelist.Rows.Clear()
+            usertemplate = False
             templateid_val = cmbtemplate.SelectedValue.ToString
             fromduedate = Format(dtfrom.Value, "dd/MM/yyyy")
             toduedate = Format(dtto.Value, "dd/MM/yyyy")
@@ -53,12 +66,10 @@ Public Class frmsendmsg
                 tablename = .Item("AdditionalInfo").ToString
                 colname = .Item("MobileField").ToString
                 TextOne = .Item("Condition").ToString.Replace("<", "'")
-                usertemplate = True
                 iscustom = Array.IndexOf(New String() {"9", "18", "19", "28", "29", "30"}, templateid_val) >= 0
                 showmessage = IIf(iscustom, "<Type your custom message here>", .Item("TempMessage").ToString)
                 merge1 = cl.mergepreview(True, showmessage)
                 If merge1 Is Nothing OrElse UBound(merge1) < 0 Then
-                    grdmobilelist.Rows.Clear()
                     MsgBox("No Record Found !", MsgBoxStyle.Information, "SMS MESSENGER")
                     Exit Sub
                 End If
@@ -69,6 +80,7 @@ Public Class frmsendmsg
                     arr(i, 2) = merge1(i, 2)
                     arr(i, 3) = ""
                 Next
+                usertemplate = True
                 setgrid(arr, showmessage, IIf(CBool(.Item("REMOVEDUPLICATE")), removeduplicates(arr), ""))
             End With
             PendingUrlData = ""
