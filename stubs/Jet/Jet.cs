@@ -275,9 +275,9 @@ public class OleDbCommandBuilder : DbCommandBuilder
 }
 
 // Jet SQL to SQLite: #MM/dd/yyyy# and 'dd/MM/yyyy' dates (the program's setting, else the current
-// culture's) become 'yyyy-MM-dd HH:mm:ss' (the form Mono.Data.Sqlite stores), '?' becomes @p0..,
-// '&' and a string '+' become '||', True/False become 1/0, an ORDER BY before UNION moves to the
-// end and "union (select ...)" loses its brackets.
+// culture's, else MM/dd as Jet reads a date that is no valid day/month) become 'yyyy-MM-dd HH:mm:ss'
+// (the form Mono.Data.Sqlite stores), '?' becomes @p0.., '&' and a string '+' become '||', True/False
+// become 1/0, an ORDER BY before UNION moves to the end and "union (select ...)" loses its brackets.
 static class JetSql
 {
     static readonly Regex Tok = new Regex(@"'(?:[^']|'')*'|#[^#]*#|\[[^\]]*\]|`[^`]*`|""[^""]*""|\w+|\s+|<>|<=|>=|.", RegexOptions.Singleline);
@@ -352,7 +352,8 @@ static class JetSql
     }
 }
 
-// Dates for the Jet functions below, which give NULL for what is not a date.
+// Dates for the Jet functions below, which give NULL for what is not a date. Like Jet, a date that
+// is no valid day/month is read as month/day.
 static class JetDate
 {
     static readonly string[] Forms = { JetSql.Iso, "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss", "d/M/yyyy", "d/M/yyyy H:mm", "d/M/yyyy H:mm:ss", "d/M/yyyy h:mm tt", "d/M/yyyy h:mm:ss tt", "d/M/yyyy h:mmtt", "M-yyyy", "MMM-yyyy" };
@@ -372,7 +373,7 @@ static class JetDate
         if (o is DateTime) return (DateTime)o;
         DateTime d;
         string s = Convert.ToString(o, CultureInfo.InvariantCulture).Trim();
-        return DateTime.TryParseExact(s, Forms, CultureInfo.InvariantCulture, DateTimeStyles.None, out d) || DateTime.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, out d) ? d : (DateTime?)null;
+        return DateTime.TryParseExact(s, Forms, CultureInfo.InvariantCulture, DateTimeStyles.None, out d) || DateTime.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, out d) || DateTime.TryParseExact(s, UsForms, CultureInfo.InvariantCulture, DateTimeStyles.None, out d) ? d : (DateTime?)null;
     }
 }
 

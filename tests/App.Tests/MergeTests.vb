@@ -123,4 +123,38 @@ Public Class MergeTests
         Assert.Equal({"name", "Bye <mobile> 1000", "[amount] > 5", moved}, {Saved(1000)("MobileField"), Saved(1000)("TempMessage"), Saved(1000)("Condition"), Saved(1000)("TemplatePath")})
         Assert.Equal({"name", "Bye <mobile> 8800", file}, {Saved(8800)("MobileField"), Saved(8800)("TempMessage"), Saved(8800)("TemplatePath")})
     End Sub
+
+    <Fact>
+    Public Sub ExcelTemplateWithADateConditionFindsItsRowsOnTheSendScreen()
+        cl.clearlist("TEMPLATE", "TemplateName='Dues5'")
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            Dim src As frmaddmerge = OpenWizard(main, Nothing)
+            src.txttempname.Text = "Dues5"
+            src.cmbsource.SelectedIndex = 2
+            ' The file dialog's OK, as Browse gets it: the path and the sheet list.
+            src.cdtemplate.FileName = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../data/dues.xlsx"))
+            GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(src.cdtemplate, {New ComponentModel.CancelEventArgs})
+            src.btnnext.PerformClick()
+            Dim nxt As frmaddmergenext = main.pnp3.Controls(1)
+            nxt.grdtempfields.Rows(1).Cells(2).Value = True
+            nxt.txtmsg.Text = "Dear <name>, pay by <duedate>."
+            nxt.btncondition.PerformClick()
+            Dim q As frmaddquery = main.pnp2.Controls("frmaddquery")
+            q.cmbfield.Text = "duedate"
+            q.cmboperator.Text = "<="
+            q.TextBox1.Text = "20/12/2026"
+            q.btnadd.PerformClick()
+            q.btnok.PerformClick()
+            nxt.btnfinish.PerformClick()
+            main.btnsend.PerformClick()
+            Dim f As frmsendmsg = main.pnp.Controls("frmsendmsg")
+            f.cmbtemplate.SelectedValue = cl.DFirst("TemplateID", "TEMPLATE", "TemplateName='Dues5'")
+            f.btnshow.PerformClick()
+            Assert.Equal({"Template Saved Succesfully !"}, dlg.Texts)
+            Assert.Equal("9876543210", f.grdmobilelist.Rows.Cast(Of DataGridViewRow).Single().Cells(1).Value)
+            main.Close()
+        End Using
+    End Sub
 End Class
