@@ -157,4 +157,23 @@ Public Class MergeTests
             main.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EditKeepsTheStoredConditionThroughAnUntouchedConditionStep()
+        Dim file As String = AgentDb("agent6.mdb")
+        cl.clearlist("TEMPLATE", "TemplateID=8600")
+        cl.Insertrec("TemplateID,TemplateName,TemplateDS,TemplatePath,AdditionalInfo,MobileField,MobileFieldType,TempMessage,Condition", "TEMPLATE", "8600,'Edit8600','Ms Access','" & file & "','people','mobile','Text','Hi <name>','[name] = <Asha<'")
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            OpenWizard(main, 8600).btnnext.PerformClick()
+            Dim nxt As frmaddmergenext = main.pnp3.Controls(1)
+            nxt.btncondition.PerformClick()
+            DirectCast(main.pnp2.Controls("frmaddquery"), frmaddquery).btnok.PerformClick()
+            nxt.btnfinish.PerformClick()
+            main.Close()
+            Assert.Equal({"Template Saved Succesfully !"}, dlg.Texts)
+        End Using
+        Assert.Equal("[name] = <Asha<", Saved(8600)("Condition"))
+    End Sub
 End Class
