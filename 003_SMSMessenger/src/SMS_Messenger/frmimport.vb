@@ -27,13 +27,13 @@ Public Class frmimport
         With cdimport
             .Title = "Please select a file"
             .Filter = New String() {"", "Excel File| *.xls; *.xlsx", "Access Databases| *.MDB; *.ACCDB", "CSV File| *.csv", "Text File| *.txt"}(cmbsource.SelectedIndex)
-            .ShowDialog()
+            ' The sheets or tables are listed once the dialog has closed: Mono ignores a click meanwhile.
+            If .ShowDialog() = DialogResult.OK And btnopen.Enabled Then btnopen.PerformClick()
         End With
     End Sub
 
     Private Sub cdimport_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cdimport.FileOk
         txtfile.Text = cdimport.FileName
-        If btnopen.Enabled Then btnopen.PerformClick()
     End Sub
 
     Private Sub btnopen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnopen.Click
