@@ -8,10 +8,21 @@ namespace ASmsCtrl
         void Activate(string key);
         int GetDeviceCount();
         string GetDevice(int index);
+        string Device { get; set; }
+        string MessageRecipient { get; set; }
+        string MessageData { get; set; }
+        int MessageType { get; set; }
+        bool RequestStatusReport { get; set; }
+        void Send();
     }
 
     public interface GsmIn { }
-    public interface Constants { }
+    public interface Constants
+    {
+        int asMESSAGETYPE_TEXT { get; }
+        int asMESSAGETYPE_TEXT_MULTIPART { get; }
+        int asMESSAGETYPE_FLASH { get; }
+    }
 
     public class GsmOutClass : GsmOut
     {
@@ -23,8 +34,24 @@ namespace ASmsCtrl
         public int GetDeviceCount() { return 0; }
 
         public string GetDevice(int index) { throw new System.ArgumentOutOfRangeException("index"); }
+
+        public string Device { get; set; }
+        public string MessageRecipient { get; set; }
+        public string MessageData { get; set; }
+        public int MessageType { get; set; }
+        public bool RequestStatusReport { get; set; }
+
+        /// <summary>Never activated, so nothing is sent.</summary>
+        public void Send() { LastError = 30103; }
     }
 
     public class GsmInClass : GsmIn { }
-    public class ConstantsClass : Constants { }
+
+    /// <summary>The message types; the values are this stand-in's own.</summary>
+    public class ConstantsClass : Constants
+    {
+        public int asMESSAGETYPE_TEXT { get { return 0; } }
+        public int asMESSAGETYPE_TEXT_MULTIPART { get { return 1; } }
+        public int asMESSAGETYPE_FLASH { get { return 2; } }
+    }
 }

@@ -645,16 +645,28 @@ Partial Public Class DataExportHelper
         Next
     End Sub
     ''' <summary>
-    ''' Sends each row through the handset on comport with the SMS component, logs it in MESSAGEGSM
-    ''' and marks the grid row as sendmessagenet does. A component that is not activated sends
-    ''' nothing, and every row is logged failed with the component's error.
+    ''' Sends each row through the handset on comport with the SMS component (multipart or flash,
+    ''' with a delivery report as set up), logs it in MESSAGEGSM with its own result and marks the
+    ''' grid row as sendmessagenet does. A component that is not activated sends nothing, and every
+    ''' row is logged failed with the component's error.
     ''' </summary>
     Public Sub sendmessagehd(ByVal rows(,) As String, ByVal grid As DataGridView, ByVal comport As String, ByVal multipart As Boolean, ByVal delivery As Boolean, ByVal flash As Boolean)
         Dim mgsm As ASmsCtrl.GsmOut = New ASmsCtrl.GsmOutClass
+        Dim mconstants As ASmsCtrl.Constants = New ASmsCtrl.ConstantsClass
         mgsm.Activate("YOUR-ASMSCTRL-LICENSE-KEY")
+        Dim activated As Boolean = mgsm.LastError = 0
         For j As Integer = 0 To UBound(rows)
-            logmessage("MESSAGEGSM", rows(j, 0), rows(j, 1), "HANDSET", "Failed", "Error " & mgsm.LastError & " on " & comport)
-            markrow(grid, rows(j, 2), "HANDSET", "Failed")
+            If activated Then
+                mgsm.Device = comport
+                mgsm.MessageRecipient = rows(j, 0)
+                mgsm.MessageData = rows(j, 1)
+                mgsm.MessageType = IIf(flash, mconstants.asMESSAGETYPE_FLASH, IIf(multipart, mconstants.asMESSAGETYPE_TEXT_MULTIPART, mconstants.asMESSAGETYPE_TEXT))
+                mgsm.RequestStatusReport = delivery
+                mgsm.Send()
+            End If
+            Dim status As String = IIf(mgsm.LastError = 0, "Sent", "Failed")
+            logmessage("MESSAGEGSM", rows(j, 0), rows(j, 1), "HANDSET", status, IIf(status = "Sent", "", "Error " & mgsm.LastError & " on " & comport))
+            markrow(grid, rows(j, 2), "HANDSET", status)
         Next
     End Sub
     Private Sub logmessage(ByVal table As String, ByVal mobile As String, ByVal msg As String, ByVal mode As String, ByVal status As String, ByVal reason As String)
