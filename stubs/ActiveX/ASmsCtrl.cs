@@ -8,21 +8,11 @@ namespace ASmsCtrl
         void Activate(string key);
         int GetDeviceCount();
         string GetDevice(int index);
-        string Device { get; set; }
-        string MessageRecipient { get; set; }
-        string MessageData { get; set; }
-        int MessageType { get; set; }
-        bool RequestStatusReport { get; set; }
-        void Send();
+        void Send(string device, string recipient, string text, bool multipart, bool statusreport, bool flash);
     }
 
     public interface GsmIn { }
-    public interface Constants
-    {
-        int asMESSAGETYPE_TEXT { get; }
-        int asMESSAGETYPE_TEXT_MULTIPART { get; }
-        int asMESSAGETYPE_FLASH { get; }
-    }
+    public interface Constants { }
 
     public class GsmOutClass : GsmOut
     {
@@ -35,23 +25,10 @@ namespace ASmsCtrl
 
         public string GetDevice(int index) { throw new System.ArgumentOutOfRangeException("index"); }
 
-        public string Device { get; set; }
-        public string MessageRecipient { get; set; }
-        public string MessageData { get; set; }
-        public int MessageType { get; set; }
-        public bool RequestStatusReport { get; set; }
-
-        /// <summary>Never activated, so nothing is sent.</summary>
-        public void Send() { LastError = 30103; }
+        /// <summary>Never activated, so nothing is sent: the send fails as the activation did.</summary>
+        public void Send(string device, string recipient, string text, bool multipart, bool statusreport, bool flash) { LastError = 30103; }
     }
 
     public class GsmInClass : GsmIn { }
-
-    /// <summary>The message types; the values are this stand-in's own.</summary>
-    public class ConstantsClass : Constants
-    {
-        public int asMESSAGETYPE_TEXT { get { return 0; } }
-        public int asMESSAGETYPE_TEXT_MULTIPART { get { return 1; } }
-        public int asMESSAGETYPE_FLASH { get { return 2; } }
-    }
+    public class ConstantsClass : Constants { }
 }

@@ -188,6 +188,21 @@ Public Class SendTests
     End Sub
 
     <Fact>
+    Public Sub HandsetSendLogsEachRowFailedWithTheComponentsErrorWhileItsLicenceRefuses()
+        FreshInstall()
+        Sql(dir & "db/BLISS.mdb", "update MESSAGESETUP set MOBILESELECT=True, GSM=True, COMPORT='COM6'")
+        Sql(dir & "db/BLISS.mdb", "delete from MESSAGEGSM")
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(1)
+            TickAll(f)
+            f.btnsend.PerformClick()
+            Assert.Equal({"Failed", "Failed"}, Column(f, 2))
+            Assert.Equal(2, CInt(New DataExportHelper().DFirst("count(*)", "MESSAGEGSM", "MSGSTATUS='Failed' and REASONIFFAILED='Error 30103 on COM6'")))
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TrialRefusesMoreRowsThanItHasLeftAndEveryMessageOnceItIsOver()
         FreshInstall()
         Dim web As Net.WebClient = SeedTrialAccount(20)

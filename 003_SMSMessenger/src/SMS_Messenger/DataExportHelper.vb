@@ -652,18 +652,10 @@ Partial Public Class DataExportHelper
     ''' </summary>
     Public Sub sendmessagehd(ByVal rows(,) As String, ByVal grid As DataGridView, ByVal comport As String, ByVal multipart As Boolean, ByVal delivery As Boolean, ByVal flash As Boolean)
         Dim mgsm As ASmsCtrl.GsmOut = New ASmsCtrl.GsmOutClass
-        Dim mconstants As ASmsCtrl.Constants = New ASmsCtrl.ConstantsClass
         mgsm.Activate("YOUR-ASMSCTRL-LICENSE-KEY")
         Dim activated As Boolean = mgsm.LastError = 0
         For j As Integer = 0 To UBound(rows)
-            If activated Then
-                mgsm.Device = comport
-                mgsm.MessageRecipient = rows(j, 0)
-                mgsm.MessageData = rows(j, 1)
-                mgsm.MessageType = IIf(flash, mconstants.asMESSAGETYPE_FLASH, IIf(multipart, mconstants.asMESSAGETYPE_TEXT_MULTIPART, mconstants.asMESSAGETYPE_TEXT))
-                mgsm.RequestStatusReport = delivery
-                mgsm.Send()
-            End If
+            If activated Then mgsm.Send(comport, rows(j, 0), rows(j, 1), multipart, delivery, flash)
             Dim status As String = IIf(mgsm.LastError = 0, "Sent", "Failed")
             logmessage("MESSAGEGSM", rows(j, 0), rows(j, 1), "HANDSET", status, IIf(status = "Sent", "", "Error " & mgsm.LastError & " on " & comport))
             markrow(grid, rows(j, 2), "HANDSET", status)
