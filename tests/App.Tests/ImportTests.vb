@@ -93,12 +93,32 @@ Public Class ImportTests
     End Sub
 
     <Fact>
-    Public Sub CsvFileWithoutNameFieldThenTheTypedMessageIsSentToEachNumber()
+    Public Sub CsvFileAfterAListTemplateWithoutNameFieldThenTheTypedMessageIsSentSignedToEachNumber()
         Dim file = Path.Combine(dir, "import_numbers.csv")
         IO.File.WriteAllText(file, "id,phone,who" & vbCrLf & "1,+919812345678,Om" & vbCrLf & "2,,Nil" & vbCrLf & "3,9000000001,Sam" & vbCrLf)
+        ' Policy Holder / Customer (a list template, id 9) over an agent database of one client.
+        Dim agent = Path.Combine(dir, "import_client.mdb")
+        IO.File.WriteAllBytes(agent, {})
+        Using con As New OleDb.OleDbConnection("Data Source=" & agent)
+            con.Open()
+            Call New OleDb.OleDbCommand("create table client (familycode TEXT, perscode TEXT, name TEXT, mobileno TEXT)", con).ExecuteNonQuery()
+            Call New OleDb.OleDbCommand("insert into client values ('1', '1', 'Ravi', '9876500000')", con).ExecuteNonQuery()
+            con.Close()
+            con.ConnectionString = "Data Source=" & Path.Combine(dir, "db/BLISS.mdb")
+            con.Open()
+            Dim cmd As New OleDb.OleDbCommand("update CUSTOMTEMPLATE set TemplatePath=? where TemplateID=9", con)
+            cmd.Parameters.AddWithValue("p", agent)
+            cmd.ExecuteNonQuery()
+        End Using
         FreshInstall()
         Dim web As Net.WebClient = SeedTrialAccount(5)
         Using dlg As New Dialogs
+            main = My.MyProject.Forms.frmmain
+            main.Show()
+            main.btnsend.PerformClick()
+            My.MyProject.Forms.frmsendmsg.cmbtemplate.SelectedValue = 9
+            My.MyProject.Forms.frmsendmsg.btnshow.PerformClick()
+            Assert.Equal({"9876500000 "}, SendGrid())
             Dim nums = Steps(Source(3, file), "phone")
             Assert.Equal(2, nums.grdnumbers.Rows.Count)
             TickAll(nums)

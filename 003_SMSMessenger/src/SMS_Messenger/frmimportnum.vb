@@ -30,8 +30,10 @@ Public Class frmimportnum
         Dim arr(grdnumbers.Rows.Count - 1, 3) As String
         Dim lstr As String = ""
         Dim i As Integer
-        ' getnewmergemsg gives these rows the typed message: they are no template's rows.
+        ' getnewmergemsg gives these rows the typed message and signature: they are no template's
+        ' rows, not even those of a list template shown before.
         usertemplate = False
+        templateid_val = Nothing
         PendingUrlData = ""
         For i = 0 To grdnumbers.Rows.Count - 1
             arr(i, 0) = grdnumbers.Rows(i).Cells(1).Value & ""
