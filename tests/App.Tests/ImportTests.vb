@@ -76,12 +76,8 @@ Public Class ImportTests
     Public Sub AccessTableOnlyTheTickedRowsGoToTheSendGrid()
         Dim file = Path.Combine(dir, "import_agents.mdb")
         IO.File.WriteAllBytes(file, {}) ' an empty SQLite file
-        Using con As New OleDb.OleDbConnection("Data Source=" & file)
-            con.Open()
-            For Each q As String In {"create table agents (agentname TEXT, cell TEXT)", "insert into agents values ('Kiran', '9988776655')", "insert into agents values ('Lata', '09811122233')"}
-                Call New OleDb.OleDbCommand(q, con).ExecuteNonQuery()
-            Next
-        End Using
+        SendTests.Sql(file, "create table agents (agentname TEXT, cell TEXT)")
+        SendTests.Sql(file, "insert into agents values ('Kiran', '9988776655'), ('Lata', '09811122233')")
         Using dlg As New Dialogs
             Dim nums = Steps(Source(2, file, "agents"), "cell", "agentname")
             nums.grdnumbers.Rows(1).Cells(0).Value = True
@@ -99,25 +95,13 @@ Public Class ImportTests
         ' Policy Holder / Customer (a list template, id 9) over an agent database of one client.
         Dim agent = Path.Combine(dir, "import_client.mdb")
         IO.File.WriteAllBytes(agent, {})
-        Using con As New OleDb.OleDbConnection("Data Source=" & agent)
-            con.Open()
-            Call New OleDb.OleDbCommand("create table client (familycode TEXT, perscode TEXT, name TEXT, mobileno TEXT)", con).ExecuteNonQuery()
-            Call New OleDb.OleDbCommand("insert into client values ('1', '1', 'Ravi', '9876500000')", con).ExecuteNonQuery()
-            con.Close()
-            con.ConnectionString = "Data Source=" & Path.Combine(dir, "db/BLISS.mdb")
-            con.Open()
-            Dim cmd As New OleDb.OleDbCommand("update CUSTOMTEMPLATE set TemplatePath=? where TemplateID=9", con)
-            cmd.Parameters.AddWithValue("p", agent)
-            cmd.ExecuteNonQuery()
-        End Using
+        SendTests.Sql(agent, "create table client (familycode TEXT, perscode TEXT, name TEXT, mobileno TEXT)")
+        SendTests.Sql(agent, "insert into client values ('1', '1', 'Ravi', '9876500000')")
+        SendTests.Sql(Path.Combine(dir, "db/BLISS.mdb"), "update CUSTOMTEMPLATE set TemplatePath=? where TemplateID=9", agent)
         FreshInstall()
         Dim web As Net.WebClient = SeedTrialAccount(5)
         Using dlg As New Dialogs
-            main = My.MyProject.Forms.frmmain
-            main.Show()
-            main.btnsend.PerformClick()
-            My.MyProject.Forms.frmsendmsg.cmbtemplate.SelectedValue = 9
-            My.MyProject.Forms.frmsendmsg.btnshow.PerformClick()
+            SendTests.ShowTemplate(9)
             Assert.Equal({"9876500000 "}, SendGrid())
             Dim nums = Steps(Source(3, file), "phone")
             Assert.Equal(2, nums.grdnumbers.Rows.Count)

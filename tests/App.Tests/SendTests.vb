@@ -6,7 +6,7 @@ Public Class SendTests
     Private ReadOnly dir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
     Private ReadOnly agentdb As String = dir & "data7/LIC.mdb"
 
-    Private Shared Sub Sql(ByVal file As String, ByVal text As String, ParamArray ByVal args() As Object)
+    Friend Shared Sub Sql(ByVal file As String, ByVal text As String, ParamArray ByVal args() As Object)
         Using con As New OleDbConnection("Data Source=" & file)
             con.Open()
             Dim cmd As New OleDbCommand(text, con)
@@ -42,7 +42,7 @@ Public Class SendTests
     End Sub
 
     ''' <summary>Opens the send screen from frmmain and shows the rows of template id due from 01/01/2026 to dueto (31/01/2026).</summary>
-    Private Function ShowTemplate(ByVal id As Integer, Optional ByVal dueto As Date = #1/31/2026#) As frmsendmsg
+    Friend Shared Function ShowTemplate(ByVal id As Integer, Optional ByVal dueto As Date = #1/31/2026#) As frmsendmsg
         ' A main window an earlier test on this thread left open would keep its send screen.
         My.MyProject.Forms.frmmain.Close()
         Dim main As frmmain = My.MyProject.Forms.frmmain
