@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 ''' <summary>
 ''' Restores a backup Access file into a live one. The backup is read through exlaccesscon and the
-''' live file is written through exlaccesscon1; both stay open after use.
+''' live file is written through exlaccesscon1; getdata closes both when it ends.
 ''' </summary>
 Public Class AccessDatabaseMerger
 
@@ -62,7 +62,7 @@ Public Class AccessDatabaseMerger
                     str1 = fillaccess(backupdbpath, pwd)
                     str2 = getaccess(destdbpath, pwd)
                     For i = 0 To UBound(str1, 1)
-
+                        str = ""
                         For j = 0 To UBound(str2, 1)
                             ' Table names must match exactly, including case.
                             If str1(i) = str2(j) Then
@@ -70,8 +70,8 @@ Public Class AccessDatabaseMerger
                                 Exit For
                             End If
                         Next
-                        ' These two tables are never overwritten.
-                        If str <> "CUSTOMMESSAGE" And str <> "CUSTOMTEMPLATE" Then
+                        ' A table the live file lacks is skipped; these two tables are never overwritten.
+                        If str <> "" And str <> "CUSTOMMESSAGE" And str <> "CUSTOMTEMPLATE" Then
                             bkupdt = fillaccessdata(str)
                             updatedb(str, bkupdt)
                         End If
@@ -86,6 +86,9 @@ Public Class AccessDatabaseMerger
             End If
         Catch ex As Exception
             msg = ex.Message
+        Finally
+            exlaccesscon.Close()
+            exlaccesscon1.Close()
         End Try
         Return msg
     End Function
@@ -114,8 +117,8 @@ Public Class AccessDatabaseMerger
             Next
             ReDim Preserve str(UBound(str) - 1)
         Catch ex As Exception
-            ' On failure the first entry reads "Exception".
-            str(0) = "Exception"
+            ' A file that cannot be opened or listed fails getdata with its error.
+            Throw
         Finally
             dt.Dispose()
 
@@ -131,6 +134,7 @@ Public Class AccessDatabaseMerger
             dt = DSecond(exlaccesscon, "*", tbname, "")
             Return dt
         Catch ex As Exception
+            Throw
         End Try
 
     End Function
@@ -152,7 +156,7 @@ Public Class AccessDatabaseMerger
             Next
             ReDim Preserve str(UBound(str) - 1)
         Catch ex As Exception
-            str(0) = "Exception"
+            Throw
         Finally
             dt.Dispose()
         End Try
@@ -169,9 +173,10 @@ Public Class AccessDatabaseMerger
             da.Fill(dstemp)
             Return dstemp
         Catch ex As Exception
+            Throw
         End Try
     End Function
-    Private Function clearlist(ByVal table As String, Optional ByVal condition As String = "") As Boolean
+    Private Function clearlist(ByVal table As String, Optional ByVal condition As String = "", Optional ByVal trans As Common.DbTransaction = Nothing) As Boolean
         Dim cmd As New OleDbCommand()
         Try
             If (exlaccesscon1.State = ConnectionState.Closed) Then exlaccesscon1.Open()
@@ -179,6 +184,7 @@ Public Class AccessDatabaseMerger
             sqlout = sqlout & IIf(Len(condition) = 0, "", " where " & condition)
             cmd.CommandText = sqlout
             cmd.Connection = exlaccesscon1
+            cmd.Transaction = trans
             cmd.ExecuteNonQuery()
             Return True
         Catch ex As Exception
@@ -192,15 +198,19 @@ Public Class AccessDatabaseMerger
         Dim sql As String = "select * from [" & table & "]"
         Dim arraycol() As String
         Dim check As Boolean
+        Dim trans As Common.DbTransaction = Nothing
         Try
             ReDim arraycol(ds.Columns.Count - 1)
             For k As Integer = 0 To ds.Columns.Count - 1
                 arraycol(k) = ds.Columns(k).ColumnName
             Next
             ' The live table is emptied before it is read, so dt comes back with its schema and no
-            ' rows. Every row added below is therefore new and gets inserted.
-            clearlist(table, "")
+            ' rows. Every row added below is therefore new and gets inserted. The delete and the
+            ' inserts share one transaction, so a failed insert leaves the live rows as they were.
+            trans = exlaccesscon1.BeginTransaction()
+            clearlist(table, "", trans)
             Dim da As New OleDbDataAdapter(sql, exlaccesscon1)
+            da.SelectCommand.Transaction = trans
             da.Fill(dt)
             ' The builder derives the insert command that da.Update needs from the select * query.
             Dim cb As New OleDb.OleDbCommandBuilder(da)
@@ -227,9 +237,11 @@ Public Class AccessDatabaseMerger
                 Next
             Next
             da.Update(dt)
+            trans.Commit()
             check = False
         Catch ex As Exception
-
+            If trans IsNot Nothing Then trans.Rollback()
+            Throw
         End Try
     End Function
 End Class

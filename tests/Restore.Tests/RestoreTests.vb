@@ -61,4 +61,28 @@ Public Class RestoreTests
         Assert.Equal(1, t.Columns.Count)
         Assert.Equal("Family", Text(t))
     End Sub
+
+    <Fact>
+    Public Sub GetdataReportsABackupThatCannotBeOpened()
+        Dim backup = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
+        File.WriteAllText(backup, "not a database")
+        Dim live = Db()
+        Assert.NotEqual("Success", New restore.AccessDatabaseMerger().getdata(backup, live, ""))
+        Assert.Equal(6, Rows(live, "MESSAGELIB").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub GetdataKeepsTheLiveRowsWhenTheBackupRowsCannotBeStored()
+        Dim backup = Db("drop table MSGCATEGORY", "create table MSGCATEGORY (CATEGORYID text, CATEGORYNAME text)", "insert into MSGCATEGORY values ('first', 'Birthday')")
+        Dim live = Db()
+        Assert.NotEqual("Success", New restore.AccessDatabaseMerger().getdata(backup, live, ""))
+        Assert.Equal(4, Rows(live, "MSGCATEGORY").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub GetdataReportsTheErrorOfASelectOnTheBackup()
+        Dim backup = Db("insert into APPOINT (AP_DATE, NAME, Mobile) values ('soon', 'Ravi', '9876543210')")
+        Dim failed = Assert.ThrowsAny(Of Exception)(Function() Rows(backup, "APPOINT"))
+        Assert.Equal(failed.Message, New restore.AccessDatabaseMerger().getdata(backup, Db(), ""))
+    End Sub
 End Class
