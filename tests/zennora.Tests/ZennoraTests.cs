@@ -166,5 +166,13 @@ namespace zennora.Tests
             Assert.Equal(2, h.Rows.Count);
             Assert.Equal("Line one Line two", h.Rows[1]["Message Content"]);
         }
+
+        [Fact]
+        public void A_message_with_an_ampersand_reaches_the_server_whole()
+        {
+            string user = Seed(3);
+            Detail().send_sms(user, "pw", "c1", "111", "Tea & cake", "TEXT", "ZENN", "N");
+            Assert.Contains("\"receiver\": \"111\", \"message\": \"Tea & cake\"", State(user));
+        }
     }
 }

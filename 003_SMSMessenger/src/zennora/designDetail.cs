@@ -160,6 +160,10 @@ namespace zennora
             string reqString = null;
             userName = Uri.EscapeDataString(userName);
             pass = Uri.EscapeDataString(pass);
+            recever = Uri.EscapeDataString(recever);
+            message = Uri.EscapeDataString(message);
+            msgtype1 = Uri.EscapeDataString(msgtype1);
+            sender = Uri.EscapeDataString(sender);
             String post = "where=46038";
             String reqString1 = "http://" + ss + ":8080/server/sendsms/?login=";
             String reqString2 = "http://" + ss + ":8080/server/sendsmsxp/?login=";
