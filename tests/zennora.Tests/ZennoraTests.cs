@@ -174,5 +174,17 @@ namespace zennora.Tests
             Detail().send_sms(user, "pw", "c1", "111", "Tea & cake", "TEXT", "ZENN", "N");
             Assert.Contains("\"receiver\": \"111\", \"message\": \"Tea & cake\"", State(user));
         }
+
+        [Fact]
+        public void Select_all_ticks_every_contact_of_a_long_phone_book()
+        {
+            using main m = Screen(Temp(string.Concat(Enumerable.Range(0, 30).Select(n => "Friends&N" + n + "&55" + n + "&0&e\n"))), Temp(""));
+            System.Drawing.Rectangle box = m.dataGridContacts.GetCellBounds(0, 0);
+            MouseEventArgs click = new MouseEventArgs(MouseButtons.Left, 1, box.X + box.Width / 2, box.Y + box.Height / 2, 0);
+            // the first press starts the edit, the second ticks Select All, the release runs the screen's tick-all
+            foreach (string on in new[] { "OnMouseDown", "OnMouseDown", "OnMouseUp" })
+                typeof(DataGrid).GetMethod(on, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(m.dataGridContacts, new object[] { click });
+            Assert.All(((DataTable)m.dataGridContacts.DataSource).Rows.Cast<DataRow>(), r => Assert.True((bool)r["Select"]));
+        }
     }
 }

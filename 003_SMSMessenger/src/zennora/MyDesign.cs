@@ -213,7 +213,8 @@ namespace zennora
         public void setstatus(DataGrid dataGrid1)
         {
           
-            String c = dataGrid1.VisibleRowCount.ToString();
+            // every row and the new row below them, which the loops leave out
+            String c = (((DataTable)dataGrid1.DataSource).Rows.Count + 1).ToString();
           
             Int32  z = Convert.ToInt32(dataGrid1.CurrentRowIndex.ToString());
             
