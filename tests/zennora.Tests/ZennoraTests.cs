@@ -186,5 +186,13 @@ namespace zennora.Tests
                 typeof(DataGrid).GetMethod(on, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(m.dataGridContacts, new object[] { click });
             Assert.All(((DataTable)m.dataGridContacts.DataSource).Rows.Cast<DataRow>(), r => Assert.True((bool)r["Select"]));
         }
+
+        [Fact]
+        public void Resend_without_a_history_file_gives_no_receivers_and_keeps_the_message()
+        {
+            TextBox message = new TextBox { Text = "Hi" };
+            Assert.Null(new MyDesign().resend(Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".txt"), ",1", message));
+            Assert.Equal("Hi", message.Text);
+        }
     }
 }

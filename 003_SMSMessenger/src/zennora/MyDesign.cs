@@ -531,6 +531,7 @@ namespace zennora
             }
 
 
+            if (contact != null)
             {
                 contact = contact.Substring(0, contact.Length - 1);
                 msg = msg.Substring(0, msg.Length - 1);
@@ -539,7 +540,7 @@ namespace zennora
                 msg1 = contact ;
                 tx.Text = msg;
             }
-            return msg1.ToString();
+            return msg1;
         }
 
         public void edit(String file, String count)
