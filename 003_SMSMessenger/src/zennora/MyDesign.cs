@@ -47,6 +47,7 @@ namespace zennora
                         }
                         read = reader.Read();
                     }
+                    reader.Close();
                    
                     if (all != "\0")
                     {
@@ -84,7 +85,6 @@ namespace zennora
                         k = length.ToString();
                     }
                     dg.DataSource = prodTable;
-                    reader.Close();
                 }
             }
             catch (Exception err)
@@ -300,6 +300,7 @@ namespace zennora
 
                         read = reader.Read();
                     }
+                    reader.Close();
 
                     if (all != "\0")
                     {
@@ -350,7 +351,6 @@ namespace zennora
                     
                     }
                     dg.DataSource = prodTable;
-                    reader.Close();
 
 
                 }
@@ -495,6 +495,7 @@ namespace zennora
                     }
                     read = reader.Read();
                 }
+                reader.Close();
 
                 if (all != "\0")
                 {
@@ -527,7 +528,6 @@ namespace zennora
                         }
                     }
                 }
-                reader.Close();
             }
 
 
@@ -592,6 +592,7 @@ namespace zennora
                         }
                         read = reader.Read();
                     }
+                    reader.Close();
 
                     if (all != "\0")
                     {
@@ -619,13 +620,12 @@ namespace zennora
                         }
                     }
 
-                    reader.Close();
                 }
 
 
                 FileStream fileStream = new FileStream(file, FileMode.Append);
                 StreamWriter redirectOutput = new StreamWriter(fileStream);
-                redirectOutput.WriteLine(result.ToString());
+                redirectOutput.WriteLine(result);
                 redirectOutput.Close();
 
 
