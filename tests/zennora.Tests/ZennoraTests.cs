@@ -51,6 +51,7 @@ namespace zennora.Tests
         static main Screen(string contacts, string history)
         {
             property.username = Seed(10);
+            Detail();
             main m = new main("pw", "Success&10&x&y&0") { contacts = contacts, history = history };
             m.Show();
             return m;
@@ -193,6 +194,28 @@ namespace zennora.Tests
             TextBox message = new TextBox { Text = "Hi" };
             Assert.Null(new MyDesign().resend(Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".txt"), ",1", message));
             Assert.Equal("Hi", message.Text);
+        }
+
+        [Fact]
+        public void A_send_the_server_refuses_shows_a_message_and_is_not_logged()
+        {
+            string history = Temp("");
+            using main m = Screen(Temp(""), history);
+            new WebClient().DownloadString("http://127.0.0.1:8080/seed?login=" + property.username + "&password=pw&balance=0");
+            m.txtReceiver.Text = "111";
+            m.txtMessage.Text = "Hi";
+            Assert.Equal(1, Dismissing(m.btnSend.PerformClick));
+            Assert.Equal("", File.ReadAllText(history));
+        }
+
+        [Fact]
+        public void A_message_with_an_ampersand_shows_whole_in_the_history()
+        {
+            using main m = Screen(Temp(""), Temp(""));
+            m.txtReceiver.Text = "111";
+            m.txtMessage.Text = "Tea & cake";
+            Assert.Equal(0, Dismissing(m.btnSend.PerformClick));
+            Assert.Equal("Tea & cake", ((DataTable)m.dataGridHistory.DataSource).Rows[1]["Message Content"]);
         }
     }
 }

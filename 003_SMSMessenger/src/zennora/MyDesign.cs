@@ -317,7 +317,7 @@ namespace zennora
                         {
                            
                             String[] J;
-                            J = I[i].Split('&');
+                            J = I[i].Split(new char[] { '&' }, 5);
 
                             newRow = prodTable.NewRow();
 
@@ -514,7 +514,7 @@ namespace zennora
                         {
 
                             dd = Convert.ToInt32(S[i].ToString());
-                            G = F[dd].Split('&');
+                            G = F[dd].Split(new char[] { '&' }, 5);
 
                             if (G[0].ToString() != "")
                             {
@@ -609,7 +609,7 @@ namespace zennora
                             if (i != 0)
                             {
                                 dd = Convert.ToInt32(S[i].ToString());
-                                G = F[dd].Split('&');
+                                G = F[dd].Split(new char[] { '&' }, 5);
 
                                 if (G[0].ToString() != "")
                                 {
