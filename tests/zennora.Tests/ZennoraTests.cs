@@ -51,6 +51,7 @@ namespace zennora.Tests
         static main Screen(string contacts, string history)
         {
             property.username = Seed(10);
+            Detail();
             main m = new main("pw", "Success&10&x&y&0") { contacts = contacts, history = history };
             m.Show();
             return m;
@@ -165,6 +166,56 @@ namespace zennora.Tests
             DataTable h = (DataTable)reloaded.DataSource;
             Assert.Equal(2, h.Rows.Count);
             Assert.Equal("Line one Line two", h.Rows[1]["Message Content"]);
+        }
+
+        [Fact]
+        public void A_message_with_an_ampersand_reaches_the_server_whole()
+        {
+            string user = Seed(3);
+            Detail().send_sms(user, "pw", "c1", "111", "Tea & cake", "TEXT", "ZENN", "N");
+            Assert.Contains("\"receiver\": \"111\", \"message\": \"Tea & cake\"", State(user));
+        }
+
+        [Fact]
+        public void Select_all_ticks_every_contact_of_a_long_phone_book()
+        {
+            using main m = Screen(Temp(string.Concat(Enumerable.Range(0, 30).Select(n => "Friends&N" + n + "&55" + n + "&0&e\n"))), Temp(""));
+            System.Drawing.Rectangle box = m.dataGridContacts.GetCellBounds(0, 0);
+            MouseEventArgs click = new MouseEventArgs(MouseButtons.Left, 1, box.X + box.Width / 2, box.Y + box.Height / 2, 0);
+            // the first press starts the edit, the second ticks Select All, the release runs the screen's tick-all
+            foreach (string on in new[] { "OnMouseDown", "OnMouseDown", "OnMouseUp" })
+                typeof(DataGrid).GetMethod(on, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(m.dataGridContacts, new object[] { click });
+            Assert.All(((DataTable)m.dataGridContacts.DataSource).Rows.Cast<DataRow>(), r => Assert.True((bool)r["Select"]));
+        }
+
+        [Fact]
+        public void Resend_without_a_history_file_gives_no_receivers_and_keeps_the_message()
+        {
+            TextBox message = new TextBox { Text = "Hi" };
+            Assert.Null(new MyDesign().resend(Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".txt"), ",1", message));
+            Assert.Equal("Hi", message.Text);
+        }
+
+        [Fact]
+        public void A_send_the_server_refuses_shows_a_message_and_is_not_logged()
+        {
+            string history = Temp("");
+            using main m = Screen(Temp(""), history);
+            new WebClient().DownloadString("http://127.0.0.1:8080/seed?login=" + property.username + "&password=pw&balance=0");
+            m.txtReceiver.Text = "111";
+            m.txtMessage.Text = "Hi";
+            Assert.Equal(1, Dismissing(m.btnSend.PerformClick));
+            Assert.Equal("", File.ReadAllText(history));
+        }
+
+        [Fact]
+        public void A_message_with_an_ampersand_shows_whole_in_the_history()
+        {
+            using main m = Screen(Temp(""), Temp(""));
+            m.txtReceiver.Text = "111";
+            m.txtMessage.Text = "Tea & cake";
+            Assert.Equal(0, Dismissing(m.btnSend.PerformClick));
+            Assert.Equal("Tea & cake", ((DataTable)m.dataGridHistory.DataSource).Rows[1]["Message Content"]);
         }
     }
 }

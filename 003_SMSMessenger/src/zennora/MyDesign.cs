@@ -47,6 +47,7 @@ namespace zennora
                         }
                         read = reader.Read();
                     }
+                    reader.Close();
                    
                     if (all != "\0")
                     {
@@ -84,7 +85,6 @@ namespace zennora
                         k = length.ToString();
                     }
                     dg.DataSource = prodTable;
-                    reader.Close();
                 }
             }
             catch (Exception err)
@@ -213,7 +213,8 @@ namespace zennora
         public void setstatus(DataGrid dataGrid1)
         {
           
-            String c = dataGrid1.VisibleRowCount.ToString();
+            // every row and the new row below them, which the loops leave out
+            String c = (((DataTable)dataGrid1.DataSource).Rows.Count + 1).ToString();
           
             Int32  z = Convert.ToInt32(dataGrid1.CurrentRowIndex.ToString());
             
@@ -299,6 +300,7 @@ namespace zennora
 
                         read = reader.Read();
                     }
+                    reader.Close();
 
                     if (all != "\0")
                     {
@@ -315,7 +317,7 @@ namespace zennora
                         {
                            
                             String[] J;
-                            J = I[i].Split('&');
+                            J = I[i].Split(new char[] { '&' }, 5);
 
                             newRow = prodTable.NewRow();
 
@@ -349,7 +351,6 @@ namespace zennora
                     
                     }
                     dg.DataSource = prodTable;
-                    reader.Close();
 
 
                 }
@@ -494,6 +495,7 @@ namespace zennora
                     }
                     read = reader.Read();
                 }
+                reader.Close();
 
                 if (all != "\0")
                 {
@@ -512,7 +514,7 @@ namespace zennora
                         {
 
                             dd = Convert.ToInt32(S[i].ToString());
-                            G = F[dd].Split('&');
+                            G = F[dd].Split(new char[] { '&' }, 5);
 
                             if (G[0].ToString() != "")
                             {
@@ -526,10 +528,10 @@ namespace zennora
                         }
                     }
                 }
-                reader.Close();
             }
 
 
+            if (contact != null)
             {
                 contact = contact.Substring(0, contact.Length - 1);
                 msg = msg.Substring(0, msg.Length - 1);
@@ -538,7 +540,7 @@ namespace zennora
                 msg1 = contact ;
                 tx.Text = msg;
             }
-            return msg1.ToString();
+            return msg1;
         }
 
         public void edit(String file, String count)
@@ -590,6 +592,7 @@ namespace zennora
                         }
                         read = reader.Read();
                     }
+                    reader.Close();
 
                     if (all != "\0")
                     {
@@ -606,7 +609,7 @@ namespace zennora
                             if (i != 0)
                             {
                                 dd = Convert.ToInt32(S[i].ToString());
-                                G = F[dd].Split('&');
+                                G = F[dd].Split(new char[] { '&' }, 5);
 
                                 if (G[0].ToString() != "")
                                 {
@@ -617,13 +620,12 @@ namespace zennora
                         }
                     }
 
-                    reader.Close();
                 }
 
 
                 FileStream fileStream = new FileStream(file, FileMode.Append);
                 StreamWriter redirectOutput = new StreamWriter(fileStream);
-                redirectOutput.WriteLine(result.ToString());
+                redirectOutput.WriteLine(result);
                 redirectOutput.Close();
 
 

@@ -160,6 +160,10 @@ namespace zennora
             string reqString = null;
             userName = Uri.EscapeDataString(userName);
             pass = Uri.EscapeDataString(pass);
+            recever = Uri.EscapeDataString(recever);
+            message = Uri.EscapeDataString(message);
+            msgtype1 = Uri.EscapeDataString(msgtype1);
+            sender = Uri.EscapeDataString(sender);
             String post = "where=46038";
             String reqString1 = "http://" + ss + ":8080/server/sendsms/?login=";
             String reqString2 = "http://" + ss + ":8080/server/sendsmsxp/?login=";
@@ -199,6 +203,8 @@ namespace zennora
             String s1 = sr.ReadToEnd();
             sr.Close();
             req.Abort();
+            // a refused send (no credit, no receiver) answers status=Failed with its reason in the message field
+            if (s1.Split('&')[0] != "status=Success") throw new Exception(s1.Split('&')[2].Split('=')[1]);
         }
 
         public string datetime(string date)
