@@ -203,8 +203,6 @@ namespace zennora
             String s1 = sr.ReadToEnd();
             sr.Close();
             req.Abort();
-            // a refused send (no credit, no receiver) answers status=Failed with its reason in the message field
-            if (s1.Split('&')[0] != "status=Success") throw new Exception(s1.Split('&')[2].Split('=')[1]);
         }
 
         public string datetime(string date)
