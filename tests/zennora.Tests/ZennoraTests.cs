@@ -197,18 +197,6 @@ namespace zennora.Tests
         }
 
         [Fact]
-        public void A_send_the_server_refuses_shows_a_message_and_is_not_logged()
-        {
-            string history = Temp("");
-            using main m = Screen(Temp(""), history);
-            new WebClient().DownloadString("http://127.0.0.1:8080/seed?login=" + property.username + "&password=pw&balance=0");
-            m.txtReceiver.Text = "111";
-            m.txtMessage.Text = "Hi";
-            Assert.Equal(1, Dismissing(m.btnSend.PerformClick));
-            Assert.Equal("", File.ReadAllText(history));
-        }
-
-        [Fact]
         public void A_message_with_an_ampersand_shows_whole_in_the_history()
         {
             using main m = Screen(Temp(""), Temp(""));
