@@ -181,8 +181,72 @@ Public Class ImportTests
             Dim nums As frmimportnum = main.pnp3.Controls(3)
             Assert.Equal(0, nums.grdnumbers.Rows.Count)
             nums.btnnext.PerformClick()
-            Assert.Equal({"Select Mobile Number !"}, dlg.Texts)
+            Assert.Contains("import_gone.txt", dlg.Texts(0))
+            Assert.Equal({dlg.Texts(0), "Select Mobile Number !"}, dlg.Texts)
             main.Close()
+        End Using
+    End Sub
+
+    ' The field step's rows as "name type".
+    Private Function Fields(ByVal file As String) As String()
+        Dim src = Source(3, file)
+        src.btnnext.PerformClick()
+        Dim f As frmimportnext = main.pnp3.Controls(1)
+        Return f.grdfieldname.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value & " " & r.Cells(1).Value)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub CsvDateWithSlashesStaysInItsRow()
+        Dim file = Path.Combine(dir, "import_dates.csv")
+        IO.File.WriteAllText(file, "phone,name,joined" & vbCrLf & "9812345678,Asha,01/02/2020" & vbCrLf)
+        Using dlg As New Dialogs
+            Dim nums = Steps(Source(3, file), "phone", "name")
+            Assert.Equal({"9812345678 Asha"}, nums.grdnumbers.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value & " " & r.Cells(2).Value)).ToArray())
+            main.Close()
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CsvColumnTypesComeFromTheDataRows()
+        Dim file = Path.Combine(dir, "import_types.csv")
+        IO.File.WriteAllText(file, "phone,name" & vbCrLf & "9812345678,Asha" & vbCrLf & "9123456789," & vbCrLf)
+        Using dlg As New Dialogs
+            Assert.Equal({"phone Numeric", "name Text"}, Fields(file))
+            main.Close()
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CsvRowWithMoreFieldsThanTheHeaderStillListsTheFields()
+        Dim file = Path.Combine(dir, "import_extra.csv")
+        IO.File.WriteAllText(file, "phone,name" & vbCrLf & "9812345678,Asha,note" & vbCrLf)
+        Using dlg As New Dialogs
+            Assert.Equal({"phone Numeric", "name Text"}, Fields(file))
+            main.Close()
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MissingCsvFileIsReported()
+        Using dlg As New Dialogs
+            Assert.Empty(Fields(Path.Combine(dir, "import_none.csv")))
+            main.Close()
+            Assert.Contains("import_none.csv", Assert.Single(dlg.Texts))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CsvRowShortOfTheNameFieldKeepsTheOtherRows()
+        Dim file = Path.Combine(dir, "import_short.csv")
+        IO.File.WriteAllText(file, "phone,id,name" & vbCrLf & "9812345678,1,Asha" & vbCrLf & "9123456789,2" & vbCrLf)
+        Using dlg As New Dialogs
+            Dim nums = Steps(Source(3, file), "phone", "name")
+            Assert.Equal({"9812345678 Asha", "9123456789 "}, nums.grdnumbers.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value & " " & r.Cells(2).Value)).ToArray())
+            main.Close()
+            Assert.Empty(dlg.Texts)
         End Using
     End Sub
 End Class

@@ -12,8 +12,8 @@ Partial Public Class DataExportHelper
             Dim strArray() As String
             filestream = New System.IO.StreamReader(Input)
             strds = filestream.ReadToEnd
-            strds = strds.Replace(vbCrLf, "/")
-            strArray = strds.Split("/")
+            strds = strds.Replace(vbCrLf, vbLf)
+            strArray = strds.Split(vbLf)
             filestream.Close()
             Dim colarr As String()
             colarr = strArray(0).Split(seperator)
@@ -25,11 +25,14 @@ Partial Public Class DataExportHelper
                 For t = 0 To strArray.Length - 1
                     Dim sarray As String()
                     sarray = strArray(t).Split(seperator)
-                    For numcheck = 0 To sarray.Length - 1
+                    For numcheck = 0 To Math.Min(sarray.Length, colarr.Length) - 1
                         strdata(numcheck, 0) = colarr(numcheck)
-                        If IsNumeric(sarray(numcheck)) Then
+                        ' The header names the columns; a type holds only while every data row agrees
+                        ' with it, and an empty field (or line) tells nothing.
+                        If t = 0 Or sarray(numcheck) = "" Then
+                        ElseIf IsNumeric(sarray(numcheck)) And (strdata(numcheck, 1) Is Nothing Or strdata(numcheck, 1) = "Numeric") Then
                             strdata(numcheck, 1) = "Numeric"
-                        ElseIf IsDate(sarray(numcheck)) Then
+                        ElseIf IsDate(sarray(numcheck)) And (strdata(numcheck, 1) Is Nothing Or strdata(numcheck, 1) = "Date/Time") Then
                             strdata(numcheck, 1) = "Date/Time"
                         Else
                             strdata(numcheck, 1) = "Text"
@@ -42,6 +45,7 @@ Partial Public Class DataExportHelper
             getcsvcolname = strdata
         Catch ex As Exception
             ReDim strdata(0, 0)
+            MsgBox(ex.Message)
         End Try
     End Function
     Function GetCsvData(ByVal Input As String, ByVal seperator As String)
@@ -63,8 +67,8 @@ Partial Public Class DataExportHelper
             allcolname = colname.Split(",")
             filestream = New System.IO.StreamReader(Input)
             strall = filestream.ReadToEnd
-            strall = strall.Replace(vbCrLf, "/")
-            strArray = strall.Split("/")
+            strall = strall.Replace(vbCrLf, vbLf)
+            strArray = strall.Split(vbLf)
             filestream.Close()
             linerow = strArray(0)
 
@@ -94,7 +98,7 @@ Partial Public Class DataExportHelper
                 If strDs.Length > numField Then
                     If Not (strDs(numField).Equals("")) Then
                         strdata(i, 0) = IIf(strDs(numField).Equals(""), "", strDs(numField))
-                        If strDs.Length > 1 And Not (namefield = "") Then
+                        If strDs.Length > nameFieldIndex And Not (namefield = "") Then
                             strdata(i, 1) = IIf(strDs(nameFieldIndex).Equals(""), "", strDs(nameFieldIndex))
                         End If
 
@@ -107,6 +111,7 @@ Partial Public Class DataExportHelper
             GetCsvData = strdata
 
         Catch exception As System.Exception
+            MsgBox(exception.Message)
         End Try
     End Function
     Function getspecificcoldata(ByVal ds As DataSet, ByVal colname As String)
@@ -206,8 +211,9 @@ Partial Public Class DataExportHelper
             End If
             getsqlcolname = strdata
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         Finally
+            sqlcon.Close()
             dscolname.Dispose()
         End Try
 
@@ -241,7 +247,7 @@ Partial Public Class DataExportHelper
             End If
 
         Catch exception As System.Exception
-
+            MsgBox(exception.Message)
         Finally
             sqlcon.Close()
             ds.Dispose()
