@@ -176,4 +176,27 @@ Public Class MergeTests
         End Using
         Assert.Equal("[name] = <Asha<", Saved(8600)("Condition"))
     End Sub
+
+    <Fact>
+    Public Sub SourceStepTellsAnUnreadableFileAndChecksAgainAfterAMistake()
+        Dim file As String = AgentDb("agent8n.mdb")
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            Dim src As frmaddmerge = OpenWizard(main, Nothing)
+            src.cmbsource.SelectedIndex = 1
+            src.txtaccessfile.Text = file & ".missing"
+            src.btnpassword.PerformClick()
+            src.btnnext.PerformClick()
+            Assert.Equal({"Cannot Open File !", "Enter Name !"}, dlg.Texts)
+            src.txttempname.Text = "Dues8n"
+            src.txtaccessfile.Text = file
+            src.btnpassword.PerformClick()
+            src.cmbaccesstable.Text = "people"
+            src.btnnext.PerformClick()
+            Assert.Equal(4, DirectCast(main.pnp3.Controls(1), frmaddmergenext).grdtempfields.Rows.Count)
+            main.Close()
+        End Using
+    End Sub
+
 End Class

@@ -107,8 +107,11 @@ Public Class frmaddmerge
                 Me.cmbaccesstable.DataSource = ds.Tables(0)
                 Me.cmbaccesstable.DisplayMember = "Name"
                 Me.cmbaccesstable.ValueMember = "Type"
+            Else
+                MsgBox("Cannot Open File !", MsgBoxStyle.Critical, "Validation Error")
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
