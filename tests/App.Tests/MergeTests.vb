@@ -199,4 +199,34 @@ Public Class MergeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FormubuildWritesTheDayAndMonthTokens()
+        Dim file As String = AgentDb("agent8t.mdb")
+        Using dlg As New Dialogs
+            Dim main As frmmain = My.MyProject.Forms.frmmain
+            main.Show()
+            Dim src As frmaddmerge = OpenWizard(main, Nothing)
+            src.txttempname.Text = "Dues8t"
+            src.cmbsource.SelectedIndex = 1
+            src.txtaccessfile.Text = file
+            src.btnpassword.PerformClick()
+            src.cmbaccesstable.Text = "people"
+            src.btnnext.PerformClick()
+            DirectCast(main.pnp3.Controls(1), frmaddmergenext).btncondition.PerformClick()
+            Dim q As frmaddquery = main.pnp2.Controls("frmaddquery")
+            q.cmbfield.Text = "amount"
+            Dim tokens As New List(Of String)
+            For Each pick As String() In {({"System Day", "None", ""}), ({"System Month", "+", "2"})}
+                q.btndate.PerformClick()
+                Dim fb As Formubuild = My.MyProject.Forms.Formubuild
+                fb.CmbField.SelectedItem = pick(0)
+                fb.CmbOp.SelectedItem = pick(1)
+                fb.ValText.Text = pick(2)
+                fb.OkButton.PerformClick()
+                tokens.Add(q.Txtread.Text)
+            Next
+            Assert.Equal({"<<SysDay>>", "<<SysMonth>>+2"}, tokens)
+            main.Close()
+        End Using
+    End Sub
 End Class

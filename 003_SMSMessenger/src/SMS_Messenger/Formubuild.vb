@@ -58,11 +58,10 @@ Public Class Formubuild
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
                     i = Date.Today
-                    ' CStr of a midnight Date shows only the date, while i.ToString on the next
-                    ' line also carries the time. ResultText and SharedValue therefore differ in
-                    ' form.
+                    ' CStr of a midnight Date shows only the date. SharedValue keeps the Date, so
+                    ' setvalue1 writes it in the same form as ResultText and the "None" branch.
                     ResultText.Text = i
-                    SharedValue = i.ToString
+                    SharedValue = i
 
                 Else
                     ' ValText.Text is converted to Double implicitly. The KeyPress filter keeps it
@@ -73,7 +72,7 @@ Public Class Formubuild
                     ResultText.Text = i
                     frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
                     frm1.TextBox1.Text = i
-                    SharedValue = i.ToString
+                    SharedValue = i
 
                 End If
 
@@ -82,14 +81,14 @@ Public Class Formubuild
                 If ValText.Text = "" Then
                     i = Date.Today
                     ResultText.Text = i
-                    SharedValue = i.ToString
+                    SharedValue = i
                 Else
                     ' Unary minus converts the text to a number first, so "5" gives AddDays(-5).
                     i = Date.Today.AddDays(-ValText.Text)
                     ResultText.Text = i
                     frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
                     frm1.TextBox1.Text = i
-                    SharedValue = i.ToString
+                    SharedValue = i
                 End If
 
             Else
@@ -273,18 +272,18 @@ Public Class Formubuild
 
                                     If CmbOp.SelectedItem = "-" Then
                                         If ValText.Text = "" Then
-                                            txt.Text = "<<SysDate>>"
+                                            txt.Text = "<<SysDay>>"
                                         Else
                                             txt.Text = "<<SysDay>>" & "-" & ValText.Text
                                         End If
                                     ElseIf CmbOp.SelectedItem = "+" Then
                                         If ValText.Text = "" Then
-                                            txt.Text = "<<SysDate>>"
+                                            txt.Text = "<<SysDay>>"
                                         Else
                                             txt.Text = "<<SysDay>>" & "+" & ValText.Text
                                         End If
                                     Else
-                                        txt.Text = "<<SysDate>>"
+                                        txt.Text = "<<SysDay>>"
 
                                     End If
 
@@ -294,13 +293,13 @@ Public Class Formubuild
                                         If ValText.Text = "" Then
                                             txt.Text = "<<SysMonth>>"
                                         Else
-                                            txt.Text = "<<SysMon>>" & "-" & ValText.Text
+                                            txt.Text = "<<SysMonth>>" & "-" & ValText.Text
                                         End If
                                     ElseIf CmbOp.SelectedItem = "+" Then
                                         If ValText.Text = "" Then
                                             txt.Text = "<<SysMonth>>"
                                         Else
-                                            txt.Text = "<<SysMon>>" & "+" & ValText.Text
+                                            txt.Text = "<<SysMonth>>" & "+" & ValText.Text
                                         End If
                                     Else
                                         txt.Text = "<<SysMonth>>"
