@@ -173,4 +173,56 @@ Public Class GatewayTests
         Assert.Equal(0, Count("MESSAGEVIANET", "MESSAGE='Old one'"))
         Assert.Equal(2, Count("MESSAGEVIANET") + Count("MESSAGEGSM"))
     End Sub
+
+    <Fact>
+    Public Sub AppointmentsDatedBeforeTodayAreClearedWhenTheScreenOpens()
+        cl.clearlist("APPOINT", "")
+        cl.saveappointment(Date.Today.AddDays(-1), "10:00:00", "No", "No", Date.Today.AddDays(-1), "09:00:00", "Past", "9876543210", "Official", "Done", "No")
+        cl.saveappointment(Date.Today, "10:00:00", "No", "No", Date.Today, "09:00:00", "Today", "9876543210", "Official", "Due", "No")
+        Using dlg As New Dialogs
+            Dim f As frmappointment = Open("btnappointment")
+            Assert.Equal({"Today"}, f.grdapp.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(6).Value))
+            Main.Close()
+        End Using
+        Assert.Equal(1, Count("APPOINT"))
+    End Sub
+
+    <Fact>
+    Public Sub AppointmentNewAfterAnEditIsCancelledIsAddedBesideIt()
+        cl.clearlist("APPOINT", "")
+        cl.saveappointment(Date.Today.AddDays(1), "10:00:00", "No", "No", Date.Today.AddDays(1), "09:00:00", "First", "9876543210", "Official", "Due", "No")
+        Using dlg As New Dialogs
+            Dim f As frmappointment = Open("btnappointment")
+            f.grdapp.Rows(0).Selected = True
+            f.btnedit.PerformClick()
+            f.btncancel.PerformClick()
+            f.btnnew.PerformClick()
+            f.txtname.Text = "Second"
+            f.btnsave.PerformClick()
+            Main.Close()
+            Assert.Empty(dlg.Texts)
+        End Using
+        Assert.Equal(1, Count("APPOINT", "NAME='First'"))
+        Assert.Equal(1, Count("APPOINT", "NAME='Second'"))
+    End Sub
+
+    <Fact>
+    Public Sub AppointmentEditTicksTheAlertsOfItsOwnRow()
+        cl.clearlist("APPOINT", "")
+        cl.saveappointment(Date.Today.AddDays(2), "10:00:00", "Yes", "Yes", Date.Today.AddDays(1), "09:00:00", "Both", "9876543210", "Official", "Due", "No")
+        cl.saveappointment(Date.Today.AddDays(1), "10:00:00", "No", "No", Date.Today.AddDays(1), "09:00:00", "None", "9876543210", "Official", "Due", "No")
+        Using dlg As New Dialogs
+            Dim f As frmappointment = Open("btnappointment")
+            f.grdapp.Rows(0).Selected = True
+            f.btnedit.PerformClick()
+            Dim ticks As New List(Of Boolean) From {f.chkcomputer.Checked, f.chkmobile.Checked}
+            f.btncancel.PerformClick()
+            f.grdapp.ClearSelection()
+            f.grdapp.Rows(1).Selected = True
+            f.btnedit.PerformClick()
+            ticks.AddRange({f.chkcomputer.Checked, f.chkmobile.Checked})
+            Main.Close()
+            Assert.Equal({True, True, False, False}, ticks)
+        End Using
+    End Sub
 End Class

@@ -77,13 +77,14 @@ Public Class MessageDetailsForm
                     End If
                 End If
             Next
-            arry = T.TrimEnd(",").Split(",")
+            arry = T.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
             ' Rows are removed from the highest index down, so each removal leaves the indexes
             ' still waiting in the list valid.
             For i = arry.Length - 1 To 0 Step -1
                 grdmsgdt.Rows.RemoveAt(CInt(Val(arry(i))))
             Next
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub grdmsgdt_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdmsgdt.CurrentCellDirtyStateChanged
@@ -190,6 +191,7 @@ Public Class MessageDetailsForm
             End If
         Catch ex As Exception
             Cursor = Cursors.Default
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -241,6 +243,7 @@ Public Class MessageDetailsForm
         Catch ex As Exception
             ' The cursor is reset here so an error does not leave the wait cursor showing.
             Cursor = Cursors.Default
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class

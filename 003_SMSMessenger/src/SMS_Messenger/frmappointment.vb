@@ -19,8 +19,8 @@ Public Class frmappointment
             alerttime.Text = Date.Now.ToLongTimeString
             cmbapptype.SelectedIndex = 0
             ' Every load deletes appointments dated before today. The date in the condition is
-            ' written as dd/MM/yyyy.
-            cl.clearlist("APPOINT", "AP_DATE<" & Format(Date.Today, "dd/MM/yyyy") & "")
+            ' a date literal, #MM/dd/yyyy#.
+            cl.clearlist("APPOINT", "AP_DATE<#" & Format(Date.Today, "MM\/dd\/yyyy") & "#")
 
             ' Newest first. Grid columns follow the order below, and hidden column 9 holds AP_ID,
             ' which Edit and Delete read.
@@ -63,9 +63,10 @@ Public Class frmappointment
     End Sub
 
     ''' <summary>
-    ''' This resets the buttons and locks the inputs. The field contents are kept.
+    ''' This resets the buttons, leaves edit mode and locks the inputs. The field contents are kept.
     ''' </summary>
     Private Sub btncancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
+        editmode = False
         btnnew.Enabled = True
         btnedit.Enabled = True
         btndel.Enabled = True
@@ -272,7 +273,7 @@ Public Class frmappointment
 
 
             ' The grid is reloaded and the buttons are reset only when the save returned True and
-            ' the table has rows.
+            ' the table has rows. A save that returned False is reported.
             If res = True Then
                 ds = cl.DSecond("*", "APPOINT order by AP_DATE desc", "")
                 If ds.Tables(0).Rows.Count > 0 Then
@@ -299,11 +300,15 @@ Public Class frmappointment
                     gbappointment.Enabled = False
                     Me.Cursor = Cursors.Default
                 End If
+            Else
+                MsgBox("Appointment Not Saved !", MsgBoxStyle.Critical, "Error!")
             End If
             ' This is reset so the next save inserts, unless Edit is pressed again.
             editmode = False
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -325,13 +330,9 @@ Public Class frmappointment
                     If ds.Tables(0).Rows.Count > 0 Then
                         dtappdate.Value = ds.Tables(0).Rows(0).Item("AP_DATE")
                         apptime.Text = ds.Tables(0).Rows(0).Item("AP_TIME").ToString
-                        ' ALERT is tested first. chkmobile is ticked here only when ALERT is not
-                        ' "Yes".
-                        If ds.Tables(0).Rows(0).Item("ALERT") = "Yes" Then
-                            chkcomputer.Checked = True
-                        ElseIf ds.Tables(0).Rows(0).Item("ALERTeSMS") = "Yes" Then
-                            chkmobile.Checked = True
-                        End If
+                        ' Each box shows its own alert of this row, ticked or not.
+                        chkcomputer.Checked = (ds.Tables(0).Rows(0).Item("ALERT") = "Yes")
+                        chkmobile.Checked = (ds.Tables(0).Rows(0).Item("ALERTeSMS") = "Yes")
                         dtalertdate.Value = ds.Tables(0).Rows(0).Item("ALERT_DATE")
                         alerttime.Text = ds.Tables(0).Rows(0).Item("ALERT_TIME").ToString
                         txtname.Text = ds.Tables(0).Rows(0).Item("NAME")
