@@ -227,4 +227,45 @@ Public Class SendTests
         End Using
         Assert.Contains("""credits"": 10,", web.DownloadString("http://stub.example/state?usercode=%3CUSER-CODE%3E"))
     End Sub
+
+    <Fact>
+    Public Sub SurvivalBenefitTemplateListsOnlyTheDuesOfTheRange()
+        Sql(agentdb, "alter table policies add column name TEXT")
+        Sql(agentdb, "alter table policies add column mobileno TEXT")
+        Sql(agentdb, "update policies set name='Ramesh', mobileno='9876543210'")
+        Sql(agentdb, "create table sb (policy_no TEXT, sb_duedate DATETIME, sb_amount DOUBLE)")
+        Sql(agentdb, "insert into sb values ('P1','15/12/2025',8000), ('P1','20/01/2026',10000), ('P1','10/02/2026',12000)")
+        Sql(dir & "db/BLISS.mdb", "update CUSTOMTEMPLATE set TemplatePath=? where TemplateID=12", agentdb)
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(12)
+            Assert.StartsWith("Dear Ramesh, survival benefit of Rs.10000 for policy no. P1 is due on 20/01/2026", Column(f, 4).Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BirthdayAndAnniversaryTemplatesListDatesOfARangeAcrossAMonthEnd()
+        For Each c As String In {"PART_NAME TEXT", "email TEXT", "mar_dt DATETIME", "dob_a DATETIME"}
+            Sql(agentdb, "alter table client add column " & c)
+        Next
+        Sql(agentdb, "update client set dob_a='28/01/1980', mar_dt='20/01/2005' where perscode='1'")
+        Sql(agentdb, "update client set dob_a='05/01/1985', mar_dt='15/02/2010' where perscode='3'")
+        Sql(dir & "db/BLISS.mdb", "update CUSTOMTEMPLATE set TemplatePath=? where TemplateID in (6,7)", agentdb)
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(7, #2/10/2026#)
+            Assert.Equal({"Dear Mahesh, wishing you a very happy birthday.", "Dear Ramesh, wishing you a very happy birthday."}, Column(f, 4))
+            f.cmbtemplate.SelectedValue = 6
+            f.btnshow.PerformClick()
+            Assert.Equal({"Dear Ramesh, wishing you a very happy wedding anniversary."}, Column(f, 4))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DueDetailsTemplateListsAPolicyWithoutPremiumEndDate()
+        Sql(agentdb, "update policies set premenddt=null where policy_no='P1'")
+        Using dlg As New Dialogs
+            Dim f As frmsendmsg = ShowTemplate(31, #7/31/2026#)
+            Assert.Equal(4, f.grdmobilelist.Rows.Count)
+            Assert.Empty(dlg.Texts)
+        End Using
+    End Sub
 End Class

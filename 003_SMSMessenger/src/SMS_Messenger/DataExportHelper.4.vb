@@ -31,10 +31,10 @@ Partial Public Class DataExportHelper
                 wherecase = "client.perscode=policies.perscode and policies.familycode=client.familycode and policies.pflag<>'D' and cflag<>'D' and policies.PAYMENT <> 'S' and policies.STAT_CD <> 'R' and policies.nextprem<policies.premenddt  and policies.nextprem is not null and datediff('d',policies.nextprem,'" & toduedate & "') > 180  and datediff('yyyy',policies.nextprem,'" & toduedate & "') < " & lapsedyrs & "  order by policies.NEXTPREM,policies.familycode,policies.perscode asc"
             ElseIf templateid_val = 6 Then
                 showquery = "PART_NAME,perscode,familycode,client.DESIG_CD as Designation ,trim(client.name) as name,mobileno,email,mar_dt"
-                wherecase = "cflag<>'D' and mar_dt is not null and Day(mar_dt)>=Day(Cdate('" & fromduedate & "')) and Day(mar_dt)<=Day(Cdate('" & toduedate & "')) and Month(mar_dt)>=Month(Cdate('" & fromduedate & "')) and Month(mar_dt)<=Month(Cdate('" & toduedate & "')) order by Format(mar_dt,'dd/MM'),familycode,perscode asc"
+                wherecase = "cflag<>'D' and mar_dt is not null and (Format(mar_dt,'mmdd') between Format(Cdate('" & fromduedate & "'),'mmdd') and Format(Cdate('" & toduedate & "'),'mmdd') or Format(Cdate('" & fromduedate & "'),'mmdd') > Format(Cdate('" & toduedate & "'),'mmdd') and (Format(mar_dt,'mmdd') >= Format(Cdate('" & fromduedate & "'),'mmdd') or Format(mar_dt,'mmdd') <= Format(Cdate('" & toduedate & "'),'mmdd'))) order by Format(mar_dt,'dd/MM'),familycode,perscode asc"
             ElseIf templateid_val = 7 Then
                 showquery = "perscode,familycode,client.DESIG_CD as Designation ,trim(client.name) as name,mobileno,email,dob_a"
-                wherecase = "cflag<>'D' and dob_a is not null and  Day(dob_a)>=Day(Cdate('" & fromduedate & "')) and  Day(dob_a)<=Day(Cdate('" & toduedate & "')) and  Month(dob_a)>=Month(Cdate('" & fromduedate & "')) and  Month(dob_a)<=Month(Cdate('" & toduedate & "')) order by Format(dob_a,'dd/MM'),familycode,perscode asc"
+                wherecase = "cflag<>'D' and dob_a is not null and  (Format(dob_a,'mmdd') between Format(Cdate('" & fromduedate & "'),'mmdd') and Format(Cdate('" & toduedate & "'),'mmdd') or Format(Cdate('" & fromduedate & "'),'mmdd') > Format(Cdate('" & toduedate & "'),'mmdd') and (Format(dob_a,'mmdd') >= Format(Cdate('" & fromduedate & "'),'mmdd') or Format(dob_a,'mmdd') <= Format(Cdate('" & toduedate & "'),'mmdd'))) order by Format(dob_a,'dd/MM'),familycode,perscode asc"
             ElseIf templateid_val = 8 Then
                 showquery = "trim(OTHINVEST.NAME) as NAME, OTHINVEST.TELNO as MOBILENO, OTHINVEST.I_TYPE as I_TYPE, OTHINVEST.FDNO as FDNO, OTHINVEST.COMPNAME as COMPNAME, OTHINVEST.DOD as DOD, OTHINVEST.TERM as TERM, OTHINVEST.DOM as DOM, OTHINVEST.AMTDEP as AMTDEP, OTHINVEST.MATAMT as MATAMT"
                 wherecase = "DOM>=Cdate('" & fromduedate & "') AND DOM<=Cdate('" & toduedate & "') order by DOM asc union (select NAME, FAMILY.MOBILENO as TELNO, I_TYPE, FDNO, COMPNAME, DOD, TERM, DOM, AMTDEP, MATAMT from (OTHINVESTFAMILY inner join FAMILY on OTHINVESTFAMILY.FAMILYCODE=FAMILY.FAMILYCODE) inner join CLIENT on OTHINVESTFAMILY.PERSCODE=CLIENT.PERSCODE AND OTHINVESTFAMILY.FAMILYCODE=CLIENT.FAMILYCODE where  MONTH(DOM)=" & Month(Date.Today) & " AND YEAR(DOM)=" & Year(Date.Today) & ") "
@@ -49,7 +49,7 @@ Partial Public Class DataExportHelper
                 wherecase = "policies.pflag<>'D' and policies.PAYMENT <> 'S' and policies.STAT_CD <> 'R' and policies.nextprem<policies.premenddt  and policies.nextprem is not null  and datediff('d',policies.nextprem,'" & toduedate & "') between 0 and 180  order by policies.NEXTPREM,policies.agcode,policies.name asc"
             ElseIf templateid_val = 12 Or templateid_val = 22 Then
                 showquery = "policies.agcode as [Agency Code],policies.policy_no as [Policy No],policies.name as [Name of Policy Holder],policies.mobileno as [MobileNo],sb.sb_duedate As [SB DueDate],sb.sb_amount as [SB Amount],policies.payment as [Mode],policies.plan as [Plan],policies.term as [Term],policies.sum as [Sum Assured]"
-                wherecase = "policies.pflag<>'D' and policies.policy_no=sb.policy_no and  sb_duedate <= Cdate('" & fromduedate & "') AND sb_duedate <= Cdate('" & toduedate & "') order by sb.sb_duedate,policies.agcode,policies.name asc"
+                wherecase = "policies.pflag<>'D' and policies.policy_no=sb.policy_no and  sb_duedate >= Cdate('" & fromduedate & "') AND sb_duedate <= Cdate('" & toduedate & "') order by sb.sb_duedate,policies.agcode,policies.name asc"
             ElseIf templateid_val = 13 Or templateid_val = 23 Then
                 showquery = "policies.plan,trim(policies.name) as name, policies.term, policies.policy_no,policies.agcode, policies.matdt,policies.matamt,policies.mobileno"
                 wherecase = "policies.pflag<>'D' and policies.matdt>=Cdate('" & fromduedate & "') AND policies.matdt<=Cdate('" & toduedate & "') order by policies.matdt,policies.agcode,policies.name asc"
@@ -58,10 +58,10 @@ Partial Public Class DataExportHelper
                 wherecase = "(policies.PAYMENT <> 'S') AND (policies.PACODE IS NULL) and (policies.PAYMENT <> 'P') AND (policies.PACODE IS NULL) and (policies.STAT_CD <> 'R') and (policies.STAT_CD <> 'T') and (policies.pflag <> 'D') and policies.nextprem<policies.premenddt  and datediff('d',policies.nextprem,CDate('" & toduedate & "')) > iif(policies.plan in (153,164,177,190),15,iif(policies.plan in (140,172,173,180,181,187,188,901,191,193,194,197,902),60,180)) order by policies.NEXTPREM,policies.agcode,policies.name asc"
             ElseIf templateid_val = 15 Or templateid_val = 25 Then
                 showquery = "trim(POLICIES.name) as name,POLICIES.mobileno as mobileno"
-                wherecase = "MarriageDate is not null and Day(MarriageDate)>=Day(Cdate('" & fromduedate & "')) and Day(MarriageDate)<=Day(Cdate('" & toduedate & "')) and Month(MarriageDate)>=Month(Cdate('" & fromduedate & "')) and Month(MarriageDate)<=Month(Cdate('" & toduedate & "')) order by Format(MARRIAGEDATE,'dd/MM'),name asc"
+                wherecase = "MarriageDate is not null and (Format(MarriageDate,'mmdd') between Format(Cdate('" & fromduedate & "'),'mmdd') and Format(Cdate('" & toduedate & "'),'mmdd') or Format(Cdate('" & fromduedate & "'),'mmdd') > Format(Cdate('" & toduedate & "'),'mmdd') and (Format(MarriageDate,'mmdd') >= Format(Cdate('" & fromduedate & "'),'mmdd') or Format(MarriageDate,'mmdd') <= Format(Cdate('" & toduedate & "'),'mmdd'))) order by Format(MARRIAGEDATE,'dd/MM'),name asc"
             ElseIf templateid_val = 16 Or templateid_val = 26 Then
                 showquery = "trim(POLICIES.name) as name,POLICIES.mobileno as mobileno"
-                wherecase = "DOB is not null and Day(DOB)>=Day(Cdate('" & fromduedate & "')) and Day(DOB)<=Day(Cdate('" & toduedate & "'))  and Month(DOB)>=Month(Cdate('" & fromduedate & "')) and Month(DOB)<=Month(Cdate('" & toduedate & "')) order by Format(DOB,'dd/MM'),name asc"
+                wherecase = "DOB is not null and (Format(DOB,'mmdd') between Format(Cdate('" & fromduedate & "'),'mmdd') and Format(Cdate('" & toduedate & "'),'mmdd') or Format(Cdate('" & fromduedate & "'),'mmdd') > Format(Cdate('" & toduedate & "'),'mmdd') and (Format(DOB,'mmdd') >= Format(Cdate('" & fromduedate & "'),'mmdd') or Format(DOB,'mmdd') <= Format(Cdate('" & toduedate & "'),'mmdd'))) order by Format(DOB,'dd/MM'),name asc"
             ElseIf templateid_val = 17 Or templateid_val = 27 Then
                 showquery = "AGENCY_CD,NAME,TelNo,REN_DT"
                 wherecase = "REN_DT is not null and REN_DT>=Cdate('" & fromduedate & "') and REN_DT<=Cdate('" & toduedate & "') order by REN_DT asc"
@@ -308,6 +308,7 @@ executereplace:
             End If
 
         Catch ex As Exception
+            Throw
         Finally
 
             exlaccesscon.Close()

@@ -32,10 +32,13 @@ Partial Public Class DataExportHelper
                             duedt = DateAdd("m", -3, ds_1.Tables(0).Rows(x).Item("nextprem"))
                         ElseIf ds_1.Tables(0).Rows(x).Item("Payment") = "M" Or ds_1.Tables(0).Rows(x).Item("Payment") = "P" Then
                             duedt = DateAdd("m", -1, ds_1.Tables(0).Rows(x).Item("nextprem"))
+                        Else
+                            ' A mode with no known period gives no due dates.
+                            Continue For
                         End If
                         While duedt <= CDate(val2)
-                            ' Only an exact match with PremEndDt stops the series early.
-                            If duedt = ds_1.Tables(0).Rows(x).Item("PremEndDt") Then Exit While
+                            ' Reaching or passing PremEndDt stops the series early; a policy without one runs to val2.
+                            If Not IsDBNull(ds_1.Tables(0).Rows(x).Item("PremEndDt")) AndAlso duedt >= ds_1.Tables(0).Rows(x).Item("PremEndDt") Then Exit While
                             ds_2.Tables(0).Rows.Add()
                             ds_2.Tables(0).Rows(y).Item("policy_no") = ds_1.Tables(0).Rows(x).Item("policy_no")
                             If ds_1.Tables(0).Rows(x).Item("Payment") = "Y" Then
@@ -55,7 +58,7 @@ Partial Public Class DataExportHelper
             End If
             multipledueinsert(ds_2, mode, pwd)
         Catch ex As Exception
-
+            Throw
         Finally
             ds_1.Dispose()
             ds_2.Dispose()
@@ -82,7 +85,7 @@ Partial Public Class DataExportHelper
                 bulkinsert.ExecuteNonQuery()
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
     Function multipleduedelete(ByVal mode As String, ByVal pwd As String)
@@ -96,7 +99,7 @@ Partial Public Class DataExportHelper
             bulkdelete.Connection = exlaccesscon
             bulkdelete.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 End Class
