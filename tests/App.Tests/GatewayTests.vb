@@ -173,4 +173,19 @@ Public Class GatewayTests
         Assert.Equal(0, Count("MESSAGEVIANET", "MESSAGE='Old one'"))
         Assert.Equal(2, Count("MESSAGEVIANET") + Count("MESSAGEGSM"))
     End Sub
+
+    <Fact>
+    Public Sub UsageDetailsFindTheDaysMessagesWhateverTheCulturesDateSeparator()
+        cl.clearlist("MESSAGEVIANET", "")
+        cl.Insertrec("MSGNO,MSGDATE,MOBILE,MESSAGE,MSGLEN,MODE,MSGSTATUS,REASONIFFAILED", "MESSAGEVIANET", "1,#03/15/2025 10:00#,'9876543210','Hi',2,'GATEWAY','Sent',''")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Using dlg As New Dialogs
+                Assert.Equal(1, cl.getrecords(#3/15/2025#, #3/15/2025#).Tables(0).Rows.Count)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
 End Class

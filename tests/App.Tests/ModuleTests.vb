@@ -29,4 +29,35 @@ Public Class ModuleTests
         Assert.Equal(0, cl.DSecond("*", "GROUPS", "GROUPNAME='Friends'").Tables(0).Rows.Count)
         Assert.True(cl.DSecond("*", "GROUPS", "GROUPNAME='family'").Tables(0).Rows.Count > 0)
     End Sub
+
+    <Fact>
+    Public Sub AContactWithNoBirthdayStillFillsTheFieldsAfterIt()
+        Dim t As New DataTable
+        For Each c As String In {"FirstName", "LastName", "Address1", "Address2", "City", "State", "Email", "BIRTHDAY", "ANIVERSARY", "MOBILENO"}
+            t.Columns.Add(c)
+        Next
+        t.Rows.Add("Asha", "Rao", "1 Hill Road", "", "Pune", "MH", "asha@example.com", DBNull.Value, "12/05/2001", "9876543210")
+        Dim ds As New DataSet
+        ds.Tables.Add(t)
+        Dim book As Object = New AddressBook
+        Call New DataExportHelper().filleditaddbook(book, ds, "Friends")
+        Assert.Equal("|12/05/2001|9876543210", book.txtdob.Text & "|" & book.txtaniv.Text & "|" & book.txtmobile.Text)
+    End Sub
+
+    ''' <summary>The boxes filleditaddbook fills.</summary>
+    Public Class AddressBook
+        Public txtfname, txtlname, txtadd1, txtadd2, txtcity, txtemail, txtdob, txtaniv, txtmobile As New TextBox
+        Public cmbgroup, cmbstate As New ComboBox
+    End Class
+
+    <Fact>
+    Public Sub AMessageTheLibraryDoesNotStoreIsReported()
+        ' Nothing in the program sets the library's categoryid, so the insert's SQL ends in a comma.
+        isnew = True
+        categoryid = ""
+        Using dlg As New Dialogs
+            Call New DataExportHelper().addmessage("See you soon")
+            Assert.Equal({"Sorry for inconvenience,please try again later !"}, dlg.Texts)
+        End Using
+    End Sub
 End Class

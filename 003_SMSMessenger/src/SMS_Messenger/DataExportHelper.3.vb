@@ -35,17 +35,17 @@ Partial Public Class DataExportHelper
         Try
 
             For i = 0 To (ds.Tables(0).Rows.Count - 1)
-                obj.txtfname.text = ds.Tables(0).Rows(i).Item("FirstName")
-                obj.txtlname.text = ds.Tables(0).Rows(i).Item("LastName")
+                obj.txtfname.text = ds.Tables(0).Rows(i).Item("FirstName") & ""
+                obj.txtlname.text = ds.Tables(0).Rows(i).Item("LastName") & ""
                 obj.cmbgroup.text = name
-                obj.txtadd1.text = ds.Tables(0).Rows(i).Item("Address1")
-                obj.txtadd2.text = ds.Tables(0).Rows(i).Item("Address2")
-                obj.txtcity.text = ds.Tables(0).Rows(i).Item("City")
-                obj.cmbstate.text = ds.Tables(0).Rows(i).Item("State")
-                obj.txtemail.text = ds.Tables(0).Rows(i).Item("Email")
-                obj.txtdob.text = ds.Tables(0).Rows(i).Item("BIRTHDAY")
-                obj.txtaniv.text = ds.Tables(0).Rows(i).Item("ANIVERSARY")
-                obj.txtmobile.text = ds.Tables(0).Rows(i).Item("MOBILENO")
+                obj.txtadd1.text = ds.Tables(0).Rows(i).Item("Address1") & ""
+                obj.txtadd2.text = ds.Tables(0).Rows(i).Item("Address2") & ""
+                obj.txtcity.text = ds.Tables(0).Rows(i).Item("City") & ""
+                obj.cmbstate.text = ds.Tables(0).Rows(i).Item("State") & ""
+                obj.txtemail.text = ds.Tables(0).Rows(i).Item("Email") & ""
+                obj.txtdob.text = ds.Tables(0).Rows(i).Item("BIRTHDAY") & ""
+                obj.txtaniv.text = ds.Tables(0).Rows(i).Item("ANIVERSARY") & ""
+                obj.txtmobile.text = ds.Tables(0).Rows(i).Item("MOBILENO") & ""
 
             Next
 
@@ -57,9 +57,9 @@ Partial Public Class DataExportHelper
     Public Sub bindcatcombo(ByRef cmb As Object, ByVal ds As DataSet)
         Try
             If ds.Tables(0).Rows.Count > 0 Then
-                cmb.DataSource = ds.Tables(0)
                 cmb.DisplayMember = "CATEGORYNAME"
                 cmb.ValueMember = "CATEGORYID"
+                cmb.DataSource = ds.Tables(0)
             End If
         Catch ex As Exception
 
@@ -79,9 +79,10 @@ Partial Public Class DataExportHelper
             Do While dtr.Read()
                 id = dtr(0).ToString
             Loop
-            Insertrec("CATEGORYID,CATEGORYNAME", "MSGCATEGORY", "'" & Val(id) + 1 & "','" & Replace(catname, "'", "''") & "'")
+            dtr.Close()
+            If Not Insertrec("CATEGORYID,CATEGORYNAME", "MSGCATEGORY", "'" & Val(id) + 1 & "','" & Replace(catname, "'", "''") & "'") Then MsgBox("Sorry for inconvenience,please try again later !", MsgBoxStyle.Information, "SMS MESSENGER")
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
@@ -116,9 +117,9 @@ Partial Public Class DataExportHelper
             Else
                 id = messageid
             End If
-            Insertrec("MESSAGEID,MESSAGETEXT,CATEGORYID", "MESSAGELIB", "'" & id & "','" & Replace(msg, "'", "''") & "'," & categoryid, "CATEGORYID=" & categoryid)
+            If Not Insertrec("MESSAGEID,MESSAGETEXT,CATEGORYID", "MESSAGELIB", "'" & id & "','" & Replace(msg, "'", "''") & "'," & categoryid, "CATEGORYID=" & categoryid) Then MsgBox("Sorry for inconvenience,please try again later !", MsgBoxStyle.Information, "SMS MESSENGER")
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -129,20 +130,21 @@ Partial Public Class DataExportHelper
             URL = "http://sms-gateway.example/index.php?route=sms/sms&message=" + URL + ","
             Dim req As HttpWebRequest = DirectCast(WebRequest.Create(URL), _
                                                    HttpWebRequest)
-            Dim resp As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
-            Dim str As StreamReader
+            Using resp As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
+                Dim str As StreamReader
 
-            str = New StreamReader(resp.GetResponseStream())
-            HTML = str.ReadToEnd()
-            If InStr(HTML, "!DOCTYPE html", vbTextCompare) <> 0 Then
-                Dim s() As String
-                s = HTML.Split("<")
-                HTML = s(0)
-                HTML = HTML.Trim(ControlChars.NullChar)
-                HTML = HTML.Replace(vbCr, "")
-                HTML = HTML.Replace(vbLf, "")
-            End If
-            str.Close()
+                str = New StreamReader(resp.GetResponseStream())
+                HTML = str.ReadToEnd()
+                If InStr(HTML, "!DOCTYPE html", vbTextCompare) <> 0 Then
+                    Dim s() As String
+                    s = HTML.Split("<")
+                    HTML = s(0)
+                    HTML = HTML.Trim(ControlChars.NullChar)
+                    HTML = HTML.Replace(vbCr, "")
+                    HTML = HTML.Replace(vbLf, "")
+                End If
+                str.Close()
+            End Using
 
             RunWebFunction = (HTML)
 
@@ -199,20 +201,21 @@ Partial Public Class DataExportHelper
             URL = URL
             Dim req As HttpWebRequest = DirectCast(WebRequest.Create(URL), _
                            HttpWebRequest)
-            Dim resp As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
-            Dim str As StreamReader
+            Using resp As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
+                Dim str As StreamReader
 
-            str = New StreamReader(resp.GetResponseStream())
-            HTML = str.ReadToEnd()
-            If InStr(HTML, "!DOCTYPE html", vbTextCompare) <> 0 Then
-                Dim s() As String
-                s = HTML.Split("<")
-                HTML = s(0)
-                HTML = HTML.Trim(ControlChars.NullChar)
-                HTML = HTML.Replace(vbCr, "")
-                HTML = HTML.Replace(vbLf, "")
-            End If
-            str.Close()
+                str = New StreamReader(resp.GetResponseStream())
+                HTML = str.ReadToEnd()
+                If InStr(HTML, "!DOCTYPE html", vbTextCompare) <> 0 Then
+                    Dim s() As String
+                    s = HTML.Split("<")
+                    HTML = s(0)
+                    HTML = HTML.Trim(ControlChars.NullChar)
+                    HTML = HTML.Replace(vbCr, "")
+                    HTML = HTML.Replace(vbLf, "")
+                End If
+                str.Close()
+            End Using
 
             RunWebFunction2 = (HTML)
 
@@ -230,12 +233,13 @@ Partial Public Class DataExportHelper
             Dim URL As String = "http://sms.smssure.com/cmmapi/pushsms.php?usr=YOUR_USER_ID&pwd=YOUR_PASSWORD&sndr=YOUR_SENDER_ID&ph=0000000000&text=check it&rpt=1"
             Dim req As HttpWebRequest = DirectCast(WebRequest.Create(URL), _
                                                    HttpWebRequest)
-            Dim resp As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
-            Dim str As StreamReader
+            Using resp As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
+                Dim str As StreamReader
 
-            str = New StreamReader(resp.GetResponseStream())
-            HTML = str.ReadToEnd()
-            str.Close()
+                str = New StreamReader(resp.GetResponseStream())
+                HTML = str.ReadToEnd()
+                str.Close()
+            End Using
 
             RunWebFunction1 = (HTML)
 
@@ -253,8 +257,8 @@ Partial Public Class DataExportHelper
             ds.Clear()
             ds1.Clear()
             If str = "" Then
-                ds = DSecond("*", "messagevianet", "msgdate>=#" + Format(fromdate, "MM/dd/yyyy") + " 00:00# and msgdate<=#" + Format(todate, "MM/dd/yyyy") + " 23:59# and REASONIFFAILED<>'Invalid Number' order by msgdate asc")
-                ds1 = DSecond("*", "messagegsm", " msgdate>=#" + Format(fromdate, "MM/dd/yyyy") + " 00:00# and msgdate<=#" + Format(todate, "MM/dd/yyyy") + " 23:59# and REASONIFFAILED<>'Invalid Number' order by msgdate asc")
+                ds = DSecond("*", "messagevianet", "msgdate>=#" + Format(fromdate, "MM\/dd\/yyyy") + " 00:00# and msgdate<=#" + Format(todate, "MM\/dd\/yyyy") + " 23:59# and REASONIFFAILED<>'Invalid Number' order by msgdate asc")
+                ds1 = DSecond("*", "messagegsm", " msgdate>=#" + Format(fromdate, "MM\/dd\/yyyy") + " 00:00# and msgdate<=#" + Format(todate, "MM\/dd\/yyyy") + " 23:59# and REASONIFFAILED<>'Invalid Number' order by msgdate asc")
             ElseIf str = "All" Then
                 ds = DSecond("*", "messagevianet order by msgdate asc")
                 ds1 = DSecond("*", "messagegsm order by msgdate asc")
