@@ -29,7 +29,7 @@ Partial Public Class DataExportHelper
                 myrs = ds.Tables("rs").Rows(0).Item(0)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         Return myrs
     End Function
@@ -48,7 +48,7 @@ Partial Public Class DataExportHelper
             myadp.Fill(ds)
             Return ds
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     Public Function DFourth(ByVal Field As String, ByVal Table As String, Optional ByVal Condition As String = "") As Boolean
@@ -334,7 +334,7 @@ Partial Public Class DataExportHelper
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
 
         Finally
             exlaccesscon.Close()
@@ -362,7 +362,7 @@ Partial Public Class DataExportHelper
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         Finally
             exlaccesscon.Close()
         End Try
@@ -393,7 +393,7 @@ Partial Public Class DataExportHelper
             Return ds
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         Finally
             exlaccesscon.Close()
 

@@ -12,7 +12,7 @@ Public Class frmimportmsg
                 cmbcategory.SelectedIndex = 0
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -52,7 +52,7 @@ Public Class frmimportmsg
                 Next
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -26,6 +26,7 @@ Public Class frmimportmsghindi
                 dsmsgs.Clear()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -71,6 +72,7 @@ Public Class frmimportmsghindi
                 cmbcategory.SelectedIndex = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class

@@ -10,7 +10,7 @@ Public Class frmpreview
         Dim sidlst As String
         Dim xx As Integer
         Dim sarray As String
-        ' Any exception ends loading with no message, and the grid keeps only the rows added so
+        ' Any exception ends loading with its message, and the grid keeps only the rows added so
         ' far.
         Try
             ' Every trailing "!" is trimmed so the split does not end with an empty record, which
@@ -92,7 +92,7 @@ Public Class frmpreview
                 Next
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
