@@ -29,4 +29,60 @@ Public Class ModuleTests
         Assert.Equal(0, cl.DSecond("*", "GROUPS", "GROUPNAME='Friends'").Tables(0).Rows.Count)
         Assert.True(cl.DSecond("*", "GROUPS", "GROUPNAME='family'").Tables(0).Rows.Count > 0)
     End Sub
+
+    <Fact>
+    Public Sub LateFeeWaitsForTheGraceOfMonthlyPoliciesAndOfPlan153()
+        ' Ten days after the due date: inside the 15 days of grace.
+        Assert.Equal(0.0, CDbl(NEWLATEFEE("14", "M", "20/01/2025", "10/01/2025", "1000").Total))
+        Assert.Equal(0.0, CDbl(NEWLATEFEE("153", "Y", "20/01/2025", "10/01/2025", "1000").Total))
+        ' Twenty days after: plan 153's grace is over, a month's interest at 9.5% a year.
+        Assert.Equal(1008.0, CDbl(NEWLATEFEE("153", "Y", "30/01/2025", "10/01/2025", "1000").Total))
+    End Sub
+
+    <Fact>
+    Public Sub LateFeeChargesInterestUnderAMonthFirstCulture()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            ' Eight months late at 9.5% a year: 1000 grows to 1064.
+            Dim fee As LATEFEE = NEWLATEFEE("14", "Y", "10/09/2025", "10/01/2025", "1000")
+            Assert.Equal(64.0, CDbl(fee.LateFee_val))
+            Assert.Equal(1064.0, CDbl(fee.Total))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RemoveDuplicatesListsRowTwoAfterRowTwelve()
+        Dim arr(12, 1) As String
+        For i As Integer = 0 To 12
+            arr(i, 0) = "98765432" & (10 + i) : arr(i, 1) = "Hello"
+        Next
+        arr(12, 0) = arr(0, 0)
+        arr(2, 0) = arr(1, 0)
+        Assert.Equal("12,2,", removeduplicates(arr))
+    End Sub
+
+    <Fact>
+    Public Sub RunWebFunctionOpensTheUrlItIsGiven()
+        SeedTrialAccount(4)
+        Assert.Equal("4", RunWebFunction("http://sms-gateway.example/index.php?route=sms/sms&message=ALBEZO%20RT.SmsCredits,UserCode=%3CUSER-CODE%3E,"))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsUploadThatFailsTellsTheUserAndTheProgramGoesOn()
+        ' The portal names an FTP server for the (empty) user code of an unregistered copy; the
+        ' upload then fails here, where the connection check (wininet) cannot run.
+        Dim web As New Net.WebClient
+        web.DownloadString("http://stub.example/seed?usercode=&ftp=h3:pw")
+        Try
+            Using dlg As New Dialogs
+                uploadseting()
+                Assert.Single(dlg.Texts)
+            End Using
+        Finally
+            web.DownloadString("http://stub.example/seed?usercode=")
+        End Try
+    End Sub
 End Class

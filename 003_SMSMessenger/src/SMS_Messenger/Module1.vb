@@ -313,10 +313,10 @@ Module Module1
             End Select
             insapp = 0
             costlfe = 0
-            If Not (Mode = "M" Or Mode = "E") And calp > DateAdd(DateInterval.Day, 30, fp) Or (Mode = "M" Or Mode = "E" And ConvertDate(CalDate) > DateAdd(DateInterval.Day, 15, fp)) Or (Plan = "153" Or Plan = "164" Or Plan = "177" Or Plan = "190" And calp > DateAdd(DateInterval.Day, 15, fp)) Then
+            If Not (Mode = "M" Or Mode = "E") And calp > DateAdd(DateInterval.Day, 30, fp) Or ((Mode = "M" Or Mode = "E") And ConvertDate(CalDate) > DateAdd(DateInterval.Day, 15, fp)) Or ((Plan = "153" Or Plan = "164" Or Plan = "177" Or Plan = "190") And calp > DateAdd(DateInterval.Day, 15, fp)) Then
                 While fp <= calp
                     insapp = insapp + 1
-                    Diff1 = MyDateDiff(calp, Format(fp, "dd/MM/yyyy"))
+                    Diff1 = MyDateDiff(Format(calp, "dd/MM/yyyy"), Format(fp, "dd/MM/yyyy"))
                     dyear = Diff1.years
                     dmonth = Diff1.months
                     dDays = Diff1.days
@@ -638,7 +638,7 @@ Module Module1
     Public Function RunWebFunction(ByVal URL As String, Optional ByVal ShowProgress As Boolean = True) As String
         Try
             frmmsgsetup.Cursor = Cursors.WaitCursor
-            RunWebFunction = frmmsgsetup.SmsWeb.OpenURL
+            RunWebFunction = frmmsgsetup.SmsWeb.OpenURL(URL)
             frmmsgsetup.Cursor = Cursors.Default
         Catch ex As Exception
         End Try
@@ -1004,7 +1004,7 @@ l1:
                         If arr(j, 0) = arr(k, 0) Then
                             If Not arr(j, 1) = "<Type your custom message here>" And Not arr(k, 1) = "<Type your custom message here>" Then
                                 If arr(j, 1) = arr(k, 1) Then
-                                    ProdName = IIf(InStr(ProdName, k.ToString, CompareMethod.Text), ProdName & "", ProdName & k.ToString & ",")
+                                    ProdName = IIf(InStr("," & ProdName, "," & k.ToString & ",", CompareMethod.Text), ProdName & "", ProdName & k.ToString & ",")
                                 End If
                             End If
                         End If
@@ -1036,7 +1036,7 @@ l1:
                 End If
             End If
         Catch ex As Exception
-            End
+            MsgBox(ex.Message)
         End Try
     End Sub
     Public Function getftpdetails() As Boolean
