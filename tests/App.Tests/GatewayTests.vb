@@ -173,4 +173,36 @@ Public Class GatewayTests
         Assert.Equal(0, Count("MESSAGEVIANET", "MESSAGE='Old one'"))
         Assert.Equal(2, Count("MESSAGEVIANET") + Count("MESSAGEGSM"))
     End Sub
+
+    <Fact>
+    Public Sub MessageSetupSaveThatFailsTellsTheUserAndRestoresTheCursor()
+        Dim bliss As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/db/BLISS.mdb"
+        Using dlg As New Dialogs
+            Dim f As frmmsgsetup = Open("btnsetup")
+            SendTests.Sql(bliss, "alter table MESSAGESETUP rename to MESSAGESETUP_AWAY")
+            Try
+                f.btnsave.PerformClick()
+            Finally
+                SendTests.Sql(bliss, "alter table MESSAGESETUP_AWAY rename to MESSAGESETUP")
+            End Try
+            Assert.Equal(Cursors.Default, f.Cursor)
+            Main.Close()
+            Assert.NotEmpty(dlg.Texts)
+            Assert.DoesNotContain("Setting Saved Succesfully !", dlg.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MessageSetupSenderNameRequestWithoutAReplyAsksToTryAgain()
+        Using dlg As New Dialogs
+            Dim f As frmmsgsetup = Open("btnsetup")
+            ' The gateway group is hidden by the designer and locked in evaluation; shown here to reach it.
+            f.gbgatewaysetting.Visible = True : f.gbgatewaysetting.Enabled = True
+            f.txtsendername.Visible = True
+            f.txtsendername.Text = "ACME"
+            f.btnsendreq.PerformClick()
+            Main.Close()
+            Assert.Equal({"Sorry for inconvenience,please try again later !"}, dlg.Texts)
+        End Using
+    End Sub
 End Class

@@ -200,6 +200,8 @@ Public Class frmmsgsetup
             MsgBox("Setting Saved Succesfully !", MsgBoxStyle.Information, "SMS MESSENGER")
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -222,9 +224,9 @@ Public Class frmmsgsetup
                 MsgBox("Enter Sender Name !", MsgBoxStyle.Information, "SMS MESSENGER")
                 txtsendername.Focus()
             Else
-                agentpath = RunWebFunction("RequestSenderId.asp?&USERCODE=" & usercode & "&SenderID=" & txtsendername.Text & "", False)
+                agentpath = RunWebFunction("RequestSenderId.asp?&USERCODE=" & usercode & "&SenderID=" & cl.URLEncode(txtsendername.Text) & "", False)
                 ' A successful reply starts with "True".
-                If agentpath.Substring(0, 4) = "True" Then
+                If Mid(agentpath, 1, 4) = "True" Then
                     MsgBox("Sender Name request Send Successfully ! It will take 24-48 hrs. for processing.", MsgBoxStyle.Information, "SMS MESSENGER")
                 Else
                     MsgBox("Sorry for inconvenience,please try again later !", MsgBoxStyle.Information, "SMS MESSENGER")
@@ -253,6 +255,7 @@ Public Class frmmsgsetup
                         cmbsendername.SelectedIndex = 0
                     End If
                 Catch ex As Exception
+                    MsgBox("Sorry for inconvenience,please try again later !", MsgBoxStyle.Information, "SMS MESSENGER")
                 End Try
             End If
             Me.Cursor = Cursors.Default
