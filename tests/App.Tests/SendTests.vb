@@ -106,8 +106,16 @@ Public Class SendTests
     <Fact>
     Public Sub LateFeeTemplateAddsInterestOnThePremiumUnpaidFor50Days()
         Sql(agentdb, "update policies set NEXTPREM=? where policy_no='P1'", Date.Today.AddDays(-50))
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Using dlg As New Dialogs
-            Dim f As frmsendmsg = ShowTemplate(2, Date.Today)
+            ' The rows are read under a month-first culture; the fee does not depend on it.
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Dim f As frmsendmsg
+            Try
+                f = ShowTemplate(2, Date.Today)
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+            End Try
             ' 9.5% a year for two months: 5000 + 79.
             Assert.StartsWith("Dear Ramesh, premium of policy no. P1 due on " & Format(Date.Today.AddDays(-50), "dd/MMM/yyyy") & " is unpaid. Pay Rs.5079 with late fee by ", Column(f, 4).Single())
         End Using

@@ -150,7 +150,7 @@ Partial Public Class DataExportHelper
                                         tot = ds.Tables(0).Rows.Count - 1
                                         fee = 0
                                         For i1 = 0 To tot
-                                            lstfee = NEWLATEFEE(ds.Tables(0).Rows(i1)("plan").ToString, ds.Tables(0).Rows(i1)("Mode").ToString, Date.Today.Date.ToShortDateString, CDate(ds.Tables(0).Rows(i1)("DueDate")).Date.ToShortDateString, ds.Tables(0).Rows(i1)("premium").ToString)
+                                            lstfee = NEWLATEFEE(ds.Tables(0).Rows(i1)("plan").ToString, ds.Tables(0).Rows(i1)("Mode").ToString, Format(Date.Today, "dd/MM/yyyy"), Format(CDate(ds.Tables(0).Rows(i1)("DueDate")), "dd/MM/yyyy"), ds.Tables(0).Rows(i1)("premium").ToString)
                                             total += Double.Parse(lstfee.Total)
                                             validupto = lstfee.ValidUpto
 
@@ -166,7 +166,7 @@ Partial Public Class DataExportHelper
 
 
                                 For incr = 0 To msgdatasource.Tables(0).Rows.Count - 1
-                                    lstfee = NEWLATEFEE(msgdatasource.Tables(0).Rows(incr)("plan").ToString, msgdatasource.Tables(0).Rows(incr)("payment").ToString, Date.Today.Date.ToShortDateString, CDate(msgdatasource.Tables(0).Rows(incr)("NEXTPREM")).Date.ToShortDateString, msgdatasource.Tables(0).Rows(incr)("premium").ToString)
+                                    lstfee = NEWLATEFEE(msgdatasource.Tables(0).Rows(incr)("plan").ToString, msgdatasource.Tables(0).Rows(incr)("payment").ToString, Format(Date.Today, "dd/MM/yyyy"), Format(CDate(msgdatasource.Tables(0).Rows(incr)("NEXTPREM")), "dd/MM/yyyy"), msgdatasource.Tables(0).Rows(incr)("premium").ToString)
 
                                     msgdatasource.Tables(0).Rows(incr)("LateFee") = lstfee.Total
                                     msgdatasource.Tables(0).Rows(incr)("ValidUpto") = lstfee.ValidUpto

@@ -20,7 +20,7 @@ Public Class frmaddquery
             Exit Sub
         End If
         If cmbfield.SelectedValue = "Date/Time" Then
-            value = "#" & Format(CDate(value), "MM/dd/yyyy") & "#"
+            value = "#" & Format(CDate(value), "MM\/dd\/yyyy") & "#"
         ElseIf cmbfield.SelectedValue = "Text" Then
             value = "'" & value.Replace("'", "''") & "'"
         End If
