@@ -272,4 +272,20 @@ Public Class GatewayTests
             Assert.Equal({"Sorry for inconvenience,please try again later !"}, dlg.Texts)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub MessageSetupSaveOfPathsThatFailsIsNotReportedSaved()
+        Dim bliss As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/db/BLISS.mdb"
+        Using dlg As New Dialogs
+            Dim f As frmmsgsetup = Open("btnsetup")
+            SendTests.Sql(bliss, "alter table CUSTOMTEMPLATE rename to CUSTOMTEMPLATE_AWAY")
+            Try
+                f.btnsave.PerformClick()
+            Finally
+                SendTests.Sql(bliss, "alter table CUSTOMTEMPLATE_AWAY rename to CUSTOMTEMPLATE")
+            End Try
+            Main.Close()
+            Assert.Equal({"Sorry for inconvenience,please try again later !"}, dlg.Texts)
+        End Using
+    End Sub
 End Class

@@ -190,14 +190,19 @@ Public Class frmmsgsetup
             ' Each path is written to a fixed set of TemplateIDs. The same three ID sets must be
             ' kept identical for CUSTOMTEMPLATE and TEMPLATE.
             tt = cl.DFourth("TemplatePath='" & txtagentpath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (1,2,3,4,5,6,7,8,9,30,31,34,35,36,37)")
-            tt = cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
-            tt = cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
+            tt = tt And cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
+            tt = tt And cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
 
-            tt = cl.DFourth("TemplatePath='" & txtagentpath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (1,2,3,4,5,6,7,8,9,30,31,34,35,36,37)")
-            tt = cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
-            tt = cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
+            tt = tt And cl.DFourth("TemplatePath='" & txtagentpath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (1,2,3,4,5,6,7,8,9,30,31,34,35,36,37)")
+            tt = tt And cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
+            tt = tt And cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
 
-            MsgBox("Setting Saved Succesfully !", MsgBoxStyle.Information, "SMS MESSENGER")
+            ' A path that could not be stored is reported instead of the saved message.
+            If tt Then
+                MsgBox("Setting Saved Succesfully !", MsgBoxStyle.Information, "SMS MESSENGER")
+            Else
+                MsgBox("Sorry for inconvenience,please try again later !", MsgBoxStyle.Information, "SMS MESSENGER")
+            End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MsgBox(ex.Message)
