@@ -241,17 +241,23 @@ Public Class GatewayTests
         End Try
     End Sub
 
+    ''' <summary>Opens Message Setup and presses Save while BLISS.mdb's table is renamed away.</summary>
+    Private Function SaveSetupWithout(ByVal table As String) As frmmsgsetup
+        Dim bliss As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/db/BLISS.mdb"
+        Dim f As frmmsgsetup = Open("btnsetup")
+        SendTests.Sql(bliss, "alter table " & table & " rename to " & table & "_AWAY")
+        Try
+            f.btnsave.PerformClick()
+        Finally
+            SendTests.Sql(bliss, "alter table " & table & "_AWAY rename to " & table)
+        End Try
+        Return f
+    End Function
+
     <Fact>
     Public Sub MessageSetupSaveThatFailsTellsTheUserAndRestoresTheCursor()
-        Dim bliss As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/db/BLISS.mdb"
         Using dlg As New Dialogs
-            Dim f As frmmsgsetup = Open("btnsetup")
-            SendTests.Sql(bliss, "alter table MESSAGESETUP rename to MESSAGESETUP_AWAY")
-            Try
-                f.btnsave.PerformClick()
-            Finally
-                SendTests.Sql(bliss, "alter table MESSAGESETUP_AWAY rename to MESSAGESETUP")
-            End Try
+            Dim f As frmmsgsetup = SaveSetupWithout("MESSAGESETUP")
             Assert.Equal(Cursors.Default, f.Cursor)
             Main.Close()
             Assert.NotEmpty(dlg.Texts)
@@ -275,15 +281,8 @@ Public Class GatewayTests
 
     <Fact>
     Public Sub MessageSetupSaveOfPathsThatFailsIsNotReportedSaved()
-        Dim bliss As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/db/BLISS.mdb"
         Using dlg As New Dialogs
-            Dim f As frmmsgsetup = Open("btnsetup")
-            SendTests.Sql(bliss, "alter table CUSTOMTEMPLATE rename to CUSTOMTEMPLATE_AWAY")
-            Try
-                f.btnsave.PerformClick()
-            Finally
-                SendTests.Sql(bliss, "alter table CUSTOMTEMPLATE_AWAY rename to CUSTOMTEMPLATE")
-            End Try
+            SaveSetupWithout("CUSTOMTEMPLATE")
             Main.Close()
             Assert.Equal({"Sorry for inconvenience,please try again later !"}, dlg.Texts)
         End Using

@@ -50,6 +50,11 @@ Public Class ImportTests
         Return My.MyProject.Forms.frmsendmsg.grdmobilelist.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value & " " & r.Cells(3).Value)).ToArray()
     End Function
 
+    ' The number step's grid as "number name" lines.
+    Private Function Numbers(ByVal nums As frmimportnum) As String()
+        Return nums.grdnumbers.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value & " " & r.Cells(2).Value)).ToArray()
+    End Function
+
     ' A mouse click on the tick-all header, as the grid gets it.
     Private Sub TickAll(ByVal nums As frmimportnum)
         Dim r = nums.grdnumbers.GetCellDisplayRectangle(0, -1, False)
@@ -201,7 +206,7 @@ Public Class ImportTests
         IO.File.WriteAllText(file, "phone,name,joined" & vbCrLf & "9812345678,Asha,01/02/2020" & vbCrLf)
         Using dlg As New Dialogs
             Dim nums = Steps(Source(3, file), "phone", "name")
-            Assert.Equal({"9812345678 Asha"}, nums.grdnumbers.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value & " " & r.Cells(2).Value)).ToArray())
+            Assert.Equal({"9812345678 Asha"}, Numbers(nums))
             main.Close()
             Assert.Empty(dlg.Texts)
         End Using
@@ -244,7 +249,7 @@ Public Class ImportTests
         IO.File.WriteAllText(file, "phone,id,name" & vbCrLf & "9812345678,1,Asha" & vbCrLf & "9123456789,2" & vbCrLf)
         Using dlg As New Dialogs
             Dim nums = Steps(Source(3, file), "phone", "name")
-            Assert.Equal({"9812345678 Asha", "9123456789 "}, nums.grdnumbers.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value & " " & r.Cells(2).Value)).ToArray())
+            Assert.Equal({"9812345678 Asha", "9123456789 "}, Numbers(nums))
             main.Close()
             Assert.Empty(dlg.Texts)
         End Using
