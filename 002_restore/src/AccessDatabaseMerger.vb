@@ -1,12 +1,12 @@
 Imports System.Data.OleDb
 ''' <summary>
-''' Restores a backup Access file into a live one. The backup is read through exlaccesscon and the
-''' live file is written through exlaccesscon1; getdata closes both when it ends.
+''' Restores a backup Access file into a live one. The backup is read through backupcon and the
+''' live file is written through livecon; getdata closes both when it ends.
 ''' </summary>
 Public Class AccessDatabaseMerger
 
-    Dim exlaccesscon As New OleDbConnection()
-    Dim exlaccesscon1 As New OleDbConnection()
+    Dim backupcon As New OleDbConnection()
+    Dim livecon As New OleDbConnection()
     Dim constr As String = ""
     Dim extn As String = ""
     Private ReadOnly Property cnstr(ByVal cstring As String) As String
@@ -51,29 +51,29 @@ Public Class AccessDatabaseMerger
     End Function
 
     Public Function getdata(ByVal backupdbpath As String, ByVal destdbpath As String, ByVal pwd As String) As String
-        Dim str As String = ""
-        Dim str1() As String
-        Dim str2() As String
+        Dim tablename As String = ""
+        Dim backuptables() As String
+        Dim livetables() As String
         Dim msg As String
-        Dim bkupdt As New DataTable
+        Dim backupdt As New DataTable
         Try
             If FileIO.FileSystem.FileExists(backupdbpath) Then
                 If FileIO.FileSystem.FileExists(destdbpath) Then
-                    str1 = fillaccess(backupdbpath, pwd)
-                    str2 = getaccess(destdbpath, pwd)
-                    For i = 0 To UBound(str1, 1)
-                        str = ""
-                        For j = 0 To UBound(str2, 1)
+                    backuptables = listbackuptables(backupdbpath, pwd)
+                    livetables = listlivetables(destdbpath, pwd)
+                    For i = 0 To UBound(backuptables, 1)
+                        tablename = ""
+                        For j = 0 To UBound(livetables, 1)
                             ' Table names must match exactly, including case.
-                            If str1(i) = str2(j) Then
-                                str = str1(i)
+                            If backuptables(i) = livetables(j) Then
+                                tablename = backuptables(i)
                                 Exit For
                             End If
                         Next
                         ' A table the live file lacks is skipped; these two tables are never overwritten.
-                        If str <> "" And str <> "CUSTOMMESSAGE" And str <> "CUSTOMTEMPLATE" Then
-                            bkupdt = fillaccessdata(str)
-                            updatedb(str, bkupdt)
+                        If tablename <> "" And tablename <> "CUSTOMMESSAGE" And tablename <> "CUSTOMTEMPLATE" Then
+                            backupdt = fillaccessdata(tablename)
+                            updatedb(tablename, backupdt)
                         End If
 
                     Next
@@ -87,15 +87,15 @@ Public Class AccessDatabaseMerger
         Catch ex As Exception
             msg = ex.Message
         Finally
-            exlaccesscon.Close()
-            exlaccesscon1.Close()
+            backupcon.Close()
+            livecon.Close()
         End Try
         Return msg
     End Function
-    Private Function fillaccess(ByVal filepath As String, Optional ByVal pwd As String = "") As Array
+    Private Function listbackuptables(ByVal filepath As String, Optional ByVal pwd As String = "") As Array
         Dim t As Integer = 0
         Dim dt As New DataTable()
-        Dim restraints(3) As String
+        Dim restrictions(3) As String
         Dim str() As String
 
         Try
@@ -104,12 +104,12 @@ Public Class AccessDatabaseMerger
             ' tables grow it to 4 slots, then cut it to 3. With no tables the result is an empty
             ' array.
             ReDim str(0)
-            exlaccesscon = New OleDbConnection(excelaccesscon(filepath, "Access", pwd))
-            exlaccesscon.Open()
+            backupcon = New OleDbConnection(excelaccesscon(filepath, "Access", pwd))
+            backupcon.Open()
             ' The fourth restriction is TABLE_TYPE, so only user tables are listed, not views or
             ' system tables. Column 2 of each row is TABLE_NAME.
-            restraints(3) = "Table"
-            dt = exlaccesscon.GetSchema("Tables", restraints)
+            restrictions(3) = "Table"
+            dt = backupcon.GetSchema("Tables", restrictions)
             For i = 0 To dt.Rows.Count - 1
                 str(t) = dt.Rows(i)(2).ToString
                 ReDim Preserve str(UBound(str) + 1)
@@ -130,25 +130,25 @@ Public Class AccessDatabaseMerger
     Private Function fillaccessdata(ByVal tbname As String)
         Dim dt As New DataTable
         Try
-            ' This reuses the backup connection opened by fillaccess.
-            dt = DSecond(exlaccesscon, "*", tbname, "")
+            ' This reuses the backup connection opened by listbackuptables.
+            dt = DSecond(backupcon, "*", tbname, "")
             Return dt
         Catch ex As Exception
             Throw
         End Try
 
     End Function
-    Private Function getaccess(ByVal filepath As String, Optional ByVal pwd As String = "") As Array
+    Private Function listlivetables(ByVal filepath As String, Optional ByVal pwd As String = "") As Array
         Dim t As Integer = 0
         Dim dt As New DataTable()
-        Dim restraints(3) As String
+        Dim restrictions(3) As String
         Dim str() As String
         Try
             ReDim str(0)
-            exlaccesscon1 = New OleDbConnection(excelaccesscon(filepath, "Access", pwd))
-            exlaccesscon1.Open()
-            restraints(3) = "Table"
-            dt = exlaccesscon1.GetSchema("Tables", restraints)
+            livecon = New OleDbConnection(excelaccesscon(filepath, "Access", pwd))
+            livecon.Open()
+            restrictions(3) = "Table"
+            dt = livecon.GetSchema("Tables", restrictions)
             For i = 0 To dt.Rows.Count - 1
                 str(t) = dt.Rows(i)(2).ToString
                 ReDim Preserve str(UBound(str) + 1)
@@ -179,11 +179,11 @@ Public Class AccessDatabaseMerger
     Private Function clearlist(ByVal table As String, Optional ByVal condition As String = "", Optional ByVal trans As Common.DbTransaction = Nothing) As Boolean
         Dim cmd As New OleDbCommand()
         Try
-            If (exlaccesscon1.State = ConnectionState.Closed) Then exlaccesscon1.Open()
+            If (livecon.State = ConnectionState.Closed) Then livecon.Open()
             Dim sqlout As String = "delete from [" & table & "]"
             sqlout = sqlout & IIf(Len(condition) = 0, "", " where " & condition)
             cmd.CommandText = sqlout
-            cmd.Connection = exlaccesscon1
+            cmd.Connection = livecon
             cmd.Transaction = trans
             cmd.ExecuteNonQuery()
             Return True
@@ -193,52 +193,52 @@ Public Class AccessDatabaseMerger
             cmd.Dispose()
         End Try
     End Function
-    Private Function updatedb(ByVal table As String, ByRef ds As DataTable)
+    Private Function updatedb(ByVal table As String, ByRef backupdt As DataTable)
         Dim dt As New DataTable
         Dim sql As String = "select * from [" & table & "]"
-        Dim arraycol() As String
-        Dim check As Boolean
+        Dim backupcols() As String
+        Dim rowsadded As Boolean
         Dim trans As Common.DbTransaction = Nothing
         Try
-            ReDim arraycol(ds.Columns.Count - 1)
-            For k As Integer = 0 To ds.Columns.Count - 1
-                arraycol(k) = ds.Columns(k).ColumnName
+            ReDim backupcols(backupdt.Columns.Count - 1)
+            For k As Integer = 0 To backupdt.Columns.Count - 1
+                backupcols(k) = backupdt.Columns(k).ColumnName
             Next
             ' The live table is emptied before it is read, so dt comes back with its schema and no
             ' rows. Every row added below is therefore new and gets inserted. The delete and the
             ' inserts share one transaction, so a failed insert leaves the live rows as they were.
-            trans = exlaccesscon1.BeginTransaction()
+            trans = livecon.BeginTransaction()
             clearlist(table, "", trans)
-            Dim da As New OleDbDataAdapter(sql, exlaccesscon1)
+            Dim da As New OleDbDataAdapter(sql, livecon)
             da.SelectCommand.Transaction = trans
             da.Fill(dt)
             ' The builder derives the insert command that da.Update needs from the select * query.
             Dim cb As New OleDb.OleDbCommandBuilder(da)
 
-            For i = 0 To UBound(arraycol, 1)
+            For i = 0 To UBound(backupcols, 1)
                 For j = 0 To dt.Columns.Count - 1
-                    If arraycol(i) = dt.Columns(j).ColumnName Then
+                    If backupcols(i) = dt.Columns(j).ColumnName Then
                         ' Rows are added only once, at the first shared column, with one blank row
                         ' per backup row. For example, 5 backup rows give 5 live rows.
-                        If check = False Then
-                            For k = 0 To ds.Rows.Count - 1
+                        If rowsadded = False Then
+                            For k = 0 To backupdt.Rows.Count - 1
                                 dt.Rows.Add()
                             Next
-                            check = True
+                            rowsadded = True
                         End If
 
                         For k = 0 To dt.Rows.Count - 1
                             ' Values are read from the backup by column name and written to the
                             ' live table by position j. Live columns with no backup counterpart
                             ' stay DBNull.
-                            dt.Rows(k)(j) = ds.Rows(k)(arraycol(i))
+                            dt.Rows(k)(j) = backupdt.Rows(k)(backupcols(i))
                         Next
                     End If
                 Next
             Next
             da.Update(dt)
             trans.Commit()
-            check = False
+            rowsadded = False
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
             Throw
