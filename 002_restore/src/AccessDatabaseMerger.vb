@@ -7,7 +7,6 @@ Public Class AccessDatabaseMerger
 
     Dim backupcon As New OleDbConnection()
     Dim livecon As New OleDbConnection()
-    Dim constr As String = ""
     Dim extn As String = ""
     Private ReadOnly Property cnstr(ByVal cstring As String) As String
         Get
@@ -17,7 +16,7 @@ Public Class AccessDatabaseMerger
     ''' <summary>
     ''' Picks the ACE provider for .accdb or .xlsx files and Jet for any other extension.
     ''' </summary>
-    Private Function excelaccesscon(ByVal filepath As String, ByVal mode As String, Optional ByVal pwd As String = "")
+    Private Function excelaccesscon(ByVal filepath As String, ByVal mode As String, Optional ByVal pwd As String = "") As String
         Dim providerstr As String = ""
         Dim connstr As String
         Try
@@ -43,8 +42,7 @@ Public Class AccessDatabaseMerger
                 connstr = connstr & "Persist Security Info=True;Jet OLEDB:Database Password=" & pwd & ""
             End If
             ' cnstr returns its argument unchanged.
-            constr = cnstr(connstr)
-            Return constr
+            Return cnstr(connstr)
         Catch ex As Exception
 
         End Try
@@ -127,7 +125,7 @@ Public Class AccessDatabaseMerger
 
 
     End Function
-    Private Function fillaccessdata(ByVal tbname As String)
+    Private Function fillaccessdata(ByVal tbname As String) As DataTable
         Dim dt As New DataTable
         Try
             ' This reuses the backup connection opened by listbackuptables.
@@ -193,7 +191,7 @@ Public Class AccessDatabaseMerger
             cmd.Dispose()
         End Try
     End Function
-    Private Function updatedb(ByVal table As String, ByRef backupdt As DataTable)
+    Private Sub updatedb(ByVal table As String, ByRef backupdt As DataTable)
         Dim dt As New DataTable
         Dim sql As String = "select * from [" & table & "]"
         Dim backupcols() As String
@@ -243,5 +241,5 @@ Public Class AccessDatabaseMerger
             If trans IsNot Nothing Then trans.Rollback()
             Throw
         End Try
-    End Function
+    End Sub
 End Class
