@@ -38,13 +38,9 @@ namespace MidaVik
 
         public string getDetails()
         {
-            string name;
-            string status;
-            // getID returns this same field without decrypting it.
-            string encryptedName=corelogic.registration_id;
-            string encryptedStatus=corelogic.details;
-            name = encryption.decrypt(encryptedName);
-            status = encryption.decrypt(encryptedStatus);
+            // getID returns the registration id without decrypting it.
+            string name = encryption.decrypt(corelogic.registration_id);
+            string status = encryption.decrypt(corelogic.details);
             return name+" | "+status;
         }
 
