@@ -92,8 +92,7 @@ namespace SMS_Messenger
                                 CreditsLeft = null;
                                 return;
                             }
-                            var payloadRec = args.Result;
-                            var s = Encoding.ASCII.GetString(payloadRec);
+                            var s = Encoding.ASCII.GetString(args.Result);
                             double parsed;
                             // Invariant culture: "1,234.5" gives 1234.5. An empty or non-numeric
                             // reply gives null.

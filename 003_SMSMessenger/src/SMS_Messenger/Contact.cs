@@ -85,12 +85,11 @@ namespace SMS_Messenger
                     );
                 // For Name "Bob", Number "555" and groups Work and Home this gives "Bob (555)
                 // [Work,Home]". With no groups the brackets stay empty.
-                var s = string.Format(
+                return string.Format(
                     "{0} ({1}) [{2}]",
                     Name,
                     Number,
                     contactGroups);
-                return s;
             }
         }
 

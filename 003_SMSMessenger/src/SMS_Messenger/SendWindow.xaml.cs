@@ -76,9 +76,8 @@ namespace SMS_Messenger
                             return;
                         }
 
-                        var data = args.Result;
                         // The response body is decoded as ASCII and used as the message ID.
-                        var id = Encoding.ASCII.GetString(data);
+                        var id = Encoding.ASCII.GetString(args.Result);
                         onSent(recipient, id, null);
 
                     };
