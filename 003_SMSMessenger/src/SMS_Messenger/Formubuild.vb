@@ -7,7 +7,7 @@ Public Class Formubuild
     Dim p As Integer
     ''' <summary>
     ''' Writes to frm1 reach only this instance, created with the dialog. The query form shown
-    ''' inside frmmain.pnp2 is updated only by setvalue and setvalue1.
+    ''' inside frmmain.pnp2 is updated only by settoken and setvaluetext.
     ''' </summary>
     Private frm1 As New frmaddquery
 
@@ -34,15 +34,15 @@ Public Class Formubuild
     End Sub
 
     ''' <summary>
-    ''' Dispose closes the dialog without calling setvalue or setvalue1, so the query form keeps its
+    ''' Dispose closes the dialog without calling settoken or setvaluetext, so the query form keeps its
     ''' earlier values.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Dispose()
     End Sub
     ''' <summary>
-    ''' Computes the chosen value, writes the token and value into the query form through setvalue
-    ''' and setvalue1, then closes. Every field branch sets SharedValue, which setvalue1 reads.
+    ''' Computes the chosen value, writes the token and value into the query form through settoken
+    ''' and setvaluetext, then closes. Every field branch sets SharedValue, which setvaluetext reads.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         ' With nothing selected, SelectedItem is Nothing, which VB's string comparison treats as
@@ -59,7 +59,7 @@ Public Class Formubuild
                 If ValText.Text = "" Then
                     i = Date.Today
                     ' CStr of a midnight Date shows only the date. SharedValue keeps the Date, so
-                    ' setvalue1 writes it in the same form as ResultText and the "None" branch.
+                    ' setvaluetext writes it in the same form as ResultText and the "None" branch.
                     ResultText.Text = i
                     SharedValue = i
 
@@ -67,7 +67,7 @@ Public Class Formubuild
                     ' ValText.Text is converted to Double implicitly. The KeyPress filter keeps it
                     ' to digits, and the sign comes from CmbOp. An offset that moves the date
                     ' outside DateTime's range makes AddDays throw, and the exception leaves this
-                    ' handler before setvalue runs.
+                    ' handler before settoken runs.
                     i = Date.Today.AddDays(ValText.Text)
                     ResultText.Text = i
                     frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
@@ -227,10 +227,10 @@ Public Class Formubuild
 
 
         End If
-        ' Both calls run before Close because setvalue reads this dialog's CmbField, CmbOp and
+        ' Both calls run before Close because settoken reads this dialog's CmbField, CmbOp and
         ' ValText to rebuild the token.
-        setvalue()
-        setvalue1()
+        settoken()
+        setvaluetext()
 
         Me.Close()
 
@@ -240,7 +240,7 @@ Public Class Formubuild
     ''' scratch with the placeholder token, e.g. "&lt;&lt;SysDate&gt;&gt;+5". This token is composed
     ''' separately from the one set on frm1, so changing a token means changing it in both places.
     ''' </summary>
-    Private Sub setvalue()
+    Private Sub settoken()
         Try
             For Each ctrl As Control In frmmain.pnp2.Controls
                 If ctrl.Name = "frmaddquery" Then
@@ -647,7 +647,7 @@ Public Class Formubuild
     ''' Copies SharedValue, computed in the OK handler, into TextBox1 of every frmaddquery in
     ''' frmmain.pnp2. It must run after the OK branches have set SharedValue.
     ''' </summary>
-    Private Sub setvalue1()
+    Private Sub setvaluetext()
         Try
             For Each ctrl As Control In frmmain.pnp2.Controls
                 If ctrl.Name = "frmaddquery" Then
