@@ -186,19 +186,19 @@ Public Class frmmsgsetup
                                          "SENDERSIGN='" & IIf(gbsignature.Enabled = True, IIf(txtsignature.Text <> "", txtsignature.Text.Replace("'", "''"), ""), "") & "'", "MESSAGESETUP", "")
             End If
             Threading.Thread.Sleep(1000)
-            Dim tt As Boolean = False
+            Dim saved As Boolean = False
             ' Each path is written to a fixed set of TemplateIDs. The same three ID sets must be
             ' kept identical for CUSTOMTEMPLATE and TEMPLATE.
-            tt = cl.DFourth("TemplatePath='" & txtagentpath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (1,2,3,4,5,6,7,8,9,30,31,34,35,36,37)")
-            tt = tt And cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
-            tt = tt And cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
+            saved = cl.DFourth("TemplatePath='" & txtagentpath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (1,2,3,4,5,6,7,8,9,30,31,34,35,36,37)")
+            saved = saved And cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
+            saved = saved And cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "CUSTOMTEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
 
-            tt = tt And cl.DFourth("TemplatePath='" & txtagentpath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (1,2,3,4,5,6,7,8,9,30,31,34,35,36,37)")
-            tt = tt And cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
-            tt = tt And cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
+            saved = saved And cl.DFourth("TemplatePath='" & txtagentpath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (1,2,3,4,5,6,7,8,9,30,31,34,35,36,37)")
+            saved = saved And cl.DFourth("TemplatePath='" & txtdopath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (10,11,12,13,14,15,16,17,18,19,32)")
+            saved = saved And cl.DFourth("TemplatePath='" & txtcliapath.Text.Replace("'", "''") & "'", "TEMPLATE", "TemplateID in (20,21,22,23,24,25,26,27,28,29,33)")
 
             ' A path that could not be stored is reported instead of the saved message.
-            If tt Then
+            If saved Then
                 MsgBox("Setting Saved Succesfully !", MsgBoxStyle.Information, "SMS MESSENGER")
             Else
                 MsgBox("Sorry for inconvenience,please try again later !", MsgBoxStyle.Information, "SMS MESSENGER")
@@ -211,9 +211,9 @@ Public Class frmmsgsetup
     End Sub
 
     Private Sub btnsendreq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsendreq.Click
-        Dim agentpath As String
+        Dim reply As String
         Dim usercode As String = ""
-        Dim acc() As String
+        Dim senderids() As String
         Dim i As Integer
         Dim xmlDoc As New Xml.XmlDataDocument
         Dim xmlnode As Xml.XmlNodeList
@@ -229,9 +229,9 @@ Public Class frmmsgsetup
                 MsgBox("Enter Sender Name !", MsgBoxStyle.Information, "SMS MESSENGER")
                 txtsendername.Focus()
             Else
-                agentpath = RunWebFunction("RequestSenderId.asp?&USERCODE=" & usercode & "&SenderID=" & cl.URLEncode(txtsendername.Text) & "", False)
+                reply = RunWebFunction("RequestSenderId.asp?&USERCODE=" & usercode & "&SenderID=" & cl.URLEncode(txtsendername.Text) & "", False)
                 ' A successful reply starts with "True".
-                If Mid(agentpath, 1, 4) = "True" Then
+                If Mid(reply, 1, 4) = "True" Then
                     MsgBox("Sender Name request Send Successfully ! It will take 24-48 hrs. for processing.", MsgBoxStyle.Information, "SMS MESSENGER")
                 Else
                     MsgBox("Sorry for inconvenience,please try again later !", MsgBoxStyle.Information, "SMS MESSENGER")
@@ -247,11 +247,11 @@ Public Class frmmsgsetup
                         If webres.Substring(0, 4) = "True" Then
                             ' The reply is comma separated, and the "True" token is dropped. For
                             ' example, "True,ABC,XYZ" fills the list with ABC and XYZ.
-                            acc = webres.Split(",")
+                            senderids = webres.Split(",")
                             cmbsendername.Items.Clear()
-                            For i = 0 To acc.Length - 1
-                                If acc(i) <> "True" Then
-                                    cmbsendername.Items.Add(acc(i))
+                            For i = 0 To senderids.Length - 1
+                                If senderids(i) <> "True" Then
+                                    cmbsendername.Items.Add(senderids(i))
                                 End If
                             Next
                             ' If no names remain, this throws, and the exception is caught below.
@@ -280,7 +280,7 @@ Public Class frmmsgsetup
             cmbcomports.SelectedIndex = 0
         End If
     End Sub
-    Private Sub scanport(ByVal x As Integer)
+    Private Sub scanport(ByVal port As Integer)
         ' Any error jumps to L1, and Resume Next then continues at the statement after the one
         ' that failed.
         On Error GoTo L1
@@ -288,7 +288,7 @@ Public Class frmmsgsetup
         If MSCOMM.PortOpen = True Then
             MSCOMM.PortOpen = False
         End If
-        MSCOMM.CommPort = x
+        MSCOMM.CommPort = port
         ' 19200 baud, no parity, 8 data bits, 1 stop bit. With InputLen 0, each read of Input
         ' returns everything waiting in the receive buffer.
         MSCOMM.Settings = "19200,N,8,1"
@@ -306,7 +306,7 @@ Public Class frmmsgsetup
         MSCOMM.PortOpen = False
         ' Str gives a leading space for positive numbers, so port 3 is listed as "COM  3", with
         ' two spaces.
-        cmbcomports.Items.Add("COM " & Str(x))
+        cmbcomports.Items.Add("COM " & Str(port))
         Exit Sub
 L0:
         Me.Cursor = Cursors.Default
@@ -315,11 +315,11 @@ L1:
         Resume Next
     End Sub
     ''' <summary>
-    ''' Polls the port until "OK" appears anywhere in the collected input, or until more than x
-    ''' timer ticks pass. With the 1000 ms interval and x = 1, the timeout comes at the second tick,
+    ''' Polls the port until "OK" appears anywhere in the collected input, or until more than maxticks
+    ''' timer ticks pass. With the 1000 ms interval and maxticks = 1, the timeout comes at the second tick,
     ''' about 2 seconds.
     ''' </summary>
-    Private Function WaitForResponse(ByVal x As Integer) As Boolean
+    Private Function WaitForResponse(ByVal maxticks As Integer) As Boolean
         buffer = ""
         WaitForResponse = False
         TimeElapsed = 0
@@ -337,7 +337,7 @@ L1:
                     Exit While
                 End If
             End If
-            If TimeElapsed > x Then
+            If TimeElapsed > maxticks Then
                 PollTimer.Enabled = False
                 Exit Function
             End If
