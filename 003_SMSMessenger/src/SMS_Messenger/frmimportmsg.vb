@@ -23,7 +23,7 @@ Public Class frmimportmsg
     Private Sub cmbcategory_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbcategory.SelectedIndexChanged
         Dim ds As New DataSet
         Dim categoryid As String
-        Dim maxrow As Integer
+        Dim rowindex As Integer
         Try
             categoryid = cmbcategory.SelectedValue.ToString
             ds = cl.DSecond("*", "CUSTOMMESSAGE", "CATEGORYID=" & categoryid & "")
@@ -32,23 +32,23 @@ Public Class frmimportmsg
             lstmsg.Rows.Clear()
             If ds.Tables(0).Rows.Count > 0 Then
                 ds = cl.fillmessage(ds, categoryid)
-                For maxrow = 0 To ds.Tables(0).Rows.Count - 1
+                For rowindex = 0 To ds.Tables(0).Rows.Count - 1
                     lstmsg.Rows.Add()
                     ' The grid shows the text on one line with line breaks removed; the tooltip
                     ' keeps the full text.
-                    lstmsg.Rows(maxrow).Cells(1).Value = ds.Tables(0).Rows(maxrow)("MESSAGETEXT").ToString.Replace(vbCrLf, "")
-                    lstmsg.Rows(maxrow).Cells(2).Value = ds.Tables(0).Rows(maxrow)("MESSAGEID")
-                    lstmsg.Rows(maxrow).Cells(1).ToolTipText = ds.Tables(0).Rows(maxrow)("MESSAGETEXT").ToString
+                    lstmsg.Rows(rowindex).Cells(1).Value = ds.Tables(0).Rows(rowindex)("MESSAGETEXT").ToString.Replace(vbCrLf, "")
+                    lstmsg.Rows(rowindex).Cells(2).Value = ds.Tables(0).Rows(rowindex)("MESSAGEID")
+                    lstmsg.Rows(rowindex).Cells(1).ToolTipText = ds.Tables(0).Rows(rowindex)("MESSAGETEXT").ToString
                 Next
             Else
                 ds.Clear()
                 ds = cl.DSecond("*", "MESSAGELIB", "CATEGORYID=" & categoryid & "")
                 ds = cl.fillmessage(ds, categoryid)
-                For maxrow = 0 To ds.Tables(0).Rows.Count - 1
+                For rowindex = 0 To ds.Tables(0).Rows.Count - 1
                     lstmsg.Rows.Add()
-                    lstmsg.Rows(maxrow).Cells(1).Value = ds.Tables(0).Rows(maxrow)("MESSAGETEXT").ToString.Replace(vbCrLf, "")
-                    lstmsg.Rows(maxrow).Cells(2).Value = ds.Tables(0).Rows(maxrow)("MESSAGEID")
-                    lstmsg.Rows(maxrow).Cells(1).ToolTipText = ds.Tables(0).Rows(maxrow)("MESSAGETEXT").ToString
+                    lstmsg.Rows(rowindex).Cells(1).Value = ds.Tables(0).Rows(rowindex)("MESSAGETEXT").ToString.Replace(vbCrLf, "")
+                    lstmsg.Rows(rowindex).Cells(2).Value = ds.Tables(0).Rows(rowindex)("MESSAGEID")
+                    lstmsg.Rows(rowindex).Cells(1).ToolTipText = ds.Tables(0).Rows(rowindex)("MESSAGETEXT").ToString
                 Next
             End If
         Catch ex As Exception

@@ -4,16 +4,16 @@ Namespace SMS_Messenger
 Public Class frmimportmsghindi
     Dim cl As New DataExportHelper
     Private Sub cmbcategory_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbcategory.SelectedIndexChanged
-        Dim sl As String
+        Dim categoryid As String
         Dim dsmsgs As DataSet
         dsmsgs = New DataSet
         Try
-            sl = cmbcategory.SelectedValue.ToString
-            dsmsgs = cl.DSecond("*", "CUSTOMMESSAGEHINDI", "CATEGORYID=" & sl & "")
+            categoryid = cmbcategory.SelectedValue.ToString
+            dsmsgs = cl.DSecond("*", "CUSTOMMESSAGEHINDI", "CATEGORYID=" & categoryid & "")
             ' The grid must be empty so that each new row's index equals rmsg.
             MessageGrid.Rows.Clear()
             If dsmsgs.Tables(0).Rows.Count > 0 Then
-                dsmsgs = cl.fillmessage(dsmsgs, sl)
+                dsmsgs = cl.fillmessage(dsmsgs, categoryid)
                 Dim rmsg As Integer
                 For rmsg = 0 To dsmsgs.Tables(0).Rows.Count - 1
                     MessageGrid.Rows.Add()
