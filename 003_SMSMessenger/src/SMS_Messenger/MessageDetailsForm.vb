@@ -49,7 +49,7 @@ Public Class MessageDetailsForm
     Private Sub btndelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndelete.Click
         Dim i, cntr As Integer
         Dim arry() As String
-        Dim T As String = ""
+        Dim deleted As String = ""
         Dim tabl As String = ""
         Try
             For i = 0 To grdmsgdt.RowCount - 1
@@ -73,11 +73,11 @@ Public Class MessageDetailsForm
                     If cl.clearlist(tabl, "MSGNO=" & grdmsgdt.Rows(i).Cells(7).Value & " and MODE='" & grdmsgdt.Rows(i).Cells(5).Value & "'") Then
                         ' Only rows whose log delete succeeded are recorded, so a failed delete
                         ' leaves its row in the grid.
-                        T = T + i.ToString + ","
+                        deleted = deleted + i.ToString + ","
                     End If
                 End If
             Next
-            arry = T.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
+            arry = deleted.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
             ' Rows are removed from the highest index down, so each removal leaves the indexes
             ' still waiting in the list valid.
             For i = arry.Length - 1 To 0 Step -1
@@ -149,8 +149,7 @@ Public Class MessageDetailsForm
     Private Sub btnrsendhandset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrsendhandset.Click
         Dim i As Integer
         Dim cnr As Integer = 0
-        Dim intArray(,) As String
-        Dim msg As String = ""
+        Dim rows(,) As String
         Dim j As Integer = 0
         Dim ds1 As New DataSet
         Try
@@ -166,12 +165,12 @@ Public Class MessageDetailsForm
             End If
             ' The first pass counts the rows so the array can be sized exactly. Three ticked
             ' handset rows give a 3 x 3 array of mobile, message and MSGNO.
-            ReDim intArray(cnr - 1, 2)
+            ReDim rows(cnr - 1, 2)
             For i = 0 To grdmsgdt.Rows.Count - 1
                 If grdmsgdt.Rows(i).Cells(0).Value = "True" And grdmsgdt.Rows(i).Cells(5).Value = "HANDSET" Then
-                    intArray(j, 0) = grdmsgdt.Rows(i).Cells(2).Value
-                    intArray(j, 1) = grdmsgdt.Rows(i).Cells(3).Value
-                    intArray(j, 2) = grdmsgdt.Rows(i).Cells(7).Value
+                    rows(j, 0) = grdmsgdt.Rows(i).Cells(2).Value
+                    rows(j, 1) = grdmsgdt.Rows(i).Cells(3).Value
+                    rows(j, 2) = grdmsgdt.Rows(i).Cells(7).Value
                     j = j + 1
                 End If
             Next
@@ -183,7 +182,7 @@ Public Class MessageDetailsForm
                     Exit Sub
                 End If
                 Cursor = Cursors.WaitCursor
-                cl.sendmessagehd(intArray, grdmsgdt, ds1.Tables(0).Rows(0).Item("COMPORT").ToString, CBool(ds1.Tables(0).Rows(0).Item("MULTIPART")), CBool(ds1.Tables(0).Rows(0).Item("DELIVERYREPORT")), CBool(ds1.Tables(0).Rows(0).Item("FLASHMESSAGE")))
+                cl.sendmessagehd(rows, grdmsgdt, ds1.Tables(0).Rows(0).Item("COMPORT").ToString, CBool(ds1.Tables(0).Rows(0).Item("MULTIPART")), CBool(ds1.Tables(0).Rows(0).Item("DELIVERYREPORT")), CBool(ds1.Tables(0).Rows(0).Item("FLASHMESSAGE")))
                 Cursor = Cursors.Default
             Else
                 MsgBox("Kindly Configure Your Message Settings !", MsgBoxStyle.Critical, "Validation Error")
@@ -198,8 +197,7 @@ Public Class MessageDetailsForm
     Private Sub btnrsendgateway_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrsendgateway.Click
         Dim i As Integer
         Dim cnr As Integer = 0
-        Dim intArray(,) As String
-        Dim msg As String = ""
+        Dim rows(,) As String
         Dim j As Integer = 0
         Dim ds1 As New DataSet
         Try
@@ -214,12 +212,12 @@ Public Class MessageDetailsForm
             End If
             ' This array is sized the same way as the handset one, but only ticked GATEWAY rows
             ' are counted.
-            ReDim intArray(cnr - 1, 2)
+            ReDim rows(cnr - 1, 2)
             For i = 0 To grdmsgdt.Rows.Count - 1
                 If grdmsgdt.Rows(i).Cells(0).Value = "True" And grdmsgdt.Rows(i).Cells(5).Value = "GATEWAY" Then
-                    intArray(j, 0) = grdmsgdt.Rows(i).Cells(2).Value
-                    intArray(j, 1) = grdmsgdt.Rows(i).Cells(3).Value
-                    intArray(j, 2) = grdmsgdt.Rows(i).Cells(7).Value
+                    rows(j, 0) = grdmsgdt.Rows(i).Cells(2).Value
+                    rows(j, 1) = grdmsgdt.Rows(i).Cells(3).Value
+                    rows(j, 2) = grdmsgdt.Rows(i).Cells(7).Value
                     j = j + 1
                 End If
             Next
@@ -233,7 +231,7 @@ Public Class MessageDetailsForm
                 msgsendusercode = strUserCode ' to track the usercode of logged user
                 msgsenduserid = ds1.Tables(0).Rows(0).Item("SENDERNAME").ToString 'to track the sender id of usercode of logged user
                 Cursor = Cursors.WaitCursor
-                cl.sendmessagenet(intArray, grdmsgdt)
+                cl.sendmessagenet(rows, grdmsgdt)
                 Cursor = Cursors.Default
             Else
                 MsgBox("Kindly Configure Your Message Settings !", MsgBoxStyle.Critical, "Validation Error")
