@@ -5,17 +5,12 @@ Public Class frmpreview
     Private Sub frmpreview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim ds, dspre As New DataSet
-        Dim u As Integer
-        Dim max As Integer
-        Dim sidlst As String
-        Dim xx As Integer
-        Dim sarray As String
         ' Any exception ends loading with its message, and the grid keeps only the rows added so
         ' far.
         Try
             ' Every trailing "!" is trimmed so the split does not end with an empty record, which
             ' would add a preview row with a blank number.
-            SelectedNumbers = SelectedNumbers.TrimEnd(CType("!", Char))
+            SelectedNumbers = SelectedNumbers.TrimEnd("!"c)
             ContactGrid = spilturl(SelectedNumbers)
             Me.DGVPRE.Rows.Clear()
 
@@ -59,17 +54,16 @@ Public Class frmpreview
                             tablename = dspre.Tables(0).Rows(0).Item("AdditionalInfo")
                             colname = dspre.Tables(0).Rows(0).Item("MobileField")
 
-                            merge1 = cl.mergepreview(True, CType(showmessage, String))
+                            merge1 = cl.mergepreview(True, showmessage)
                         ElseIf dspre.Tables(0).Rows(0).Item("TemplateDS") = "Ms Excel" Then
                             datasource = "Excel"
                             tablename = dspre.Tables(0).Rows(0).Item("AdditionalInfo")
                             colname = dspre.Tables(0).Rows(0).Item("MobileField")
 
-                            merge1 = cl.mergepreview(True, CType(showmessage, String))
+                            merge1 = cl.mergepreview(True, showmessage)
                         End If
                     End If
                     If merge1 IsNot Nothing Then
-                        Dim newplist(UBound(ContactGrid), 2) As String
                         For i = 0 To UBound(ContactGrid)
                             Me.DGVPRE.Rows.Add()
                             ' Column 1 of ContactGrid holds a 1-based record number, so "3" reads
@@ -157,11 +151,11 @@ Public Class frmpreview
         Dim val As Integer
 
         Try
-            arr1 = arr.Split(CType("!", Char))
+            arr1 = arr.Split("!"c)
             val = arr1.GetUpperBound(0)
             ReDim big(val, 1)
             For arcnt1 = 0 To arr1.GetUpperBound(0)
-                arrs = arr1(arcnt1).Split(CType("~", Char))
+                arrs = arr1(arcnt1).Split("~"c)
                 For arcnt2 = 0 To arrs.GetUpperBound(0)
                     big(arcnt1, arcnt2) = arrs(arcnt2)
 
