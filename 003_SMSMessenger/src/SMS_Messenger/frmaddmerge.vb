@@ -94,16 +94,15 @@ Public Class frmaddmerge
     End Sub
     Private Sub btnpassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpassword.Click
         Dim ds As New DataSet
-        Dim tab As DataTable
         Try
             extn = cl.GetFileExtension(Me.txtaccessfile.Text)
-            ' The password is kept in accesspwd so the later table read at 523 opens the database
+            ' The password is kept in accesspwd so the table read in Next opens the database
             ' with it.
             accesspwd = Me.txtaccesspassword.Text
             ds = cl.fillaccesscombo1(Me.txtaccessfile.Text, accesspwd)
             If ds IsNot Nothing Then
                 ' The table list must have "Name" and "Type" columns; the shown Name becomes the
-                ' table name used at 522.
+                ' table name used in Next.
                 Me.cmbaccesstable.DataSource = ds.Tables(0)
                 Me.cmbaccesstable.DisplayMember = "Name"
                 Me.cmbaccesstable.ValueMember = "Type"
@@ -120,10 +119,9 @@ Public Class frmaddmerge
         cl.closeform()
     End Sub
     Private Sub btnnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnnext.Click
-        Dim i, res, cnt As Integer
+        Dim i, res As Integer
         Dim arr(,) As String
         Dim ds As New DataSet
-        Dim tab As DataTable
 
         Dim afrmaddmergenext As New frmaddmergenext
         ' Once prev1 is 1, Next skips validation and column loading and reshows the existing later
@@ -165,7 +163,7 @@ Public Class frmaddmerge
                     path = Me.txtexcelfile.Text
                     tablename = Me.cmbsheet.Text
                     ' Excel sheets are queried as a table named "[Sheet$]", so a sheet "Data"
-                    ' becomes "[Data$]"; Access tables at 523 are passed by bare name.
+                    ' becomes "[Data$]"; Access tables below are passed by bare name.
                     ds = cl.gettabledata("*", "[" & tablename & "$]", "", datasource, "")
                     arr = cl.getexcelcol(ds)
                     ' arr is two-dimensional with one row per column of the source, and UBound
