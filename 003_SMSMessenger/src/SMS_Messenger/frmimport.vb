@@ -37,39 +37,39 @@ Public Class frmimport
     End Sub
 
     Private Sub btnopen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnopen.Click
-        Dim bl() As String
+        Dim names() As String
         ' Lists the sheets of the workbook or the tables of the database.
         If datasource = "Excel" Then
-            bl = cl.fillexcelcombo(txtfile.Text)
+            names = cl.fillexcelcombo(txtfile.Text)
         Else
-            bl = cl.fillaccesscombo(txtfile.Text, txtpassword.Text)
+            names = cl.fillaccesscombo(txtfile.Text, txtpassword.Text)
         End If
         cmbtable.Items.Clear()
-        If bl Is Nothing OrElse bl.Length = 0 OrElse bl(0) = "Exception" Then
+        If names Is Nothing OrElse names.Length = 0 OrElse names(0) = "Exception" Then
             MsgBox("Cannot Open File !", MsgBoxStyle.Critical, "Validation Error")
             Exit Sub
         End If
-        cmbtable.Items.AddRange(bl)
+        cmbtable.Items.AddRange(names)
         cmbtable.SelectedIndex = 0
     End Sub
 
     Private Sub btnconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnconnect.Click
         Me.Cursor = Cursors.WaitCursor
-        Dim bl() As String = cl.getsqldatabase(txtserver.Text, txtuid.Text, txtsqlpwd.Text)
+        Dim names() As String = cl.getsqldatabase(txtserver.Text, txtuid.Text, txtsqlpwd.Text)
         Me.Cursor = Cursors.Default
         cmbdatabase.Items.Clear()
         cmbsqltable.Items.Clear()
-        If bl(0) = "Login Failed" Then
+        If names(0) = "Login Failed" Then
             MsgBox("Login Failed !", MsgBoxStyle.Critical, "Validation Error")
             Exit Sub
         End If
-        cmbdatabase.Items.AddRange(bl)
+        cmbdatabase.Items.AddRange(names)
     End Sub
 
     Private Sub cmbdatabase_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbdatabase.SelectedIndexChanged
-        Dim bl() As String = cl.getsqltables(txtserver.Text, txtuid.Text, txtsqlpwd.Text, cmbdatabase.Text)
+        Dim names() As String = cl.getsqltables(txtserver.Text, txtuid.Text, txtsqlpwd.Text, cmbdatabase.Text)
         cmbsqltable.Items.Clear()
-        If Not bl(0) = "Exception" Then cmbsqltable.Items.AddRange(bl)
+        If Not names(0) = "Exception" Then cmbsqltable.Items.AddRange(names)
     End Sub
 
     Private Sub btncancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
