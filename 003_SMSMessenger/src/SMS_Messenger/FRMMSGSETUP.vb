@@ -344,7 +344,7 @@ L1:
         End While
     End Function
 
-    Private Sub tm_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PollTimer.Tick
+    Private Sub PollTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PollTimer.Tick
         TimeElapsed = TimeElapsed + 1
     End Sub
 

@@ -44,7 +44,7 @@ Public Class Formubuild
     ''' Computes the chosen value, writes the token and value into the query form through settoken
     ''' and setvaluetext, then closes. Every field branch sets SharedValue, which setvaluetext reads.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
+    Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         ' With nothing selected, SelectedItem is Nothing, which VB's string comparison treats as
         ' equal to "", so this catches a missing choice.
         If CmbField.SelectedItem = "" Then
@@ -336,7 +336,7 @@ Public Class Formubuild
         End Try
     End Sub
 
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ValText.KeyPress
+    Private Sub ValText_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ValText.KeyPress
         ' Keys that IsNumeric rejects, other than Backspace, are replaced so they do not reach
         ' ValText. The offset text is converted elsewhere in this class without a format check.
         If Not IsNumeric(e.KeyChar) And Not e.KeyChar = vbBack Then
@@ -498,7 +498,7 @@ Public Class Formubuild
 
     End Sub
 
-    Private Sub ComboBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbField.LostFocus
+    Private Sub CmbField_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbField.LostFocus
 
     End Sub
 
@@ -506,7 +506,7 @@ Public Class Formubuild
     ''' Refreshes the preview each time focus leaves ValText, e.g. on tabbing away or clicking OK.
     ''' It uses the same branches as the OK handler but does not set SharedValue.
     ''' </summary>
-    Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ValText.LostFocus
+    Private Sub ValText_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ValText.LostFocus
         If CmbField.SelectedItem = "" Then
             MessageBox.Show("Please Select Valid Field", "SMS Messanger", MessageBoxButtons.OK)
             Exit Sub
