@@ -25,7 +25,7 @@ namespace zennora.Tests
         static designDetail Detail()
         {
             designDetail d = new designDetail();
-            d.comp1("127.0.0.1");
+            d.setServer("127.0.0.1");
             return d;
         }
 

@@ -8,7 +8,7 @@ namespace zennora
     public class designDetail
     {
         
-        public static String ss = null;
+        public static String server = null;
         public OdbcDataReader dr;
         public OdbcDataReader OdbcReader;
         
@@ -21,9 +21,9 @@ namespace zennora
         {
             
         }
-           public void comp1(String ss1)
+           public void setServer(String address)
         {
-            ss=ss1;
+            server=address;
            
         }
         public String credit(String user, String pass)
@@ -34,7 +34,7 @@ namespace zennora
             String post = "where=46038";
             String reqString = "";
 
-            reqString = "http://" + ss + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
+            reqString = "http://" + server + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
             HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
             req.Method = "POST";
             req.ContentLength = post.Length;
@@ -107,7 +107,7 @@ namespace zennora
             String post = "where=46038";
             String reqString = "";
 
-            reqString = "http://" + ss + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
+            reqString = "http://" + server + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
             HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
             req.Method = "POST";
             req.ContentLength = post.Length;
@@ -165,8 +165,8 @@ namespace zennora
             msgtype1 = Uri.EscapeDataString(msgtype1);
             sender = Uri.EscapeDataString(sender);
             String post = "where=46038";
-            String reqString1 = "http://" + ss + ":8080/server/sendsms/?login=";
-            String reqString2 = "http://" + ss + ":8080/server/sendsmsxp/?login=";
+            String reqString1 = "http://" + server + ":8080/server/sendsms/?login=";
+            String reqString2 = "http://" + server + ":8080/server/sendsmsxp/?login=";
             if (msgtype1 == "TEXT" || msgtype1 == "CTEXT" || msgtype1 == "UCS" || msgtype1 == "CUCS" || msgtype1 == "FLASH")
             {
                 if (tmsTamp != "N")

@@ -20,7 +20,7 @@ namespace zennora
             try
             {
                 designDetail dd = new designDetail();
-                dd.comp1(txtServer.Text);
+                dd.setServer(txtServer.Text);
                 if (dd.loginURL(txtUser.Text, txtPassword.Text) != "Success")
                 {
                     MessageBox.Show("Invalid user name or password", "SMSv3", MessageBoxButtons.OK, MessageBoxIcon.Error);
