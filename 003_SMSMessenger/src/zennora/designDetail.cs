@@ -155,42 +155,42 @@ namespace zennora
             return prop.Todate;
         }
 
-        public void send_sms(string userName, string pass, string clientid, string recever, string message, string msgtype1, string sender, string tmsTamp)
+        public void send_sms(string userName, string pass, string clientid, string receiver, string message, string msgtype, string sender, string tmstamp)
         {
             string reqString = null;
             userName = Uri.EscapeDataString(userName);
             pass = Uri.EscapeDataString(pass);
-            recever = Uri.EscapeDataString(recever);
+            receiver = Uri.EscapeDataString(receiver);
             message = Uri.EscapeDataString(message);
-            msgtype1 = Uri.EscapeDataString(msgtype1);
+            msgtype = Uri.EscapeDataString(msgtype);
             sender = Uri.EscapeDataString(sender);
             String post = "where=46038";
-            String reqString1 = "http://" + server + ":8080/server/sendsms/?login=";
-            String reqString2 = "http://" + server + ":8080/server/sendsmsxp/?login=";
-            if (msgtype1 == "TEXT" || msgtype1 == "CTEXT" || msgtype1 == "UCS" || msgtype1 == "CUCS" || msgtype1 == "FLASH")
+            String sendsmsURL = "http://" + server + ":8080/server/sendsms/?login=";
+            String sendsmsxpURL = "http://" + server + ":8080/server/sendsmsxp/?login=";
+            if (msgtype == "TEXT" || msgtype == "CTEXT" || msgtype == "UCS" || msgtype == "CUCS" || msgtype == "FLASH")
             {
-                if (tmsTamp != "N")
+                if (tmstamp != "N")
                 {
-                    reqString = reqString1.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "&tmstamp=" + tmsTamp.ToString() + "";
+                    reqString = sendsmsURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender + "&tmstamp=" + tmstamp;
                 }
                 else
                 {
-                    reqString = reqString1.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "";
+                    reqString = sendsmsURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender;
                 }
                
             }
             else
             {
-                if (tmsTamp != "N")
+                if (tmstamp != "N")
                 {
-                    reqString = reqString2.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "&tmstamp=" + tmsTamp.ToString() + "";
+                    reqString = sendsmsxpURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender + "&tmstamp=" + tmstamp;
                 }
                 else
                 {
-                    reqString = reqString2.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "";
+                    reqString = sendsmsxpURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender;
                 }
             }
-            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString);
             req.Method = "POST";
             req.ContentLength = post.Length;
             req.ContentType = "application/x-www-form-urlencoded";
@@ -200,7 +200,7 @@ namespace zennora
             sw.Close();
             HttpWebResponse res = (HttpWebResponse)req.GetResponse();
             System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
-            String s1 = sr.ReadToEnd();
+            sr.ReadToEnd();
             sr.Close();
             req.Abort();
         }
