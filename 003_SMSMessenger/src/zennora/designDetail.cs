@@ -35,7 +35,7 @@ namespace zennora
             String reqString = "";
 
             reqString = "http://" + server + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
-            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString);
             req.Method = "POST";
             req.ContentLength = post.Length;
             req.ContentType = "application/x-www-form-urlencoded";
@@ -45,14 +45,10 @@ namespace zennora
             sw.Close();
             HttpWebResponse res = (HttpWebResponse)req.GetResponse();
             System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
-            String s1 = sr.ReadToEnd();
+            String reply = sr.ReadToEnd();
 
           
-            string[] blnc;
-            string[] stat;
-            string[] msg;
-            string[] restp;
-            string[] cred = s1.Split('&');
+            string[] cred = reply.Split('&');
 
            
             String fcon = null;
@@ -77,26 +73,21 @@ namespace zennora
             //Spliting data based on = symbol
 
 
-            blnc = fcon.Split('=');
-            fcon = blnc[1];
+            fcon = fcon.Split('=')[1];
 
-            stat = fcon1.Split('=');
-            fcon1 = stat[1];
+            fcon1 = fcon1.Split('=')[1];
 
-            msg = fcon2.Split('=');
-            fcon2 = msg[1];
+            fcon2 = fcon2.Split('=')[1];
 
-            restp = fcon3.Split('=');
-            fcon3 = restp[1];
+            fcon3 = fcon3.Split('=')[1];
 
-            restp = fcon4.Split('=');
-            fcon4 = restp[1];
+            fcon4 = fcon4.Split('=')[1];
 
 
 
             sr.Close();
             req.Abort();
-            return fcon + "&" + fcon1 + "&" + fcon2 + "&" + fcon3 + "&" + fcon4; ;
+            return fcon + "&" + fcon1 + "&" + fcon2 + "&" + fcon3 + "&" + fcon4;
 
             #endregion
 
@@ -108,7 +99,7 @@ namespace zennora
             String reqString = "";
 
             reqString = "http://" + server + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
-            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString);
             req.Method = "POST";
             req.ContentLength = post.Length;
             req.ContentType = "application/x-www-form-urlencoded";
@@ -118,24 +109,22 @@ namespace zennora
             sw.Close();
             HttpWebResponse res = (HttpWebResponse)req.GetResponse();
             System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
-            String s1 = sr.ReadToEnd();
+            String reply = sr.ReadToEnd();
          
-            string[] m;
-            string[] cred = s1.Split('&');
+            string[] cred = reply.Split('&');
 
             //spliting on the basis of & symbol
 
             String fcon = null;
-            String rtrn = null;
+            String status = null;
      
 
             fcon = cred[0];
-            m = fcon.Split('=');
-            rtrn = m[1];
+            status = fcon.Split('=')[1];
          
             sr.Close();
             req.Abort();
-            return rtrn;
+            return status;
         }
         public String change_fromdate(String date)
         {
