@@ -128,19 +128,15 @@ namespace zennora
         }
         public String change_fromdate(String date)
         {
-            String datareplacer = date;
-            String[] ReplacedString;
-            ReplacedString = datareplacer.Split('/');
-            prop.FromDate = ReplacedString[2].ToString() + ReplacedString[1].ToString() + ReplacedString[0].ToString();
+            String[] parts = date.Split('/');
+            prop.FromDate = parts[2] + parts[1] + parts[0];
             return prop.FromDate;
         }
 
         public String change_todate(String date)
         {
-            String datareplacer = date;
-            String[] ReplacedString;
-            ReplacedString = datareplacer.Split('/');
-            prop.Todate = ReplacedString[2].ToString() + ReplacedString[1].ToString() + ReplacedString[0].ToString();
+            String[] parts = date.Split('/');
+            prop.Todate = parts[2] + parts[1] + parts[0];
             return prop.Todate;
         }
 
@@ -194,16 +190,14 @@ namespace zennora
             req.Abort();
         }
 
-        public string datetime(string date)
+        public string date(string stamp)
         {
-            date = date.Substring(6, 2) + "/" + date.Substring(4, 2) + "/" + date.Substring(0, 4);
-            return date;
+            return stamp.Substring(6, 2) + "/" + stamp.Substring(4, 2) + "/" + stamp.Substring(0, 4);
         }
 
-        public string time(string time)
+        public string time(string stamp)
         {
-            time = time.Substring(8, 2) + ":" + time.Substring(10, 2);
-            return time;
+            return stamp.Substring(8, 2) + ":" + stamp.Substring(10, 2);
         }
     }
 }

@@ -93,7 +93,7 @@ namespace zennora
             try
             {
                 detail.send_sms(property.username, pass, DateTime.Now.Ticks.ToString(), to, txtMessage.Text, cmbType.Text, txtSender.Text, chkSchedule.Checked ? stamp : "N");
-                File.AppendAllText(history, detail.datetime(stamp) + "&" + detail.time(stamp) + "&" + to + "&" + txtSender.Text + "&" + txtMessage.Text.Replace("\r", "").Replace('\n', ' ') + "\n");
+                File.AppendAllText(history, detail.date(stamp) + "&" + detail.time(stamp) + "&" + to + "&" + txtSender.Text + "&" + txtMessage.Text.Replace("\r", "").Replace('\n', ' ') + "\n");
                 design.dataGridHistory(dataGridHistory, history);
                 showcredit(detail.credit(property.username, pass));
             }
