@@ -12,7 +12,7 @@ namespace zennora
        
 
        
-        private String _coneection;
+        private String _connection;
         private String _query;
         private DataSet _ds;
         private String _todate;
@@ -35,11 +35,11 @@ namespace zennora
         private int _lcountbuffer;
         private string _finalMessage;
 
-         public String Coneection
+         public String Connection
         {
             
             get { return "Driver={MySQL ODBC 3.51 Driver};Server=203.0.113.10;Database=smsdb;uid=<user>;pwd=<password>;option=3"; }
-            set { _coneection = value; }
+            set { _connection = value; }
 
         }
         public String Query
