@@ -214,46 +214,43 @@ namespace zennora
         {
           
             // every row and the new row below them, which the loops leave out
-            String c = (((DataTable)dataGrid1.DataSource).Rows.Count + 1).ToString();
+            Int32 rows = ((DataTable)dataGrid1.DataSource).Rows.Count + 1;
           
-            Int32  z = Convert.ToInt32(dataGrid1.CurrentRowIndex.ToString());
+            Int32 row = dataGrid1.CurrentRowIndex;
             
-            String check = null;
-            Boolean ch1 = true;
-            Boolean ch2 = true;
-            Boolean ch3 = false;
+            String selectAll = null;
          
             Int32 iCol = dataGrid1.CurrentCell.ColumnNumber;
             Int32 col0 = 0;           
             Object s=dataGrid1[dataGrid1.CurrentRowIndex, col0];
             Int32 i1;
 
-            if (z == 0 && iCol == 0)
+            if (row == 0 && iCol == col0)
             {
-                check = dataGrid1[0, 0].ToString();
+                selectAll = dataGrid1[0, col0].ToString();
 
-                if (check.ToString() == "True")
+                if (selectAll == "True")
                 {
-                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    for (i1 = 0; i1 < rows - 1; i1++)
                     {
                         dataGrid1.CurrentCell = new DataGridCell(i1, col0);
-                        dataGrid1[i1, 0] = ch2;
+                        dataGrid1[i1, col0] = true;
                     }
                 }
-                else if (check.ToString() == "False")
+                else if (selectAll == "False")
                 {
-                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    for (i1 = 0; i1 < rows - 1; i1++)
                     {
                         dataGrid1.CurrentRowIndex = i1;
-                        dataGrid1[i1, 0] = ch3;
+                        dataGrid1[i1, col0] = false;
                     }
                 }
                 else
                 {
-                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    for (i1 = 0; i1 < rows - 1; i1++)
                     {
                         dataGrid1.CurrentRowIndex = i1;
-                        dataGrid1[i1, 0] = ch3;
+                        dataGrid1[i1, col0] = false;
                     }
                 }
             }
