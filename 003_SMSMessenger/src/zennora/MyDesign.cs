@@ -53,36 +53,34 @@ namespace zennora
                     {
                         all = all.Replace("\0", "");
 
-                        String[] I;
-                        I = all.Split('\n');
+                        String[] lines;
+                        lines = all.Split('\n');
 
                         Int32 length = 0;
-                        length = I.Length;
+                        length = lines.Length;
 
-                        String k;
                         for (Int32 i = 0; i < length - 1; i++)
                         {
-                            String[] J;
-                            J = I[i].Split('&');
+                            String[] fields;
+                            fields = lines[i].Split('&');
 
                             newRow = prodTable.NewRow();
-                            if (J[0].ToString() != "")
+                            if (fields[0] != "")
                             {
                                 String z;
-                                z = J[0].ToString().Trim();
+                                z = fields[0].Trim();
                                 z = z.Substring(1, z.Length - 1);
 
                                 newRow["Select"] = "False";
-                                newRow["Group"] = J[0].ToString().Trim();
-                                newRow["Name"] = J[1].ToString().Trim();
-                                newRow["Mobile No."] = J[2].ToString();
-                                newRow["Work Phone"] = J[3].ToString();
-                                newRow["Email ID"] = J[4].ToString();
+                                newRow["Group"] = fields[0].Trim();
+                                newRow["Name"] = fields[1].Trim();
+                                newRow["Mobile No."] = fields[2];
+                                newRow["Work Phone"] = fields[3];
+                                newRow["Email ID"] = fields[4];
                                 prodTable.Rows.Add(newRow);
                             }
 
                         }
-                        k = length.ToString();
                     }
                     dg.DataSource = prodTable;
                 }
@@ -301,11 +299,11 @@ namespace zennora
 
                     if (all != "\0")
                     {
-                        String[] I;
-                        I = all.Split('\n');
+                        String[] lines;
+                        lines = all.Split('\n');
 
                         Int32 length = 0;
-                        length = I.Length;
+                        length = lines.Length;
 
 
                         Int32 count = 0;
@@ -313,31 +311,31 @@ namespace zennora
                         for (Int32 i = 0; i < length - 1; i++)
                         {
                            
-                            String[] J;
-                            J = I[i].Split(new char[] { '&' }, 5);
+                            String[] fields;
+                            fields = lines[i].Split(new char[] { '&' }, 5);
 
                             newRow = prodTable.NewRow();
 
-                            if (J[0].ToString() != "")
+                            if (fields[0] != "")
                             {
                                 count++;
                                 newRow["Select"] = "False";
 
 
-                                String z;
+                                String date;
 
-                                z = J[0].ToString();
+                                date = fields[0];
                                 if (count == 1)
                                 {
-                                    z = z.Substring(1, z.Length - 1);
+                                    date = date.Substring(1, date.Length - 1);
 
                                 }
                              
-                                newRow["Date"] = z.ToString();
-                                newRow["Time"] = J[1].ToString();
-                                newRow["Recipient"] = J[2].ToString();
-                                newRow["Sender ID"] = J[3].ToString();
-                                newRow["Message Content"] = J[4].ToString();
+                                newRow["Date"] = date;
+                                newRow["Time"] = fields[1];
+                                newRow["Recipient"] = fields[2];
+                                newRow["Sender ID"] = fields[3];
+                                newRow["Message Content"] = fields[4];
                                 prodTable.Rows.Add(newRow);
 
                             }
@@ -394,34 +392,34 @@ namespace zennora
                     {
                         all = all.Replace("\0", "");
 
-                        String[] first;
-                        first = all.Split('\n');
-                        Int32 first_length = 0;
-                        first_length = first.Length;
+                        String[] lines;
+                        lines = all.Split('\n');
+                        Int32 length = 0;
+                        length = lines.Length;
 
-                        for (Int32 i = 0; i < first_length - 1; i++)
+                        for (Int32 i = 0; i < length - 1; i++)
                         {
-                            String[] second;
-                            second = first[i].Split('&');
-                            String third = null;
-                            if (second[0].ToString() != "")
+                            String[] fields;
+                            fields = lines[i].Split('&');
+                            String group = null;
+                            if (fields[0] != "")
                             {
                                 Int32 checkdup = 0;
-                                third = second[0].ToString().Trim();
+                                group = fields[0].Trim();
                                 if ((i == 0))
                                 {
-                                    cmbo.Items.Add(third.ToString());
+                                    cmbo.Items.Add(group);
                                 }
                                 for (Int32 ji = 0; ji < cmbo.Items.Count; ji++)
                                 {
-                                    if ((cmbo.Items[ji].ToString() == third.ToString()))
+                                    if ((cmbo.Items[ji].ToString() == group))
                                     {
                                         checkdup++;
                                     }
                                 }
                                 if (checkdup == 0 && i != 0)
                                 {
-                                    cmbo.Items.Add(third.ToString());
+                                    cmbo.Items.Add(group);
                                 }
                             }
 
