@@ -442,30 +442,29 @@ namespace zennora
         }
 
 
-        public String resend(String file, String count, TextBox tx)
+        public String resend(String file, String ticked, TextBox tx)
         {
-            String date = count;
 
             //for resend or edit
 
-            String[] S;
+            String[] picked;
             Int32 slength;
-            String contact, msg, GetRow, msg1;
+            String contact, msg, GetRow, receivers;
             DataTable prodTable;
             Int32 read;
             String all;
             StreamReader reader;
-            String[] F, G;
-            Int32 flength, dd;
+            String[] lines, fields;
+            Int32 flength, line;
 
             {
-                S = date.Split(',');
+                picked = ticked.Split(',');
                 slength = 0;
-                slength = S.Length;
+                slength = picked.Length;
                 contact = null;
                 msg = null;
                 GetRow = null;
-                msg1 = null;
+                receivers = null;
             }
 
             if (File.Exists(file))
@@ -496,10 +495,10 @@ namespace zennora
                 {
                     
                     {
-                        F = all.Split('\n');
+                        lines = all.Split('\n');
                         flength = 0;
-                        flength = F.Length;
-                        dd = 0;
+                        flength = lines.Length;
+                        line = 0;
                         GetRow = null;
                     }
                     for (Int32 i = 0; i < slength; i++)
@@ -508,15 +507,15 @@ namespace zennora
                         if (i != 0)
                         {
 
-                            dd = Convert.ToInt32(S[i].ToString());
-                            G = F[dd].Split(new char[] { '&' }, 5);
+                            line = Convert.ToInt32(picked[i]);
+                            fields = lines[line].Split(new char[] { '&' }, 5);
 
-                            if (G[0].ToString() != "")
+                            if (fields[0] != "")
                             {
 
-                                contact = G[2].ToString() + ',' + contact;
-                                msg = G[4].ToString() + ',' + msg;
-                                GetRow = G[2].ToString();
+                                contact = fields[2] + ',' + contact;
+                                msg = fields[4] + ',' + msg;
+                                GetRow = fields[2];
 
                             }
 
@@ -532,35 +531,34 @@ namespace zennora
                 msg = msg.Substring(0, msg.Length - 1);
                 GetRow = GetRow.Substring(0, GetRow.Length - 1);
       
-                msg1 = contact ;
+                receivers = contact ;
                 tx.Text = msg;
             }
-            return msg1;
+            return receivers;
         }
 
-        public void edit(String file, String count)
+        public void edit(String file, String ticked)
         {
             String result = null;
-            String date = count;
 
-            String[] S;
+            String[] picked;
             Int32 slength;
-            String contact, msg, GetRow, msg1;
+            String contact, msg, GetRow, receivers;
             DataTable prodTable;
             Int32 read;
             String all;
             StreamReader reader;
-            String[] F, G;
-            Int32 flength, dd;
+            String[] lines, fields;
+            Int32 flength, line;
 
             {
-                S = date.Split(',');
+                picked = ticked.Split(',');
                 slength = 0;
-                slength = S.Length;
+                slength = picked.Length;
                 contact = null;
                 msg = null;
                 GetRow = null;
-                msg1 = null;
+                receivers = null;
             }
 
             try
@@ -593,22 +591,22 @@ namespace zennora
                     {
                         
                         {
-                            F = all.Replace("\0", "").Split('\n');
+                            lines = all.Replace("\0", "").Split('\n');
                             flength = 0;
-                            flength = F.Length;
-                            dd = 0;
+                            flength = lines.Length;
+                            line = 0;
                             GetRow = null;
                         }
                         for (Int32 i = 0; i < slength; i++)
                         {
                             if (i != 0)
                             {
-                                dd = Convert.ToInt32(S[i].ToString());
-                                G = F[dd].Split(new char[] { '&' }, 5);
+                                line = Convert.ToInt32(picked[i]);
+                                fields = lines[line].Split(new char[] { '&' }, 5);
 
-                                if (G[0].ToString() != "")
+                                if (fields[0] != "")
                                 {
-                                    result = result + G[0].ToString() + "&" + G[1].ToString() + "&" + G[2].ToString() + "&" + G[3].ToString() + "&" + G[4].ToString() + "\n";
+                                    result = result + fields[0] + "&" + fields[1] + "&" + fields[2] + "&" + fields[3] + "&" + fields[4] + "\n";
                                 }
 
                             }

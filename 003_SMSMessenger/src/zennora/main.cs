@@ -61,24 +61,24 @@ namespace zennora
         // ",i,j": the file lines of the ticked history rows (the grid skips blank lines)
         String selected()
         {
-            String count = null;
+            String ticked = null;
             if (dataGridHistory.DataSource == null) return null;
             String[] lines = File.ReadAllText(history).Replace("\r", "").Split('\n');
             for (Int32 i = 0, row = 0; i < lines.Length - 1; i++)
-                if (lines[i].Split('&')[0] != "" && (bool)dataGridHistory[++row, 0]) count = count + "," + i;
-            return count;
+                if (lines[i].Split('&')[0] != "" && (bool)dataGridHistory[++row, 0]) ticked = ticked + "," + i;
+            return ticked;
         }
 
         void btnResend_Click(object sender, EventArgs e)
         {
-            String count = selected();
-            if (count != null) txtReceiver.Text = design.resend(history, count, txtMessage);
+            String ticked = selected();
+            if (ticked != null) txtReceiver.Text = design.resend(history, ticked, txtMessage);
         }
 
         void btnEdit_Click(object sender, EventArgs e)
         {
-            String count = selected();
-            if (count != null) design.edit(history, count);
+            String ticked = selected();
+            if (ticked != null) design.edit(history, ticked);
             design.dataGridHistory(dataGridHistory, history);
         }
 
