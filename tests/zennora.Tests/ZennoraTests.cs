@@ -117,7 +117,7 @@ namespace zennora.Tests
             DataGrid contacts = new DataGrid(), history = new DataGrid();
             ComboBox groups = new ComboBox();
             string file = Temp("Friends&Asha&555&0221&a@x\n\nWork&Ben&666&0222&b@x\r\nFriends&Cid&777&0223&c@x\n");
-            d.dataGridfnContacts(contacts, file);
+            d.dataGridContacts(contacts, file);
             d.fillcombo(groups, file);
             d.dataGridHistory(history, Temp("14/12/2026&09:30&555&ZENN&Hi\n\n14/12/2026&10:15&666&ZENN&Bye\n"));
             DataTable c = (DataTable)contacts.DataSource, h = (DataTable)history.DataSource;
@@ -132,7 +132,7 @@ namespace zennora.Tests
         public void A_short_contacts_line_shows_the_message_and_leaves_the_grid_empty()
         {
             DataGrid contacts = new DataGrid();
-            Assert.Equal(1, Dismissing(() => new MyDesign().dataGridfnContacts(contacts, Temp("Friends&Asha&555&0221&a@x\nWork&Ben\n"))));
+            Assert.Equal(1, Dismissing(() => new MyDesign().dataGridContacts(contacts, Temp("Friends&Asha&555&0221&a@x\nWork&Ben\n"))));
             Assert.Null(contacts.DataSource);
         }
 

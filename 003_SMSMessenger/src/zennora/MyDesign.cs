@@ -8,7 +8,7 @@ namespace zennora
 {
     class MyDesign
     {
-        public void dataGridfnContacts(DataGrid dg, String file)
+        public void dataGridContacts(DataGrid dg, String file)
         {
             try
             {

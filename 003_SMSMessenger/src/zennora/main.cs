@@ -30,7 +30,7 @@ namespace zennora
         {
             design.datagridstyle(dataGridContacts);
             design.datagridstyleHistory(dataGridHistory);
-            design.dataGridfnContacts(dataGridContacts, contacts);
+            design.dataGridContacts(dataGridContacts, contacts);
             design.fillcombo(cmbGroup, contacts);
             design.dataGridHistory(dataGridHistory, history);
         }
