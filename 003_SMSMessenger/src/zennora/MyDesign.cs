@@ -450,7 +450,6 @@ namespace zennora
             String[] picked;
             Int32 slength;
             String contact, msg, GetRow, receivers;
-            DataTable prodTable;
             Int32 read;
             String all;
             StreamReader reader;
@@ -469,10 +468,6 @@ namespace zennora
 
             if (File.Exists(file))
             {
-                prodTable = new DataTable("history");
-                prodTable.Columns.Add("Recipient", typeof(String));
-                prodTable.Columns.Add("Messege", typeof(String));
-
                 read = 0;
                 all = null;
                 reader = new StreamReader(file);
@@ -544,7 +539,6 @@ namespace zennora
             String[] picked;
             Int32 slength;
             String contact, msg, GetRow, receivers;
-            DataTable prodTable;
             Int32 read;
             String all;
             StreamReader reader;
@@ -565,10 +559,6 @@ namespace zennora
             {
                 if (File.Exists(file))
                 {
-                    prodTable = new DataTable("history");
-                    prodTable.Columns.Add("Recipient", typeof(String));
-                    prodTable.Columns.Add("Messege", typeof(String));
-
                     read = 0;
                     all = null;
                     reader = new StreamReader(file);
