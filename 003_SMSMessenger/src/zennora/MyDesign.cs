@@ -8,7 +8,7 @@ namespace zennora
 {
     class MyDesign
     {
-        public void dataGridfnContacts(DataGrid dg, String file)
+        public void dataGridContacts(DataGrid dg, String file)
         {
             try
             {
@@ -53,36 +53,34 @@ namespace zennora
                     {
                         all = all.Replace("\0", "");
 
-                        String[] I;
-                        I = all.Split('\n');
+                        String[] lines;
+                        lines = all.Split('\n');
 
                         Int32 length = 0;
-                        length = I.Length;
+                        length = lines.Length;
 
-                        String k;
                         for (Int32 i = 0; i < length - 1; i++)
                         {
-                            String[] J;
-                            J = I[i].Split('&');
+                            String[] fields;
+                            fields = lines[i].Split('&');
 
                             newRow = prodTable.NewRow();
-                            if (J[0].ToString() != "")
+                            if (fields[0] != "")
                             {
                                 String z;
-                                z = J[0].ToString().Trim();
+                                z = fields[0].Trim();
                                 z = z.Substring(1, z.Length - 1);
 
                                 newRow["Select"] = "False";
-                                newRow["Group"] = J[0].ToString().Trim();
-                                newRow["Name"] = J[1].ToString().Trim();
-                                newRow["Mobile No."] = J[2].ToString();
-                                newRow["Work Phone"] = J[3].ToString();
-                                newRow["Email ID"] = J[4].ToString();
+                                newRow["Group"] = fields[0].Trim();
+                                newRow["Name"] = fields[1].Trim();
+                                newRow["Mobile No."] = fields[2];
+                                newRow["Work Phone"] = fields[3];
+                                newRow["Email ID"] = fields[4];
                                 prodTable.Rows.Add(newRow);
                             }
 
                         }
-                        k = length.ToString();
                     }
                     dg.DataSource = prodTable;
                 }
@@ -214,46 +212,43 @@ namespace zennora
         {
           
             // every row and the new row below them, which the loops leave out
-            String c = (((DataTable)dataGrid1.DataSource).Rows.Count + 1).ToString();
+            Int32 rows = ((DataTable)dataGrid1.DataSource).Rows.Count + 1;
           
-            Int32  z = Convert.ToInt32(dataGrid1.CurrentRowIndex.ToString());
+            Int32 row = dataGrid1.CurrentRowIndex;
             
-            String check = null;
-            Boolean ch1 = true;
-            Boolean ch2 = true;
-            Boolean ch3 = false;
+            String selectAll = null;
          
             Int32 iCol = dataGrid1.CurrentCell.ColumnNumber;
             Int32 col0 = 0;           
             Object s=dataGrid1[dataGrid1.CurrentRowIndex, col0];
             Int32 i1;
 
-            if (z == 0 && iCol == 0)
+            if (row == 0 && iCol == col0)
             {
-                check = dataGrid1[0, 0].ToString();
+                selectAll = dataGrid1[0, col0].ToString();
 
-                if (check.ToString() == "True")
+                if (selectAll == "True")
                 {
-                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    for (i1 = 0; i1 < rows - 1; i1++)
                     {
                         dataGrid1.CurrentCell = new DataGridCell(i1, col0);
-                        dataGrid1[i1, 0] = ch2;
+                        dataGrid1[i1, col0] = true;
                     }
                 }
-                else if (check.ToString() == "False")
+                else if (selectAll == "False")
                 {
-                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    for (i1 = 0; i1 < rows - 1; i1++)
                     {
                         dataGrid1.CurrentRowIndex = i1;
-                        dataGrid1[i1, 0] = ch3;
+                        dataGrid1[i1, col0] = false;
                     }
                 }
                 else
                 {
-                    for (i1 = 0; i1 < Convert.ToInt32(c.ToString()) - 1; i1++)
+                    for (i1 = 0; i1 < rows - 1; i1++)
                     {
                         dataGrid1.CurrentRowIndex = i1;
-                        dataGrid1[i1, 0] = ch3;
+                        dataGrid1[i1, col0] = false;
                     }
                 }
             }
@@ -304,11 +299,11 @@ namespace zennora
 
                     if (all != "\0")
                     {
-                        String[] I;
-                        I = all.Split('\n');
+                        String[] lines;
+                        lines = all.Split('\n');
 
                         Int32 length = 0;
-                        length = I.Length;
+                        length = lines.Length;
 
 
                         Int32 count = 0;
@@ -316,31 +311,31 @@ namespace zennora
                         for (Int32 i = 0; i < length - 1; i++)
                         {
                            
-                            String[] J;
-                            J = I[i].Split(new char[] { '&' }, 5);
+                            String[] fields;
+                            fields = lines[i].Split(new char[] { '&' }, 5);
 
                             newRow = prodTable.NewRow();
 
-                            if (J[0].ToString() != "")
+                            if (fields[0] != "")
                             {
                                 count++;
                                 newRow["Select"] = "False";
 
 
-                                String z;
+                                String date;
 
-                                z = J[0].ToString();
+                                date = fields[0];
                                 if (count == 1)
                                 {
-                                    z = z.Substring(1, z.Length - 1);
+                                    date = date.Substring(1, date.Length - 1);
 
                                 }
                              
-                                newRow["Date"] = z.ToString();
-                                newRow["Time"] = J[1].ToString();
-                                newRow["Recipient"] = J[2].ToString();
-                                newRow["Sender ID"] = J[3].ToString();
-                                newRow["Message Content"] = J[4].ToString();
+                                newRow["Date"] = date;
+                                newRow["Time"] = fields[1];
+                                newRow["Recipient"] = fields[2];
+                                newRow["Sender ID"] = fields[3];
+                                newRow["Message Content"] = fields[4];
                                 prodTable.Rows.Add(newRow);
 
                             }
@@ -397,34 +392,34 @@ namespace zennora
                     {
                         all = all.Replace("\0", "");
 
-                        String[] first;
-                        first = all.Split('\n');
-                        Int32 first_length = 0;
-                        first_length = first.Length;
+                        String[] lines;
+                        lines = all.Split('\n');
+                        Int32 length = 0;
+                        length = lines.Length;
 
-                        for (Int32 i = 0; i < first_length - 1; i++)
+                        for (Int32 i = 0; i < length - 1; i++)
                         {
-                            String[] second;
-                            second = first[i].Split('&');
-                            String third = null;
-                            if (second[0].ToString() != "")
+                            String[] fields;
+                            fields = lines[i].Split('&');
+                            String group = null;
+                            if (fields[0] != "")
                             {
                                 Int32 checkdup = 0;
-                                third = second[0].ToString().Trim();
+                                group = fields[0].Trim();
                                 if ((i == 0))
                                 {
-                                    cmbo.Items.Add(third.ToString());
+                                    cmbo.Items.Add(group);
                                 }
                                 for (Int32 ji = 0; ji < cmbo.Items.Count; ji++)
                                 {
-                                    if ((cmbo.Items[ji].ToString() == third.ToString()))
+                                    if ((cmbo.Items[ji].ToString() == group))
                                     {
                                         checkdup++;
                                     }
                                 }
                                 if (checkdup == 0 && i != 0)
                                 {
-                                    cmbo.Items.Add(third.ToString());
+                                    cmbo.Items.Add(group);
                                 }
                             }
 
@@ -447,38 +442,32 @@ namespace zennora
         }
 
 
-        public String resend(String file, String count, TextBox tx)
+        public String resend(String file, String ticked, TextBox tx)
         {
-            String date = count;
 
             //for resend or edit
 
-            String[] S;
+            String[] picked;
             Int32 slength;
-            String contact, msg, GetRow, msg1;
-            DataTable prodTable;
+            String contact, msg, GetRow, receivers;
             Int32 read;
             String all;
             StreamReader reader;
-            String[] F, G;
-            Int32 flength, dd;
+            String[] lines, fields;
+            Int32 flength, line;
 
             {
-                S = date.Split(',');
+                picked = ticked.Split(',');
                 slength = 0;
-                slength = S.Length;
+                slength = picked.Length;
                 contact = null;
                 msg = null;
                 GetRow = null;
-                msg1 = null;
+                receivers = null;
             }
 
             if (File.Exists(file))
             {
-                prodTable = new DataTable("history");
-                prodTable.Columns.Add("Recipient", typeof(String));
-                prodTable.Columns.Add("Messege", typeof(String));
-
                 read = 0;
                 all = null;
                 reader = new StreamReader(file);
@@ -501,10 +490,10 @@ namespace zennora
                 {
                     
                     {
-                        F = all.Split('\n');
+                        lines = all.Split('\n');
                         flength = 0;
-                        flength = F.Length;
-                        dd = 0;
+                        flength = lines.Length;
+                        line = 0;
                         GetRow = null;
                     }
                     for (Int32 i = 0; i < slength; i++)
@@ -513,15 +502,15 @@ namespace zennora
                         if (i != 0)
                         {
 
-                            dd = Convert.ToInt32(S[i].ToString());
-                            G = F[dd].Split(new char[] { '&' }, 5);
+                            line = Convert.ToInt32(picked[i]);
+                            fields = lines[line].Split(new char[] { '&' }, 5);
 
-                            if (G[0].ToString() != "")
+                            if (fields[0] != "")
                             {
 
-                                contact = G[2].ToString() + ',' + contact;
-                                msg = G[4].ToString() + ',' + msg;
-                                GetRow = G[2].ToString();
+                                contact = fields[2] + ',' + contact;
+                                msg = fields[4] + ',' + msg;
+                                GetRow = fields[2];
 
                             }
 
@@ -537,45 +526,39 @@ namespace zennora
                 msg = msg.Substring(0, msg.Length - 1);
                 GetRow = GetRow.Substring(0, GetRow.Length - 1);
       
-                msg1 = contact ;
+                receivers = contact ;
                 tx.Text = msg;
             }
-            return msg1;
+            return receivers;
         }
 
-        public void edit(String file, String count)
+        public void edit(String file, String ticked)
         {
             String result = null;
-            String date = count;
 
-            String[] S;
+            String[] picked;
             Int32 slength;
-            String contact, msg, GetRow, msg1;
-            DataTable prodTable;
+            String contact, msg, GetRow, receivers;
             Int32 read;
             String all;
             StreamReader reader;
-            String[] F, G;
-            Int32 flength, dd;
+            String[] lines, fields;
+            Int32 flength, line;
 
             {
-                S = date.Split(',');
+                picked = ticked.Split(',');
                 slength = 0;
-                slength = S.Length;
+                slength = picked.Length;
                 contact = null;
                 msg = null;
                 GetRow = null;
-                msg1 = null;
+                receivers = null;
             }
 
             try
             {
                 if (File.Exists(file))
                 {
-                    prodTable = new DataTable("history");
-                    prodTable.Columns.Add("Recipient", typeof(String));
-                    prodTable.Columns.Add("Messege", typeof(String));
-
                     read = 0;
                     all = null;
                     reader = new StreamReader(file);
@@ -598,22 +581,22 @@ namespace zennora
                     {
                         
                         {
-                            F = all.Replace("\0", "").Split('\n');
+                            lines = all.Replace("\0", "").Split('\n');
                             flength = 0;
-                            flength = F.Length;
-                            dd = 0;
+                            flength = lines.Length;
+                            line = 0;
                             GetRow = null;
                         }
                         for (Int32 i = 0; i < slength; i++)
                         {
                             if (i != 0)
                             {
-                                dd = Convert.ToInt32(S[i].ToString());
-                                G = F[dd].Split(new char[] { '&' }, 5);
+                                line = Convert.ToInt32(picked[i]);
+                                fields = lines[line].Split(new char[] { '&' }, 5);
 
-                                if (G[0].ToString() != "")
+                                if (fields[0] != "")
                                 {
-                                    result = result + G[0].ToString() + "&" + G[1].ToString() + "&" + G[2].ToString() + "&" + G[3].ToString() + "&" + G[4].ToString() + "\n";
+                                    result = result + fields[0] + "&" + fields[1] + "&" + fields[2] + "&" + fields[3] + "&" + fields[4] + "\n";
                                 }
 
                             }

@@ -8,7 +8,7 @@ namespace zennora
     public class designDetail
     {
         
-        public static String ss = null;
+        public static String server = null;
         public OdbcDataReader dr;
         public OdbcDataReader OdbcReader;
         
@@ -21,9 +21,9 @@ namespace zennora
         {
             
         }
-           public void comp1(String ss1)
+           public void setServer(String address)
         {
-            ss=ss1;
+            server=address;
            
         }
         public String credit(String user, String pass)
@@ -34,8 +34,8 @@ namespace zennora
             String post = "where=46038";
             String reqString = "";
 
-            reqString = "http://" + ss + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
-            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            reqString = "http://" + server + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString);
             req.Method = "POST";
             req.ContentLength = post.Length;
             req.ContentType = "application/x-www-form-urlencoded";
@@ -45,14 +45,10 @@ namespace zennora
             sw.Close();
             HttpWebResponse res = (HttpWebResponse)req.GetResponse();
             System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
-            String s1 = sr.ReadToEnd();
+            String reply = sr.ReadToEnd();
 
           
-            string[] blnc;
-            string[] stat;
-            string[] msg;
-            string[] restp;
-            string[] cred = s1.Split('&');
+            string[] cred = reply.Split('&');
 
            
             String fcon = null;
@@ -77,26 +73,21 @@ namespace zennora
             //Spliting data based on = symbol
 
 
-            blnc = fcon.Split('=');
-            fcon = blnc[1];
+            fcon = fcon.Split('=')[1];
 
-            stat = fcon1.Split('=');
-            fcon1 = stat[1];
+            fcon1 = fcon1.Split('=')[1];
 
-            msg = fcon2.Split('=');
-            fcon2 = msg[1];
+            fcon2 = fcon2.Split('=')[1];
 
-            restp = fcon3.Split('=');
-            fcon3 = restp[1];
+            fcon3 = fcon3.Split('=')[1];
 
-            restp = fcon4.Split('=');
-            fcon4 = restp[1];
+            fcon4 = fcon4.Split('=')[1];
 
 
 
             sr.Close();
             req.Abort();
-            return fcon + "&" + fcon1 + "&" + fcon2 + "&" + fcon3 + "&" + fcon4; ;
+            return fcon + "&" + fcon1 + "&" + fcon2 + "&" + fcon3 + "&" + fcon4;
 
             #endregion
 
@@ -107,8 +98,8 @@ namespace zennora
             String post = "where=46038";
             String reqString = "";
 
-            reqString = "http://" + ss + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
-            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            reqString = "http://" + server + ":8080/server/login/?login=" + Uri.EscapeDataString(user) + "&password=" + Uri.EscapeDataString(pass);
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString);
             req.Method = "POST";
             req.ContentLength = post.Length;
             req.ContentType = "application/x-www-form-urlencoded";
@@ -118,79 +109,73 @@ namespace zennora
             sw.Close();
             HttpWebResponse res = (HttpWebResponse)req.GetResponse();
             System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
-            String s1 = sr.ReadToEnd();
+            String reply = sr.ReadToEnd();
          
-            string[] m;
-            string[] cred = s1.Split('&');
+            string[] cred = reply.Split('&');
 
             //spliting on the basis of & symbol
 
             String fcon = null;
-            String rtrn = null;
+            String status = null;
      
 
             fcon = cred[0];
-            m = fcon.Split('=');
-            rtrn = m[1];
+            status = fcon.Split('=')[1];
          
             sr.Close();
             req.Abort();
-            return rtrn;
+            return status;
         }
         public String change_fromdate(String date)
         {
-            String datareplacer = date;
-            String[] ReplacedString;
-            ReplacedString = datareplacer.Split('/');
-            prop.FromDate = ReplacedString[2].ToString() + ReplacedString[1].ToString() + ReplacedString[0].ToString();
+            String[] parts = date.Split('/');
+            prop.FromDate = parts[2] + parts[1] + parts[0];
             return prop.FromDate;
         }
 
         public String change_todate(String date)
         {
-            String datareplacer = date;
-            String[] ReplacedString;
-            ReplacedString = datareplacer.Split('/');
-            prop.Todate = ReplacedString[2].ToString() + ReplacedString[1].ToString() + ReplacedString[0].ToString();
+            String[] parts = date.Split('/');
+            prop.Todate = parts[2] + parts[1] + parts[0];
             return prop.Todate;
         }
 
-        public void send_sms(string userName, string pass, string clientid, string recever, string message, string msgtype1, string sender, string tmsTamp)
+        public void send_sms(string userName, string pass, string clientid, string receiver, string message, string msgtype, string sender, string tmstamp)
         {
             string reqString = null;
             userName = Uri.EscapeDataString(userName);
             pass = Uri.EscapeDataString(pass);
-            recever = Uri.EscapeDataString(recever);
+            receiver = Uri.EscapeDataString(receiver);
             message = Uri.EscapeDataString(message);
-            msgtype1 = Uri.EscapeDataString(msgtype1);
+            msgtype = Uri.EscapeDataString(msgtype);
             sender = Uri.EscapeDataString(sender);
             String post = "where=46038";
-            String reqString1 = "http://" + ss + ":8080/server/sendsms/?login=";
-            String reqString2 = "http://" + ss + ":8080/server/sendsmsxp/?login=";
-            if (msgtype1 == "TEXT" || msgtype1 == "CTEXT" || msgtype1 == "UCS" || msgtype1 == "CUCS" || msgtype1 == "FLASH")
+            String sendsmsURL = "http://" + server + ":8080/server/sendsms/?login=";
+            String sendsmsxpURL = "http://" + server + ":8080/server/sendsmsxp/?login=";
+            if (msgtype == "TEXT" || msgtype == "CTEXT" || msgtype == "UCS" || msgtype == "CUCS" || msgtype == "FLASH")
             {
-                if (tmsTamp != "N")
+                if (tmstamp != "N")
                 {
-                    reqString = reqString1.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "&tmstamp=" + tmsTamp.ToString() + "";
+                    reqString = sendsmsURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender + "&tmstamp=" + tmstamp;
                 }
                 else
                 {
-                    reqString = reqString1.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "";
+                    reqString = sendsmsURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender;
                 }
                
             }
             else
             {
-                if (tmsTamp != "N")
+                if (tmstamp != "N")
                 {
-                    reqString = reqString2.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "&tmstamp=" + tmsTamp.ToString() + "";
+                    reqString = sendsmsxpURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender + "&tmstamp=" + tmstamp;
                 }
                 else
                 {
-                    reqString = reqString2.ToString() + userName.ToString() + "&password=" + pass.ToString() + "&clientid=" + clientid.ToString() + "&receiver=" + recever.ToString() + "&message=" + message.ToString() + "&message_type=" + msgtype1.ToString() + "&sender=" + sender.ToString() + "";
+                    reqString = sendsmsxpURL + userName + "&password=" + pass + "&clientid=" + clientid + "&receiver=" + receiver + "&message=" + message + "&message_type=" + msgtype + "&sender=" + sender;
                 }
             }
-            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString.ToString());
+            HttpWebRequest req = (HttpWebRequest)WebRequest.Create(reqString);
             req.Method = "POST";
             req.ContentLength = post.Length;
             req.ContentType = "application/x-www-form-urlencoded";
@@ -200,21 +185,19 @@ namespace zennora
             sw.Close();
             HttpWebResponse res = (HttpWebResponse)req.GetResponse();
             System.IO.StreamReader sr = new System.IO.StreamReader(res.GetResponseStream());
-            String s1 = sr.ReadToEnd();
+            sr.ReadToEnd();
             sr.Close();
             req.Abort();
         }
 
-        public string datetime(string date)
+        public string date(string stamp)
         {
-            date = date.Substring(6, 2) + "/" + date.Substring(4, 2) + "/" + date.Substring(0, 4);
-            return date;
+            return stamp.Substring(6, 2) + "/" + stamp.Substring(4, 2) + "/" + stamp.Substring(0, 4);
         }
 
-        public string time(string time)
+        public string time(string stamp)
         {
-            time = time.Substring(8, 2) + ":" + time.Substring(10, 2);
-            return time;
+            return stamp.Substring(8, 2) + ":" + stamp.Substring(10, 2);
         }
     }
 }
