@@ -30,7 +30,7 @@ CREATE TABLE CUSTOMMESSAGE (MESSAGEID INT, MESSAGETEXT TEXT COLLATE NOCASE DEFAU
 CREATE TABLE CUSTOMMESSAGEHINDI (MESSAGEID INT, MESSAGETEXT TEXT COLLATE NOCASE DEFAULT '', CATEGORYID INT);
 CREATE TABLE GROUPS (GROUPNAME TEXT COLLATE NOCASE DEFAULT '');
 
--- Built-in reminders (DataExportHelper.4.vb builds their queries): Flag A = agent's LIC.mdb,
+-- Built-in reminders (DataExportHelper.MergePreview.vb builds their queries): Flag A = agent's LIC.mdb,
 -- D = LicDO.mdb, C = LICCLIA.mdb; TemplatePath is set on the settings screen.
 INSERT INTO CUSTOMTEMPLATE (TemplateID, TemplateName, TemplateDS, AdditionalInfo, MobileField, MobileFieldType, TempMessage, Flag) VALUES
 (1, 'Premium Due', 'Ms Access', 'client,policies', 'mobileno', 'Text', 'Dear <Client Name>, premium of Rs.<Premium> for policy no. <Policy no.> is due on <F.U.P. Date>.', 'A'),
