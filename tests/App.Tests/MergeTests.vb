@@ -87,8 +87,8 @@ Public Class MergeTests
             Assert.True(row("REMOVEDUPLICATE"))
             Assert.Equal("#" & Date.Today.AddDays(5).ToString("MM\/dd\/yyyy") & "# >= [duedate] and " & Date.Today.Year & " > [amount] and [name] = <O<<Neil<", row("Condition"))
             ' The saved condition selects from the source as the merge does.
-            TextOne = row("Condition").Replace("<", "'")
-            Assert.Equal(1, cl.gettabledata("*", "people", TextOne, "Access").Tables(0).Rows.Count)
+            TemplateCondition = row("Condition").Replace("<", "'")
+            Assert.Equal(1, cl.gettabledata("*", "people", TemplateCondition, "Access").Tables(0).Rows.Count)
             main.Close()
         End Using
     End Sub

@@ -111,7 +111,7 @@ Partial Public Class DataExportHelper
                             "GROUP BY POLICIES.perscode, POLICIES.familycode, CLIENT.DESIG_CD, Trim(client.name), CLIENT.mobileno, Format(Month(policies.NEXTPREM) & '-' & Year(policies.NEXTPREM),'mmm-yyyy') HAVING (((Count(POLICIES.policy_no))<>False))"
             Else
                 showquery = "*"
-                wherecase = TextOne
+                wherecase = TemplateCondition
             End If
 
             If preview = True Then

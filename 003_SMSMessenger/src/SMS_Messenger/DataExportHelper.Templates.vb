@@ -13,13 +13,13 @@ Partial Public Class DataExportHelper
                     ' Only TemplateID 1000 also rewrites TemplatePath, matching editmode, which
                     ' leaves the Excel path editable only for that ID. Other templates keep their
                     ' stored path.
-                    If DFourth("AdditionalInfo='" & EscapeSqlText(tablename) & "',Condition='" & TextOne.Replace("'", "<") & "',MobileField='" & EscapeSqlText(colname) & "',Custom='" & EscapeSqlText(custname) & "',TempMessage='" & EscapeSqlText(msg) & "',MobileFieldType='" & EscapeSqlText(templatedatatype) & "',REMOVEDUPLICATE=" & dup & ",TemplatePath='" & EscapeSqlText(path) & "'", " TEMPLATE", "TemplateID=" & templateid_val & "") = True Then
+                    If DFourth("AdditionalInfo='" & EscapeSqlText(tablename) & "',Condition='" & TemplateCondition.Replace("'", "<") & "',MobileField='" & EscapeSqlText(colname) & "',Custom='" & EscapeSqlText(custname) & "',TempMessage='" & EscapeSqlText(msg) & "',MobileFieldType='" & EscapeSqlText(templatedatatype) & "',REMOVEDUPLICATE=" & dup & ",TemplatePath='" & EscapeSqlText(path) & "'", " TEMPLATE", "TemplateID=" & templateid_val & "") = True Then
                         filltemplate = True
                     Else
                         filltemplate = False
                     End If
                 Else
-                    If DFourth("AdditionalInfo='" & EscapeSqlText(tablename) & "',Condition='" & TextOne.Replace("'", "<") & "',MobileField='" & EscapeSqlText(colname) & "',Custom='" & EscapeSqlText(custname) & "',TempMessage='" & EscapeSqlText(msg) & "',MobileFieldType='" & EscapeSqlText(templatedatatype) & "',REMOVEDUPLICATE=" & dup & "", " TEMPLATE", "TemplateID=" & templateid_val & "") = True Then
+                    If DFourth("AdditionalInfo='" & EscapeSqlText(tablename) & "',Condition='" & TemplateCondition.Replace("'", "<") & "',MobileField='" & EscapeSqlText(colname) & "',Custom='" & EscapeSqlText(custname) & "',TempMessage='" & EscapeSqlText(msg) & "',MobileFieldType='" & EscapeSqlText(templatedatatype) & "',REMOVEDUPLICATE=" & dup & "", " TEMPLATE", "TemplateID=" & templateid_val & "") = True Then
                         filltemplate = True
                     Else
                         filltemplate = False
@@ -28,7 +28,7 @@ Partial Public Class DataExportHelper
             ElseIf mode = "new" Then
                 ' The password column is filled only when datasource is "Access"; otherwise an
                 ' empty string is stored.
-                If Insertrec("TemplateID,TemplateName,TemplateDs,TemplatePath,OptionalPWD,AdditionalInfo,MobileField,TempMessage,MobileFieldType,REMOVEDUPLICATE,Condition,Flag,Custom", "TEMPLATE", "'" & EscapeSqlText(tempid_val) & "','" & EscapeSqlText(tname) & "','" & EscapeSqlText(tdatasource) & "','" & EscapeSqlText(path) & "','" & IIf(datasource = "Access", EscapeSqlText(accesspwd), "") & "','" & EscapeSqlText(tablename) & "','" & EscapeSqlText(colname) & "','" & EscapeSqlText(msg) & "','" & EscapeSqlText(templatedatatype) & "'," & dup & ",'" & TextOne.Replace("'", "<") & "','" & EscapeSqlText(flg) & "','" & EscapeSqlText(custname) & "'") = True Then
+                If Insertrec("TemplateID,TemplateName,TemplateDs,TemplatePath,OptionalPWD,AdditionalInfo,MobileField,TempMessage,MobileFieldType,REMOVEDUPLICATE,Condition,Flag,Custom", "TEMPLATE", "'" & EscapeSqlText(tempid_val) & "','" & EscapeSqlText(tname) & "','" & EscapeSqlText(tdatasource) & "','" & EscapeSqlText(path) & "','" & IIf(datasource = "Access", EscapeSqlText(accesspwd), "") & "','" & EscapeSqlText(tablename) & "','" & EscapeSqlText(colname) & "','" & EscapeSqlText(msg) & "','" & EscapeSqlText(templatedatatype) & "'," & dup & ",'" & TemplateCondition.Replace("'", "<") & "','" & EscapeSqlText(flg) & "','" & EscapeSqlText(custname) & "'") = True Then
                     filltemplate = True
                 Else
                     filltemplate = False

@@ -38,7 +38,7 @@ Module Module1
     Public Credits As Long, fMachineId As String, nFailed As Integer, nSent As Integer, Credits1 As Integer, schDate As String, schTime As String
     Public demosig As String, chksign As String
     Public MessageTextOne As String, MessageTextTwo As String
-    Public ExtraTextOne As String, ExtraTextTwo As String, ExtraTextThree As String, ExtraTextFour As String, ExtraTextFive As String, SelectedNumbers As String, PendingUrlData As String, TextOne As String, PathText As String
+    Public ExtraTextOne As String, ExtraTextTwo As String, ExtraTextThree As String, ExtraTextFour As String, ExtraTextFive As String, SelectedNumbers As String, PendingUrlData As String, TemplateCondition As String, PathText As String
     Public ContactGrid(,) As String
     Public mn_temp() As String
     Public ParsedUrlRows(,) As String

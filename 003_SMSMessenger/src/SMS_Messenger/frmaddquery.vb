@@ -31,9 +31,9 @@ Public Class frmaddquery
     End Sub
 
     ''' <summary>
-    ''' Joins the rows with "and" into TextOne, the Condition filltemplate saves. That column keeps
-    ''' ' as &lt;, so "a &lt; b" is written "b &gt; a". Before a row is added TextOne stays as it is,
-    ''' so an edited template keeps its stored condition.
+    ''' Joins the rows with "and" into TemplateCondition, the Condition filltemplate saves. That
+    ''' column keeps ' as &lt;, so "a &lt; b" is written "b &gt; a". Before a row is added
+    ''' TemplateCondition stays as it is, so an edited template keeps its stored condition.
     ''' </summary>
     Private Sub btnok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnok.Click
         Dim terms As New List(Of String)
@@ -44,7 +44,7 @@ Public Class frmaddquery
                 terms.Add(row.Cells(0).Value & " " & row.Cells(1).Value & " " & row.Cells(2).Value)
             End If
         Next
-        If flagquery = "Add" Then TextOne = String.Join(" and ", terms)
+        If flagquery = "Add" Then TemplateCondition = String.Join(" and ", terms)
         btnback.PerformClick()
     End Sub
 

@@ -51,13 +51,13 @@ Public Class frmmain
         frmaddquery.Dispose()
         prev1 = 0
         flagquery = ""
-        TextOne = ""
+        TemplateCondition = ""
         edittemplate = sender.Tag IsNot Nothing
         If edittemplate Then
             Dim ds As DataSet = cl.DSecond("*", "TEMPLATE", "TemplateID=" & sender.Tag)
             templateid_val = sender.Tag
             ' The stored condition keeps ' as <, as filltemplate writes it.
-            TextOne = ds.Tables(0).Rows(0)("Condition").Replace("<", "'")
+            TemplateCondition = ds.Tables(0).Rows(0)("Condition").Replace("<", "'")
             cl.editmode(Me, ds)
         Else
             frmaddmerge.TopLevel = False

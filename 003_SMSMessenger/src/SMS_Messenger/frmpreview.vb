@@ -50,7 +50,7 @@ Public Class frmpreview
                     ' throws and is caught above.
                     If Not IsDBNull(dspre.Tables(0).Rows(0).Item("Condition")) Then
 
-                        TextOne = dspre.Tables(0).Rows(0).Item("Condition").ToString.Replace("<", "'")
+                        TemplateCondition = dspre.Tables(0).Rows(0).Item("Condition").ToString.Replace("<", "'")
                     End If
                     If Not dspre Is Nothing Then
                         If dspre.Tables(0).Rows(0).Item("TemplateDS").ToString = "Ms Access" Then

@@ -65,7 +65,7 @@ Public Class frmsendmsg
                 accesspwd = .Item("OptionalPWD").ToString
                 tablename = .Item("AdditionalInfo").ToString
                 colname = .Item("MobileField").ToString
-                TextOne = .Item("Condition").ToString.Replace("<", "'")
+                TemplateCondition = .Item("Condition").ToString.Replace("<", "'")
                 iscustom = Array.IndexOf(New String() {"9", "18", "19", "28", "29", "30"}, templateid_val) >= 0
                 showmessage = IIf(iscustom, "<Type your custom message here>", .Item("TempMessage").ToString)
                 merge1 = cl.mergepreview(True, showmessage)
