@@ -42,7 +42,7 @@ Public Class Formubuild
     End Sub
     ''' <summary>
     ''' Computes the chosen value, writes the token and value into the query form through setvalue
-    ''' and setvalue1, then closes. Every field branch sets SharedValue, which setvalue1 reads.
+    ''' and setvalue1, then closes. Every field branch sets FormulaResult, which setvalue1 reads.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         ' With nothing selected, SelectedItem is Nothing, which VB's string comparison treats as
@@ -58,10 +58,10 @@ Public Class Formubuild
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
                     i = Date.Today
-                    ' CStr of a midnight Date shows only the date. SharedValue keeps the Date, so
+                    ' CStr of a midnight Date shows only the date. FormulaResult keeps the Date, so
                     ' setvalue1 writes it in the same form as ResultText and the "None" branch.
                     ResultText.Text = i
-                    SharedValue = i
+                    FormulaResult = i
 
                 Else
                     ' ValText.Text is converted to Double implicitly. The KeyPress filter keeps it
@@ -72,7 +72,7 @@ Public Class Formubuild
                     ResultText.Text = i
                     frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
                     frm1.TextBox1.Text = i
-                    SharedValue = i
+                    FormulaResult = i
 
                 End If
 
@@ -81,14 +81,14 @@ Public Class Formubuild
                 If ValText.Text = "" Then
                     i = Date.Today
                     ResultText.Text = i
-                    SharedValue = i
+                    FormulaResult = i
                 Else
                     ' Unary minus converts the text to a number first, so "5" gives AddDays(-5).
                     i = Date.Today.AddDays(-ValText.Text)
                     ResultText.Text = i
                     frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
                     frm1.TextBox1.Text = i
-                    SharedValue = i
+                    FormulaResult = i
                 End If
 
             Else
@@ -97,7 +97,7 @@ Public Class Formubuild
                 ResultText.Text = i
                 frm1.Txtread.Text = "<<SysDate>>"
                 frm1.TextBox1.Text = i
-                SharedValue = i
+                FormulaResult = i
             End If
         ElseIf CmbField.SelectedItem = "System Day" Then
             If CmbOp.SelectedItem = "+" Then
@@ -106,7 +106,7 @@ Public Class Formubuild
                     i = Date.Today.Date
                     ' Day.ToString is converted back to Integer on assignment to p.
                     p = (i.Day.ToString)
-                    SharedValue = p
+                    FormulaResult = p
                 Else
                     i = Date.Today.Date()
                     ' Only the day of the month is kept: on the 30th of a 31-day month, +5 days
@@ -116,7 +116,7 @@ Public Class Formubuild
                     ResultText.Text = p
                     frm1.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
                     frm1.TextBox1.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
@@ -124,7 +124,7 @@ Public Class Formubuild
                 If ValText.Text = "" Then
                     i = Date.Today.Date
                     p = (i.Day.ToString)
-                    SharedValue = p
+                    FormulaResult = p
                 Else
                     i = Date.Today.Date()
                     i = i.AddDays(-ValText.Text)
@@ -132,7 +132,7 @@ Public Class Formubuild
                     ResultText.Text = p
                     frm1.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
                     frm1.TextBox1.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 End If
 
             Else
@@ -141,7 +141,7 @@ Public Class Formubuild
                 ResultText.Text = p
                 frm1.Txtread.Text = "<<SysDay>>"
                 frm1.TextBox1.Text = p
-                SharedValue = p
+                FormulaResult = p
             End If
 
         ElseIf CmbField.SelectedItem = "System Month" Then
@@ -149,7 +149,7 @@ Public Class Formubuild
                 If ValText.Text = "" Then
                     p = Date.Today.Month
                     ResultText.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 Else
                     i = Date.Today()
                     ' AddMonths takes an Integer, so the text is converted. Only the month is
@@ -160,7 +160,7 @@ Public Class Formubuild
                     ResultText.Text = p
                     frm1.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
                     frm1.TextBox1.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
@@ -168,7 +168,7 @@ Public Class Formubuild
                 If ValText.Text = "" Then
                     p = Date.Today.Month
                     ResultText.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 Else
                     i = Date.Today()
                     i = i.AddMonths(-ValText.Text)
@@ -176,7 +176,7 @@ Public Class Formubuild
                     ResultText.Text = p
                     frm1.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
                     frm1.TextBox1.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 End If
 
             Else
@@ -184,14 +184,14 @@ Public Class Formubuild
                 ResultText.Text = p
                 frm1.Txtread.Text = "<<SysMonth>>"
                 frm1.TextBox1.Text = p
-                SharedValue = p
+                FormulaResult = p
             End If
         ElseIf CmbField.SelectedItem = "System Year" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
                     p = Date.Today.Year
                     ResultText.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 Else
                     i = Date.Today()
                     ' From 29 February, AddYears lands on 28 February in a common year. The year
@@ -201,13 +201,13 @@ Public Class Formubuild
                     ResultText.Text = p
                     frm1.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
                     frm1.TextBox1.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 End If
             ElseIf CmbOp.SelectedItem = "-" Then
                 If ValText.Text = "" Then
                     p = Date.Today.Year
                     ResultText.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 Else
                     i = Date.Today()
                     i = i.AddYears(-ValText.Text)
@@ -215,14 +215,14 @@ Public Class Formubuild
                     ResultText.Text = p
                     frm1.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
                     frm1.TextBox1.Text = p
-                    SharedValue = p
+                    FormulaResult = p
                 End If
             Else
                 p = Date.Today.Year
                 ResultText.Text = p
                 frm1.Txtread.Text = "<<SysYear>>"
                 frm1.TextBox1.Text = p
-                SharedValue = p
+                FormulaResult = p
             End If
 
 
@@ -346,7 +346,7 @@ Public Class Formubuild
     End Sub
 
     ''' <summary>
-    ''' Refreshes the preview when ResultText is clicked. It leaves SharedValue untouched, and OK
+    ''' Refreshes the preview when ResultText is clicked. It leaves FormulaResult untouched, and OK
     ''' recomputes everything, so this has no effect on what is passed back.
     ''' </summary>
     Private Sub ResultText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResultText.Click
@@ -504,7 +504,7 @@ Public Class Formubuild
 
     ''' <summary>
     ''' Refreshes the preview each time focus leaves ValText, e.g. on tabbing away or clicking OK.
-    ''' It uses the same branches as the OK handler but does not set SharedValue.
+    ''' It uses the same branches as the OK handler but does not set FormulaResult.
     ''' </summary>
     Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ValText.LostFocus
         If CmbField.SelectedItem = "" Then
@@ -644,8 +644,8 @@ Public Class Formubuild
         End If
     End Sub
     ''' <summary>
-    ''' Copies SharedValue, computed in the OK handler, into TextBox1 of every frmaddquery in
-    ''' frmmain.pnp2. It must run after the OK branches have set SharedValue.
+    ''' Copies FormulaResult, computed in the OK handler, into TextBox1 of every frmaddquery in
+    ''' frmmain.pnp2. It must run after the OK branches have set FormulaResult.
     ''' </summary>
     Private Sub setvalue1()
         Try
@@ -655,7 +655,7 @@ Public Class Formubuild
                         If ctr.Name = "TextBox1" Then
                             If ctr.GetType Is GetType(System.Windows.Forms.TextBox) Then
                                 Dim txt As TextBox = CType(ctr, System.Windows.Forms.TextBox)
-                                txt.Text = SharedValue
+                                txt.Text = FormulaResult
 
                             End If
                         End If

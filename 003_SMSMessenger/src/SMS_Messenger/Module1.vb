@@ -22,7 +22,7 @@ Module Module1
     Public tablename As String
     Public table_name() As String
     Public extn As String
-    Public SharedValue
+    Public FormulaResult
     Public sqlconstring As String
     Public group As String
     Public msgsendusercode As String = "<USER-CODE>"
