@@ -118,7 +118,7 @@ Module Module1
     Public regis As New Message.getmessage
     Public categoryid As String
     Public messageid As String
-    Public ValueA, ValueB, ValueC, ValueD, ValueE, ValueF, ValueG, ValueH, ValueI, ValueJ
+    Public MergeSourceStep, ValueB, MergeFieldsStep, ValueD, ValueE, ValueF, ValueG, ValueH, ValueI, ValueJ
 
     Public InvUserCodes() As String
     Private regkey As Microsoft.Win32.RegistryKey

@@ -127,12 +127,13 @@ Public Class frmaddmerge
 
         Dim afrmaddmergenext As New frmaddmergenext
         ' Once prev1 is 1, Next skips validation and column loading and reshows the existing later
-        ' step: ValueB when prev2 is 1, otherwise ValueC. prev1 is set once that step is shown.
+        ' step: ValueB when prev2 is 1, otherwise MergeFieldsStep. prev1 is set once that step is
+        ' shown.
         If prev1 = 1 Then
             If prev2 = 1 Then
                 cl.shownextform(Me, ValueB)
             Else
-                cl.shownextform(Me, ValueC)
+                cl.shownextform(Me, MergeFieldsStep)
             End If
         Else
             If Me.txttempname.Text = "" Then
@@ -199,8 +200,8 @@ Public Class frmaddmerge
                     Next
                 End If
                 Me.Cursor = Cursors.Default
-                ' ValueA keeps this form so later steps can return to it.
-                ValueA = Me
+                ' MergeSourceStep keeps this form so later steps can return to it.
+                MergeSourceStep = Me
                 prev1 = 1
                 cl.shownextform(Me, afrmaddmergenext)
             End If

@@ -30,9 +30,9 @@ Public Class frmaddmergenext
         End If
     End Sub
 
-    ''' <summary>Back to the source step, whose Next shows this step again (ValueC).</summary>
+    ''' <summary>Back to the source step, whose Next shows this step again (MergeFieldsStep).</summary>
     Private Sub btnback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnback.Click
-        ValueC = Me
+        MergeFieldsStep = Me
         cl.getprevious(Me)
     End Sub
 
