@@ -68,7 +68,7 @@ Module Module1
     Public id As Integer
     Public sqlcon As SqlConnection
     Private bGen(3) As Long
-    Private eror As generalerror
+    Private lasterror As generalerror
     Private varKey As String
     Public Key As String
     Public varMachineId As String, Times As Integer
@@ -137,8 +137,8 @@ Module Module1
     End Property
     Public Sub clearerror()
         Try
-            eror.iserror = False
-            eror.errormsg = ""
+            lasterror.iserror = False
+            lasterror.errormsg = ""
         Catch ex As Exception
         End Try
     End Sub
@@ -218,8 +218,8 @@ Module Module1
             End Select
             IsDDMMYYYY = True
         Catch ex As Exception
-            eror.iserror = True
-            eror.errormsg = ex.Message
+            lasterror.iserror = True
+            lasterror.errormsg = ex.Message
             IsDDMMYYYY = False
         End Try
     End Function
@@ -230,8 +230,8 @@ Module Module1
                 ConvertDate = DateSerial(CInt(Mid(dt, 7, 4)), CInt(Mid(dt, 4, 2)), CInt(Mid(dt, 1, 2)))
             End If
         Catch ex As Exception
-            eror.iserror = True
-            eror.errormsg = ex.Message
+            lasterror.iserror = True
+            lasterror.errormsg = ex.Message
         End Try
     End Function
     Public Function MyDateDiff(ByVal date1 As String, ByVal date2 As String) As DateDifference
@@ -996,7 +996,7 @@ l1:
     Public Function removeduplicates(ByVal arr(,) As String)
         Dim i, j, k As Integer
         Dim FilterCheck As Integer = 0
-        Dim blnFlag As Boolean = False, ProdName As String = ""
+        Dim blnFlag As Boolean = False, duplicaterows As String = ""
         Try
             For j = 0 To UBound(arr)
                 For k = j + 1 To UBound(arr)
@@ -1004,14 +1004,14 @@ l1:
                         If arr(j, 0) = arr(k, 0) Then
                             If Not arr(j, 1) = "<Type your custom message here>" And Not arr(k, 1) = "<Type your custom message here>" Then
                                 If arr(j, 1) = arr(k, 1) Then
-                                    ProdName = IIf(InStr("," & ProdName, "," & k.ToString & ",", CompareMethod.Text), ProdName & "", ProdName & k.ToString & ",")
+                                    duplicaterows = IIf(InStr("," & duplicaterows, "," & k.ToString & ",", CompareMethod.Text), duplicaterows & "", duplicaterows & k.ToString & ",")
                                 End If
                             End If
                         End If
                     End If
                 Next
             Next
-            removeduplicates = ProdName
+            removeduplicates = duplicaterows
         Catch ex As Exception
         End Try
     End Function
@@ -1025,14 +1025,14 @@ l1:
         End Try
     End Function
     Public Sub uploadfile()
-        Dim fileField As String
+        Dim usercode As String
         Try
             If SMS_Messenger.InternetCS.IsConnectedToInternet = True Then
                 If FileIO.FileSystem.FileExists(GetAppPath() & "\settings.ini") = True Then
                     fuq = New FTPclient(hostname, userid, pwd)
                     filesOnly = fuq.ListDirectoryDetail("/").GetFiles("web")
-                    fileField = regis.ReadINI("SETTINGS", "USERCODE", GetAppPath() & "\settings.ini").Replace(" ", "")
-                    fuq.Upload(GetAppPath() & "\settings.ini", "/" & fileField & ".ini")
+                    usercode = regis.ReadINI("SETTINGS", "USERCODE", GetAppPath() & "\settings.ini").Replace(" ", "")
+                    fuq.Upload(GetAppPath() & "\settings.ini", "/" & usercode & ".ini")
                 End If
             End If
         Catch ex As Exception
@@ -1060,10 +1060,9 @@ l1:
         End Try
     End Sub
     Public Sub checksettingfile()
-        Dim temptime As String, currtime As String
-        temptime = ""
-        currtime = GetSetting("SMS MESSENGER", "Startup", "Top")
-        If currtime = "Y" Then Exit Sub
+        Dim uploaded As String
+        uploaded = GetSetting("SMS MESSENGER", "Startup", "Top")
+        If uploaded = "Y" Then Exit Sub
         uploadseting()
         SaveSetting("SMS MESSENGER", "Startup", "Top", "Y")
     End Sub
