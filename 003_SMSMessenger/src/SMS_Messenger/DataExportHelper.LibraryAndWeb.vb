@@ -198,7 +198,6 @@ Partial Public Class DataExportHelper
         Try
             Dim HTML As String
 
-            URL = URL
             Dim req As HttpWebRequest = DirectCast(WebRequest.Create(URL), _
                            HttpWebRequest)
             Using resp As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)

@@ -500,7 +500,7 @@ Partial Public Class DataExportHelper
         ElseIf DD = "No. of policy" Then
             mystr = "No of Policy"
         ElseIf DD = "Client Name" Then
-            If CDbl(templateid_val) = 8 Then
+            If templateid_val = 8 Then
                 mystr = "NAME"
             Else
 
@@ -527,14 +527,14 @@ Partial Public Class DataExportHelper
             mystr = "COMPNAME"
         ElseIf DD = "Maturity Amount" Then
 
-            If CDbl(templateid_val) = 8 Then
+            If templateid_val = 8 Then
                 mystr = "MATAMT"
             Else
 
                 mystr = "matamt"
             End If
         ElseIf DD = "Maturity Date" Then
-            If CDbl(templateid_val) = 8 Then
+            If templateid_val = 8 Then
                 mystr = "DOM"
             Else
 
@@ -552,19 +552,19 @@ Partial Public Class DataExportHelper
             mystr = "duedate"
         ElseIf DD = "Date of Deposit" Then
 
-            If CDbl(templateid_val) = 34 Then
+            If templateid_val = 34 Then
                 mystr = "DTOFPAY"
 
             End If
 
         ElseIf DD = "Late Fee" Then
 
-            If CDbl(templateid_val) = 2 Or CDbl(templateid_val) = 5 Or CDbl(templateid_val) = 36 Or CDbl(templateid_val) = 37 Then
+            If templateid_val = 2 Or templateid_val = 5 Or templateid_val = 36 Or templateid_val = 37 Then
                 mystr = "LateFee"
             End If
         ElseIf DD = "Valid Upto" Then
 
-            If CDbl(templateid_val) = 2 Or CDbl(templateid_val) = 5 Or CDbl(templateid_val) = 36 Or CDbl(templateid_val) = 37 Then
+            If templateid_val = 2 Or templateid_val = 5 Or templateid_val = 36 Or templateid_val = 37 Then
                 mystr = "ValidUpto"
             End If
 

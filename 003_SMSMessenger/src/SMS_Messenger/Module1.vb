@@ -425,9 +425,7 @@ Module Module1
     Private fuq As SMS_Messenger.Utilities.FTP.FTPclient
     Private hostname As String = "", userid As String = "", pwd As String = ""
     Public Function GetAppPath() As String
-        Dim str As String
-        str = System.AppDomain.CurrentDomain.BaseDirectory
-        Return str
+        Return System.AppDomain.CurrentDomain.BaseDirectory
     End Function
     Public Sub setbackcolor(ByRef obj)
         Dim objcontrol As System.Windows.Forms.Control
