@@ -22,7 +22,7 @@ Module Module1
     Public tablename As String
     Public table_name() As String
     Public extn As String
-    Public SharedValue
+    Public FormulaResult
     Public sqlconstring As String
     Public group As String
     Public msgsendusercode As String = "<USER-CODE>"
@@ -38,7 +38,7 @@ Module Module1
     Public Credits As Long, fMachineId As String, nFailed As Integer, nSent As Integer, Credits1 As Integer, schDate As String, schTime As String
     Public demosig As String, chksign As String
     Public MessageTextOne As String, MessageTextTwo As String
-    Public ExtraTextOne As String, ExtraTextTwo As String, ExtraTextThree As String, ExtraTextFour As String, ExtraTextFive As String, SelectedNumbers As String, PendingUrlData As String, TextOne As String, PathText As String
+    Public ExtraTextOne As String, ExtraTextTwo As String, ExtraTextThree As String, ExtraTextFour As String, ExtraTextFive As String, SelectedNumbers As String, PendingUrlData As String, TemplateCondition As String, PathText As String
     Public ContactGrid(,) As String
     Public mn_temp() As String
     Public ParsedUrlRows(,) As String
@@ -68,7 +68,7 @@ Module Module1
     Public id As Integer
     Public sqlcon As SqlConnection
     Private bGen(3) As Long
-    Private eror As generalerror
+    Private lasterror As generalerror
     Private varKey As String
     Public Key As String
     Public varMachineId As String, Times As Integer
@@ -118,7 +118,7 @@ Module Module1
     Public regis As New Message.getmessage
     Public categoryid As String
     Public messageid As String
-    Public ValueA, ValueB, ValueC, ValueD, ValueE, ValueF, ValueG, ValueH, ValueI, ValueJ
+    Public MergeSourceStep, ValueB, MergeFieldsStep, ValueD, ValueE, ValueF, ValueG, ValueH, ValueI, ValueJ
 
     Public InvUserCodes() As String
     Private regkey As Microsoft.Win32.RegistryKey
@@ -137,8 +137,8 @@ Module Module1
     End Property
     Public Sub clearerror()
         Try
-            eror.iserror = False
-            eror.errormsg = ""
+            lasterror.iserror = False
+            lasterror.errormsg = ""
         Catch ex As Exception
         End Try
     End Sub
@@ -218,8 +218,8 @@ Module Module1
             End Select
             IsDDMMYYYY = True
         Catch ex As Exception
-            eror.iserror = True
-            eror.errormsg = ex.Message
+            lasterror.iserror = True
+            lasterror.errormsg = ex.Message
             IsDDMMYYYY = False
         End Try
     End Function
@@ -230,8 +230,8 @@ Module Module1
                 ConvertDate = DateSerial(CInt(Mid(dt, 7, 4)), CInt(Mid(dt, 4, 2)), CInt(Mid(dt, 1, 2)))
             End If
         Catch ex As Exception
-            eror.iserror = True
-            eror.errormsg = ex.Message
+            lasterror.iserror = True
+            lasterror.errormsg = ex.Message
         End Try
     End Function
     Public Function MyDateDiff(ByVal date1 As String, ByVal date2 As String) As DateDifference
@@ -425,9 +425,7 @@ Module Module1
     Private fuq As SMS_Messenger.Utilities.FTP.FTPclient
     Private hostname As String = "", userid As String = "", pwd As String = ""
     Public Function GetAppPath() As String
-        Dim str As String
-        str = System.AppDomain.CurrentDomain.BaseDirectory
-        Return str
+        Return System.AppDomain.CurrentDomain.BaseDirectory
     End Function
     Public Sub setbackcolor(ByRef obj)
         Dim objcontrol As System.Windows.Forms.Control
@@ -996,7 +994,7 @@ l1:
     Public Function removeduplicates(ByVal arr(,) As String)
         Dim i, j, k As Integer
         Dim FilterCheck As Integer = 0
-        Dim blnFlag As Boolean = False, ProdName As String = ""
+        Dim blnFlag As Boolean = False, duplicaterows As String = ""
         Try
             For j = 0 To UBound(arr)
                 For k = j + 1 To UBound(arr)
@@ -1004,14 +1002,14 @@ l1:
                         If arr(j, 0) = arr(k, 0) Then
                             If Not arr(j, 1) = "<Type your custom message here>" And Not arr(k, 1) = "<Type your custom message here>" Then
                                 If arr(j, 1) = arr(k, 1) Then
-                                    ProdName = IIf(InStr("," & ProdName, "," & k.ToString & ",", CompareMethod.Text), ProdName & "", ProdName & k.ToString & ",")
+                                    duplicaterows = IIf(InStr("," & duplicaterows, "," & k.ToString & ",", CompareMethod.Text), duplicaterows & "", duplicaterows & k.ToString & ",")
                                 End If
                             End If
                         End If
                     End If
                 Next
             Next
-            removeduplicates = ProdName
+            removeduplicates = duplicaterows
         Catch ex As Exception
         End Try
     End Function
@@ -1025,14 +1023,14 @@ l1:
         End Try
     End Function
     Public Sub uploadfile()
-        Dim fileField As String
+        Dim usercode As String
         Try
             If SMS_Messenger.InternetCS.IsConnectedToInternet = True Then
                 If FileIO.FileSystem.FileExists(GetAppPath() & "\settings.ini") = True Then
                     fuq = New FTPclient(hostname, userid, pwd)
                     filesOnly = fuq.ListDirectoryDetail("/").GetFiles("web")
-                    fileField = regis.ReadINI("SETTINGS", "USERCODE", GetAppPath() & "\settings.ini").Replace(" ", "")
-                    fuq.Upload(GetAppPath() & "\settings.ini", "/" & fileField & ".ini")
+                    usercode = regis.ReadINI("SETTINGS", "USERCODE", GetAppPath() & "\settings.ini").Replace(" ", "")
+                    fuq.Upload(GetAppPath() & "\settings.ini", "/" & usercode & ".ini")
                 End If
             End If
         Catch ex As Exception
@@ -1060,10 +1058,9 @@ l1:
         End Try
     End Sub
     Public Sub checksettingfile()
-        Dim temptime As String, currtime As String
-        temptime = ""
-        currtime = GetSetting("SMS MESSENGER", "Startup", "Top")
-        If currtime = "Y" Then Exit Sub
+        Dim uploaded As String
+        uploaded = GetSetting("SMS MESSENGER", "Startup", "Top")
+        If uploaded = "Y" Then Exit Sub
         uploadseting()
         SaveSetting("SMS MESSENGER", "Startup", "Top", "Y")
     End Sub
