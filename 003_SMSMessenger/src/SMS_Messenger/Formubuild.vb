@@ -1,15 +1,16 @@
 Namespace SMS_Messenger
 Public Class Formubuild
     ''' <summary>
-    ''' i holds the computed date. p holds the day, month or year number for the other fields.
+    ''' resultdate holds the computed date. resultnumber holds the day, month or year number for the
+    ''' other fields.
     ''' </summary>
-    Dim i As DateTime
-    Dim p As Integer
+    Dim resultdate As DateTime
+    Dim resultnumber As Integer
     ''' <summary>
-    ''' Writes to frm1 reach only this instance, created with the dialog. The query form shown
+    ''' Writes to queryform reach only this instance, created with the dialog. The query form shown
     ''' inside frmmain.pnp2 is updated only by settoken and setvaluetext.
     ''' </summary>
-    Private frm1 As New frmaddquery
+    Private queryform As New frmaddquery
 
     Private Sub Formubuild_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -57,172 +58,171 @@ Public Class Formubuild
             ' Else branch and behaves like "None".
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    i = Date.Today
+                    resultdate = Date.Today
                     ' CStr of a midnight Date shows only the date. FormulaResult keeps the Date, so
                     ' setvaluetext writes it in the same form as ResultText and the "None" branch.
-                    ResultText.Text = i
-                    FormulaResult = i
+                    ResultText.Text = resultdate
+                    FormulaResult = resultdate
 
                 Else
                     ' ValText.Text is converted to Double implicitly. The KeyPress filter keeps it
                     ' to digits, and the sign comes from CmbOp. An offset that moves the date
                     ' outside DateTime's range makes AddDays throw, and the exception leaves this
                     ' handler before settoken runs.
-                    i = Date.Today.AddDays(ValText.Text)
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
-                    frm1.TextBox1.Text = i
-                    FormulaResult = i
+                    resultdate = Date.Today.AddDays(ValText.Text)
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
+                    queryform.TextBox1.Text = resultdate
+                    FormulaResult = resultdate
 
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    i = Date.Today
-                    ResultText.Text = i
-                    FormulaResult = i
+                    resultdate = Date.Today
+                    ResultText.Text = resultdate
+                    FormulaResult = resultdate
                 Else
                     ' Unary minus converts the text to a number first, so "5" gives AddDays(-5).
-                    i = Date.Today.AddDays(-ValText.Text)
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
-                    frm1.TextBox1.Text = i
-                    FormulaResult = i
+                    resultdate = Date.Today.AddDays(-ValText.Text)
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
+                    queryform.TextBox1.Text = resultdate
+                    FormulaResult = resultdate
                 End If
 
             Else
                 ' With "None" there is no offset and the value is today's date.
-                i = DateTime.Today()
-                ResultText.Text = i
-                frm1.Txtread.Text = "<<SysDate>>"
-                frm1.TextBox1.Text = i
-                FormulaResult = i
+                resultdate = DateTime.Today()
+                ResultText.Text = resultdate
+                queryform.Txtread.Text = "<<SysDate>>"
+                queryform.TextBox1.Text = resultdate
+                FormulaResult = resultdate
             End If
         ElseIf CmbField.SelectedItem = "System Day" Then
             If CmbOp.SelectedItem = "+" Then
                 ' An empty ValText means no offset, so the value is today's day.
                 If ValText.Text = "" Then
-                    i = Date.Today.Date
-                    ' Day.ToString is converted back to Integer on assignment to p.
-                    p = (i.Day.ToString)
-                    FormulaResult = p
+                    resultdate = Date.Today.Date
+                    resultnumber = resultdate.Day
+                    FormulaResult = resultnumber
                 Else
-                    i = Date.Today.Date()
+                    resultdate = Date.Today.Date()
                     ' Only the day of the month is kept: on the 30th of a 31-day month, +5 days
                     ' gives 4.
-                    i = i.AddDays(ValText.Text)
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
-                    frm1.TextBox1.Text = p
-                    FormulaResult = p
+                    resultdate = resultdate.AddDays(ValText.Text)
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
+                    queryform.TextBox1.Text = resultnumber
+                    FormulaResult = resultnumber
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    i = Date.Today.Date
-                    p = (i.Day.ToString)
-                    FormulaResult = p
+                    resultdate = Date.Today.Date
+                    resultnumber = resultdate.Day
+                    FormulaResult = resultnumber
                 Else
-                    i = Date.Today.Date()
-                    i = i.AddDays(-ValText.Text)
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
-                    frm1.TextBox1.Text = p
-                    FormulaResult = p
+                    resultdate = Date.Today.Date()
+                    resultdate = resultdate.AddDays(-ValText.Text)
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
+                    queryform.TextBox1.Text = resultnumber
+                    FormulaResult = resultnumber
                 End If
 
             Else
-                i = Date.Today.Date()
-                p = (i.Day.ToString)
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysDay>>"
-                frm1.TextBox1.Text = p
-                FormulaResult = p
+                resultdate = Date.Today.Date()
+                resultnumber = resultdate.Day
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysDay>>"
+                queryform.TextBox1.Text = resultnumber
+                FormulaResult = resultnumber
             End If
 
         ElseIf CmbField.SelectedItem = "System Month" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Month
-                    ResultText.Text = p
-                    FormulaResult = p
+                    resultnumber = Date.Today.Month
+                    ResultText.Text = resultnumber
+                    FormulaResult = resultnumber
                 Else
-                    i = Date.Today()
+                    resultdate = Date.Today()
                     ' AddMonths takes an Integer, so the text is converted. Only the month is
                     ' kept, e.g. November +3 gives 2. The day is clamped to the target month's
                     ' length, which does not change the month.
-                    i = i.AddMonths(ValText.Text)
-                    p = (i.Month.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
-                    frm1.TextBox1.Text = p
-                    FormulaResult = p
+                    resultdate = resultdate.AddMonths(ValText.Text)
+                    resultnumber = resultdate.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
+                    queryform.TextBox1.Text = resultnumber
+                    FormulaResult = resultnumber
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    p = Date.Today.Month
-                    ResultText.Text = p
-                    FormulaResult = p
+                    resultnumber = Date.Today.Month
+                    ResultText.Text = resultnumber
+                    FormulaResult = resultnumber
                 Else
-                    i = Date.Today()
-                    i = i.AddMonths(-ValText.Text)
-                    p = (i.Month.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
-                    frm1.TextBox1.Text = p
-                    FormulaResult = p
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddMonths(-ValText.Text)
+                    resultnumber = resultdate.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
+                    queryform.TextBox1.Text = resultnumber
+                    FormulaResult = resultnumber
                 End If
 
             Else
-                p = Date.Today.Month
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysMonth>>"
-                frm1.TextBox1.Text = p
-                FormulaResult = p
+                resultnumber = Date.Today.Month
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysMonth>>"
+                queryform.TextBox1.Text = resultnumber
+                FormulaResult = resultnumber
             End If
         ElseIf CmbField.SelectedItem = "System Year" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Year
-                    ResultText.Text = p
-                    FormulaResult = p
+                    resultnumber = Date.Today.Year
+                    ResultText.Text = resultnumber
+                    FormulaResult = resultnumber
                 Else
-                    i = Date.Today()
+                    resultdate = Date.Today()
                     ' From 29 February, AddYears lands on 28 February in a common year. The year
                     ' read here is unaffected.
-                    i = i.AddYears(ValText.Text)
-                    p = (i.Year.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
-                    frm1.TextBox1.Text = p
-                    FormulaResult = p
+                    resultdate = resultdate.AddYears(ValText.Text)
+                    resultnumber = resultdate.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
+                    queryform.TextBox1.Text = resultnumber
+                    FormulaResult = resultnumber
                 End If
             ElseIf CmbOp.SelectedItem = "-" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Year
-                    ResultText.Text = p
-                    FormulaResult = p
+                    resultnumber = Date.Today.Year
+                    ResultText.Text = resultnumber
+                    FormulaResult = resultnumber
                 Else
-                    i = Date.Today()
-                    i = i.AddYears(-ValText.Text)
-                    p = (i.Year.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
-                    frm1.TextBox1.Text = p
-                    FormulaResult = p
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddYears(-ValText.Text)
+                    resultnumber = resultdate.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
+                    queryform.TextBox1.Text = resultnumber
+                    FormulaResult = resultnumber
                 End If
             Else
-                p = Date.Today.Year
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysYear>>"
-                frm1.TextBox1.Text = p
-                FormulaResult = p
+                resultnumber = Date.Today.Year
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysYear>>"
+                queryform.TextBox1.Text = resultnumber
+                FormulaResult = resultnumber
             End If
 
 
@@ -238,7 +238,7 @@ Public Class Formubuild
     ''' <summary>
     ''' Finds every control named "frmaddquery" in frmmain.pnp2 and rewrites its Txtread from
     ''' scratch with the placeholder token, e.g. "&lt;&lt;SysDate&gt;&gt;+5". This token is composed
-    ''' separately from the one set on frm1, so changing a token means changing it in both places.
+    ''' separately from the one set on queryform, so changing a token means changing it in both places.
     ''' </summary>
     Private Sub settoken()
         Try
@@ -359,125 +359,125 @@ Public Class Formubuild
         If CmbField.SelectedItem = "System Date" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    i = Date.Today
-                    ResultText.Text = i
+                    resultdate = Date.Today
+                    ResultText.Text = resultdate
 
                 Else
-                    i = Date.Today.AddDays(ValText.Text)
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
+                    resultdate = Date.Today.AddDays(ValText.Text)
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
 
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    i = Date.Today
-                    ResultText.Text = i
+                    resultdate = Date.Today
+                    ResultText.Text = resultdate
                 Else
-                    i = Date.Today.AddDays(-ValText.Text)
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
+                    resultdate = Date.Today.AddDays(-ValText.Text)
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
                 End If
 
             Else
-                i = DateTime.Today()
-                ResultText.Text = i
-                frm1.Txtread.Text = "<<SysDate>>"
+                resultdate = DateTime.Today()
+                ResultText.Text = resultdate
+                queryform.Txtread.Text = "<<SysDate>>"
             End If
         ElseIf CmbField.SelectedItem = "System Day" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    i = Date.Today.Date
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
+                    resultdate = Date.Today.Date
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
                 Else
-                    i = Date.Today.Date()
-                    i = i.AddDays(ValText.Text)
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
+                    resultdate = Date.Today.Date()
+                    resultdate = resultdate.AddDays(ValText.Text)
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    i = Date.Today.Date
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
+                    resultdate = Date.Today.Date
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
                 Else
-                    i = Date.Today.Date()
-                    i = i.AddDays(-ValText.Text)
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
+                    resultdate = Date.Today.Date()
+                    resultdate = resultdate.AddDays(-ValText.Text)
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
                 End If
 
             Else
-                i = Date.Today.Date()
-                p = (i.Day.ToString)
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysDay>>"
+                resultdate = Date.Today.Date()
+                resultnumber = resultdate.Day
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysDay>>"
             End If
 
         ElseIf CmbField.SelectedItem = "System Month" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Month
-                    ResultText.Text = p
+                    resultnumber = Date.Today.Month
+                    ResultText.Text = resultnumber
                 Else
-                    i = Date.Today()
-                    i = i.AddMonths(ValText.Text)
-                    p = (i.Month.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddMonths(ValText.Text)
+                    resultnumber = resultdate.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    p = Date.Today.Month
-                    ResultText.Text = p
+                    resultnumber = Date.Today.Month
+                    ResultText.Text = resultnumber
                 Else
-                    i = Date.Today()
-                    i = i.AddMonths(-ValText.Text)
-                    p = (i.Month.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddMonths(-ValText.Text)
+                    resultnumber = resultdate.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
                 End If
 
             Else
-                p = Date.Today.Month
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysMonth>>"
+                resultnumber = Date.Today.Month
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysMonth>>"
             End If
         ElseIf CmbField.SelectedItem = "System Year" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Year
-                    ResultText.Text = p
+                    resultnumber = Date.Today.Year
+                    ResultText.Text = resultnumber
                 Else
-                    i = Date.Today()
-                    i = i.AddYears(ValText.Text)
-                    p = (i.Year.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddYears(ValText.Text)
+                    resultnumber = resultdate.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
                 End If
             ElseIf CmbOp.SelectedItem = "-" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Year
-                    ResultText.Text = p
+                    resultnumber = Date.Today.Year
+                    ResultText.Text = resultnumber
                 Else
-                    i = Date.Today()
-                    i = i.AddYears(-ValText.Text)
-                    p = (i.Year.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddYears(-ValText.Text)
+                    resultnumber = resultdate.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
                 End If
             Else
-                p = Date.Today.Year
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysYear>>"
+                resultnumber = Date.Today.Year
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysYear>>"
             End If
 
         End If
@@ -515,130 +515,130 @@ Public Class Formubuild
         If CmbField.SelectedItem = "System Date" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    i = DateTime.Today()
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>"
+                    resultdate = DateTime.Today()
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>"
                 Else
-                    i = Date.Today.AddDays(ValText.Text)
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
+                    resultdate = Date.Today.AddDays(ValText.Text)
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>" & "+" & ValText.Text
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    i = DateTime.Today()
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>"
+                    resultdate = DateTime.Today()
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>"
                 Else
-                    i = Date.Today.AddDays(-ValText.Text)
-                    ResultText.Text = i
-                    frm1.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
+                    resultdate = Date.Today.AddDays(-ValText.Text)
+                    ResultText.Text = resultdate
+                    queryform.Txtread.Text = "<<SysDate>>" & "-" & ValText.Text
                 End If
 
             Else
-                i = DateTime.Today()
-                ResultText.Text = i
-                frm1.Txtread.Text = "<<SysDate>>"
+                resultdate = DateTime.Today()
+                ResultText.Text = resultdate
+                queryform.Txtread.Text = "<<SysDate>>"
             End If
         ElseIf CmbField.SelectedItem = "System Day" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    i = Date.Today.Date()
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>"
+                    resultdate = Date.Today.Date()
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>"
                 Else
-                    i = Date.Today.Date()
-                    i = i.AddDays(ValText.Text)
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
+                    resultdate = Date.Today.Date()
+                    resultdate = resultdate.AddDays(ValText.Text)
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>" & "+" & ValText.Text
                 End If
 
             ElseIf CmbOp.SelectedItem = "-" Then
 
                 If ValText.Text = "" Then
-                    i = Date.Today.Date()
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>"
+                    resultdate = Date.Today.Date()
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>"
                 Else
-                    i = Date.Today.Date()
-                    i = i.AddDays(-ValText.Text)
-                    p = (i.Day.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
+                    resultdate = Date.Today.Date()
+                    resultdate = resultdate.AddDays(-ValText.Text)
+                    resultnumber = resultdate.Day
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysDay>>" & "-" & ValText.Text
                 End If
 
             Else
-                i = Date.Today.Date()
-                p = (i.Day.ToString)
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysDay>>"
+                resultdate = Date.Today.Date()
+                resultnumber = resultdate.Day
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysDay>>"
             End If
 
         ElseIf CmbField.SelectedItem = "System Month" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Month
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>"
+                    resultnumber = Date.Today.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>"
                 Else
-                    i = Date.Today()
-                    i = i.AddMonths(ValText.Text)
-                    p = (i.Month.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddMonths(ValText.Text)
+                    resultnumber = resultdate.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>" & "+" & ValText.Text
                 End If
             ElseIf CmbOp.SelectedItem = "-" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Month
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>"
+                    resultnumber = Date.Today.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>"
                 Else
-                    i = Date.Today()
-                    i = i.AddMonths(-ValText.Text)
-                    p = (i.Month.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddMonths(-ValText.Text)
+                    resultnumber = resultdate.Month
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysMonth>>" & "-" & ValText.Text
                 End If
             Else
-                p = Date.Today.Month
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysMonth>>"
+                resultnumber = Date.Today.Month
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysMonth>>"
             End If
         ElseIf CmbField.SelectedItem = "System Year" Then
             If CmbOp.SelectedItem = "+" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Year
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>"
+                    resultnumber = Date.Today.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>"
                 Else
-                    i = Date.Today()
-                    i = i.AddYears(ValText.Text)
-                    p = (i.Year.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddYears(ValText.Text)
+                    resultnumber = resultdate.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>" & "+" & ValText.Text
                 End If
 
 
             ElseIf CmbOp.SelectedItem = "-" Then
                 If ValText.Text = "" Then
-                    p = Date.Today.Year
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>"
+                    resultnumber = Date.Today.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>"
                 Else
-                    i = Date.Today()
-                    i = i.AddYears(-ValText.Text)
-                    p = (i.Year.ToString)
-                    ResultText.Text = p
-                    frm1.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
+                    resultdate = Date.Today()
+                    resultdate = resultdate.AddYears(-ValText.Text)
+                    resultnumber = resultdate.Year
+                    ResultText.Text = resultnumber
+                    queryform.Txtread.Text = "<<SysYear>>" & "-" & ValText.Text
                 End If
             Else
-                p = Date.Today.Year
-                ResultText.Text = p
-                frm1.Txtread.Text = "<<SysYear>>"
+                resultnumber = Date.Today.Year
+                ResultText.Text = resultnumber
+                queryform.Txtread.Text = "<<SysYear>>"
             End If
 
         End If
