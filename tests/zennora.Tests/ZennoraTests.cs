@@ -139,18 +139,19 @@ namespace zennora.Tests
         [Fact]
         public void Resend_and_edit_take_the_ticked_history_rows_past_blank_lines()
         {
-            string l0 = "14/12/2026&a0&b0&c0&d0", l2 = "14/12/2026&a2&b2&c2&d2", l3 = "15/12/2026&a3&b3&c3&d3";
-            string before = l0 + "\n\n" + l2 + "\n" + l3 + "\n", history = Temp(before);
+            string l0 = "14/12/2026&a0&b0&c0&d0", l2 = "14/12/2026&a2&b2&c2&d2", l3 = "15/12/2026&a3&b3&c3&d3", l4 = "15/12/2026&a4&&c4&d4";
+            string before = l0 + "\n\n" + l2 + "\n" + l3 + "\n" + l4 + "\n", history = Temp(before);
             using main m = Screen(Temp(""), history);
             DataTable h = (DataTable)m.dataGridHistory.DataSource;
             h.Rows[1]["Select"] = true;
             h.Rows[3]["Select"] = true;
+            h.Rows[4]["Select"] = true; // the lowest ticked row has no receivers
             m.btnResend.PerformClick();
-            Assert.Equal("d3,d0", m.txtMessage.Text);
-            Assert.Equal("b3,b0", m.txtReceiver.Text);
+            Assert.Equal("d4,d3,d0", m.txtMessage.Text);
+            Assert.Equal(",b3,b0", m.txtReceiver.Text);
             m.btnEdit.PerformClick();
-            Assert.Equal(before + l0 + "\n" + l3 + "\n" + Environment.NewLine, File.ReadAllText(history));
-            Assert.Equal(6, ((DataTable)m.dataGridHistory.DataSource).Rows.Count);
+            Assert.Equal(before + l0 + "\n" + l3 + "\n" + l4 + "\n" + Environment.NewLine, File.ReadAllText(history));
+            Assert.Equal(8, ((DataTable)m.dataGridHistory.DataSource).Rows.Count);
         }
 
         [Fact]

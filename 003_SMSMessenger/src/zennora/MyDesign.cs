@@ -524,7 +524,6 @@ namespace zennora
             {
                 contact = contact.Substring(0, contact.Length - 1);
                 msg = msg.Substring(0, msg.Length - 1);
-                GetRow = GetRow.Substring(0, GetRow.Length - 1);
       
                 receivers = contact ;
                 tx.Text = msg;
